@@ -1,0 +1,6 @@
+Imports DevExpress.Utils
+
+Partial Class InvoiceValidationForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
+
+End Class

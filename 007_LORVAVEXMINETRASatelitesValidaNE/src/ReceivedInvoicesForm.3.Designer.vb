@@ -1,0 +1,63 @@
+Partial Class ReceivedInvoicesForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
+
+    Friend WithEvents CachedRpt_Fctrk_CFDsListado1 As Satelites.Facturak.CachedRpt_Fctrk_CFDsListado
+    Friend WithEvents GridColumnDescuento As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents iPagado As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents XtraProgressControl1 As LORVAVEX.MINETRA.WinForms.XtraProgressControl
+    Friend WithEvents CachedRpt_Fctrk_CFDsListado2 As Satelites.Facturak.CachedRpt_Fctrk_CFDsListado
+    Friend WithEvents HistorialBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents GridControl2 As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView2 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents EstatusRibbonPageGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents CachedRpt_Fctrk_CFDsListado3 As Satelites.Facturak.CachedRpt_Fctrk_CFDsListado
+    Friend WithEvents sbiPagado As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents iProgramado As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents GridColumnPagadoImage As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemPictureEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemPictureEdit
+    Friend WithEvents CachedRpt_Fctrk_CFDsListado4 As Satelites.Facturak.CachedRpt_Fctrk_CFDsListado
+    Friend WithEvents iCancelEstatusPaid As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents CachedRpt_Fctrk_CFDsListado5 As Satelites.Facturak.CachedRpt_Fctrk_CFDsListado
+    Friend WithEvents iDatosExtras As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents IsCancelledInGuardataGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents btnValidarContraSAT As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents IsCancelledSATGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ProgressPanel1 As DevExpress.XtraWaitForm.ProgressPanel
+    Friend WithEvents AdjuntarPDFBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents GridView3 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents PUUIDGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RelGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents PIdGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents PFechaGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ImporteGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents PSerieGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents PBookGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents FolioNumberGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents IsCancelledGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+
+    Friend WithEvents BandedGridView1 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridView
+    Friend WithEvents GridBand2 As DevExpress.XtraGrid.Views.BandedGrid.GridBand
+    Friend WithEvents BandedGridColumn10 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn11 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn12 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn13 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn14 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn15 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn16 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn17 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents BandedGridColumn18 As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
+    Friend WithEvents LayoutView1 As DevExpress.XtraGrid.Views.Layout.LayoutView
+    Friend WithEvents LayoutViewColumn1 As DevExpress.XtraGrid.Columns.LayoutViewColumn
+    Friend WithEvents layoutViewField_PUUIDGridColumn As DevExpress.XtraGrid.Views.Layout.LayoutViewField
+    Friend WithEvents LayoutViewColumn2 As DevExpress.XtraGrid.Columns.LayoutViewColumn
+    Friend WithEvents layoutViewField_RelGridColumn As DevExpress.XtraGrid.Views.Layout.LayoutViewField
+    Friend WithEvents LayoutViewColumn3 As DevExpress.XtraGrid.Columns.LayoutViewColumn
+    Friend WithEvents layoutViewField_PIdGridColumn As DevExpress.XtraGrid.Views.Layout.LayoutViewField
+    Friend WithEvents LayoutViewColumn4 As DevExpress.XtraGrid.Columns.LayoutViewColumn
+    Friend WithEvents layoutViewField_PFechaGridColumn As DevExpress.XtraGrid.Views.Layout.LayoutViewField
+    Friend WithEvents LayoutViewColumn5 As DevExpress.XtraGrid.Columns.LayoutViewColumn
+    Friend WithEvents layoutViewField_ImporteGridColumn As DevExpress.XtraGrid.Views.Layout.LayoutViewField
+    Friend WithEvents LayoutViewColumn6 As DevExpress.XtraGrid.Columns.LayoutViewColumn
+    Friend WithEvents layoutViewField_PSerieGridColumn As DevExpress.XtraGrid.Views.Layout.LayoutViewField
+    Friend WithEvents LayoutViewColumn7 As DevExpress.XtraGrid.Columns.LayoutViewColumn
+End Class
