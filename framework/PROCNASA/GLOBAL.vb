@@ -1,0 +1,11 @@
+Imports LORVAVEX.PROCNASA.BusinessLayer
+
+Namespace LORVAVEX.PROCNASA
+    ''' <summary>
+    ''' Estado global del proceso: la configuración leída al iniciar.
+    ''' </summary>
+    Public Module [GLOBAL]
+        ''' <summary>Configuración de conexiones del sistema.</summary>
+        Public Property CONFIG As CLS_Config99
+    End Module
+End Namespace

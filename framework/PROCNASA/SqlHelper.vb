@@ -1,0 +1,93 @@
+Imports MySqlConnector
+
+Namespace LORVAVEX.PROCNASA.DataAccess
+    ''' <summary>
+    ''' Acceso a las bases de datos del sistema. El servidor SQL es MariaDB en modo MSSQL.
+    ''' </summary>
+    Public NotInheritable Class SqlHelper
+
+#Region "Conexión"
+        ''' <summary>
+        ''' Arma la cadena de conexión a una base de datos.
+        ''' </summary>
+        Public Shared Function BuildSQLConnectionString(ByVal Server As String, ByVal User As String, ByVal Password As String, ByVal Database As String) As String
+            Dim csb As New MySqlConnectionStringBuilder With {.Server = Server, .UserID = User, .Password = Password, .Database = Database}
+            Return csb.ConnectionString
+        End Function
+
+        ''' <summary>
+        ''' Indica si la base de datos de la cadena de conexión responde.
+        ''' </summary>
+        Public Shared Function VerifyDatabaseConnection(ByVal ConnectionString As String) As Boolean
+            Try
+                Using cn As MySqlConnection = AbrirConexion(ConnectionString)
+                    Return cn.State = ConnectionState.Open
+                End Using
+            Catch ex As Exception
+                Return False
+            End Try
+        End Function
+
+        Private Shared Function AbrirConexion(ByVal ConnectionString As String) As MySqlConnection
+            Dim csb As New MySqlConnectionStringBuilder(ConnectionString)
+            If csb.ConnectionTimeout > 5 Then csb.ConnectionTimeout = 5
+            Dim cn As New MySqlConnection(csb.ConnectionString)
+            cn.Open()
+            Using cmd As New MySqlCommand("SET SESSION sql_mode = 'MSSQL'", cn)
+                cmd.ExecuteNonQuery()
+            End Using
+            Return cn
+        End Function
+
+        Private Shared Function CrearComando(ByVal Sql As String, ByVal cn As MySqlConnection, ByVal Parametros() As Object) As MySqlCommand
+            Dim cmd As New MySqlCommand(Sql, cn)
+            If Parametros IsNot Nothing Then
+                For i As Integer = 0 To Parametros.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, If(Parametros(i), DBNull.Value))
+                Next
+            End If
+            Return cmd
+        End Function
+#End Region
+
+#Region "Ejecución"
+        ''' <summary>
+        ''' Ejecuta una consulta y regresa sus filas. Los valores van como @p0, @p1, ...
+        ''' </summary>
+        Public Shared Function ExecuteDatatable(ByVal Sql As String, ByVal ConnectionString As String, ByVal ParamArray Parametros() As Object) As DataTable
+            Using cn As MySqlConnection = AbrirConexion(ConnectionString)
+                Using cmd As MySqlCommand = CrearComando(Sql, cn, Parametros)
+                    Dim dt As New DataTable
+                    Using rd As MySqlDataReader = cmd.ExecuteReader()
+                        dt.Load(rd)
+                    End Using
+                    Return dt
+                End Using
+            End Using
+        End Function
+
+        ''' <summary>
+        ''' Ejecuta una instrucción y regresa las filas afectadas.
+        ''' </summary>
+        Public Shared Function ExecuteNonQuery(ByVal Sql As String, ByVal ConnectionString As String, ByVal ParamArray Parametros() As Object) As Integer
+            Using cn As MySqlConnection = AbrirConexion(ConnectionString)
+                Using cmd As MySqlCommand = CrearComando(Sql, cn, Parametros)
+                    Return cmd.ExecuteNonQuery()
+                End Using
+            End Using
+        End Function
+
+        ''' <summary>
+        ''' Ejecuta una consulta y regresa el primer valor; Nothing cuando no hay filas.
+        ''' </summary>
+        Public Shared Function ExecuteScalar(ByVal Sql As String, ByVal ConnectionString As String, ByVal ParamArray Parametros() As Object) As Object
+            Using cn As MySqlConnection = AbrirConexion(ConnectionString)
+                Using cmd As MySqlCommand = CrearComando(Sql, cn, Parametros)
+                    Return cmd.ExecuteScalar()
+                End Using
+            End Using
+        End Function
+#End Region
+
+    End Class
+End Namespace
