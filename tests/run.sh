@@ -1,10 +1,12 @@
 #!/usr/bin/env bash
 # Builds the suite and runs every test project under Mono (forms under Xvfb) against the
-# database started by db/start.sh; ends with the line "N passed, N failed".
+# database started by db/start.sh and the stand-ins of stubs/start.sh; ends with the line
+# "N passed, N failed".
 set -uo pipefail
 ROOT="$(cd "$(dirname "$0")/.." && pwd)"
 cd "$ROOT"
 bash db/start.sh >/dev/null
+bash stubs/start.sh >/dev/null || exit 1
 dotnet build LORVAVEX.slnx -c Release -nologo -v q || exit 1
 RUNNER="$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48)/xunit.console.exe"
 DLLS=$(ls tests/*/bin/Release/net48/*.Tests.dll)

@@ -15,6 +15,21 @@ Namespace LORVAVEX.PROCNASA.BusinessLayer
         Public Property SystemConnectionString As String = String.Empty
         Public Property EstuderConnectionString As String = String.Empty
         Public Property PassConnectionString As String = String.Empty
+        ''' <summary>Conexión a Estuder con el nombre que usa el código del sistema.</summary>
+        Public Property CONN_STRING_SIST As String = String.Empty
+        ''' <summary>Conexión a Pass con el nombre que usa el código del sistema.</summary>
+        Public Property CONN_STRING_PASS As String = String.Empty
+        ''' <summary>Conexión al sistema (eBook) con el nombre que usa el código del sistema.</summary>
+        Public Property CONN_STRING_BOOK As String = String.Empty
+        ''' <summary>Clave (Id) del proyecto activo; vacía hasta que se elige un proyecto.</summary>
+        Public Property ProjectCode As String = String.Empty
+        Public Property ProjectName As String = String.Empty
+        Public Property LicenseSerial As String = String.Empty
+        Public Property LicenseObjectId As String = String.Empty
+        ''' <summary>Dirección base de los servicios del SAT (consulta, cancelación, solicitudes).</summary>
+        Public Property UrlServicioSAT As String = String.Empty
+        ''' <summary>Dirección base del servicio de licencias.</summary>
+        Public Property UrlServicioLicencias As String = String.Empty
 #End Region
 
 #Region "Constructores"
@@ -43,6 +58,11 @@ Namespace LORVAVEX.PROCNASA.BusinessLayer
                 SystemConnectionString = SqlHelper.BuildSQLConnectionString(Servidor, Usuario, Password, x.Element("BaseSistema").Value)
                 EstuderConnectionString = SqlHelper.BuildSQLConnectionString(Servidor, Usuario, Password, x.Element("BaseEstuder").Value)
                 PassConnectionString = SqlHelper.BuildSQLConnectionString(Servidor, Usuario, Password, x.Element("BasePass").Value)
+                CONN_STRING_SIST = EstuderConnectionString
+                CONN_STRING_PASS = PassConnectionString
+                CONN_STRING_BOOK = SystemConnectionString
+                UrlServicioSAT = If(x.Element("ServicioSAT")?.Value, String.Empty)
+                UrlServicioLicencias = If(x.Element("ServicioLicencias")?.Value, String.Empty)
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_Config99.Read: {0}", ex.Message))
             End Try

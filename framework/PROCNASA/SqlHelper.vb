@@ -8,6 +8,12 @@ Namespace LORVAVEX.PROCNASA.DataAccess
 
 #Region "Conexión"
         ''' <summary>
+        ''' Conexiones y transacciones de la instalación en curso. Mientras está asignada, cada llamada se
+        ''' ejecuta en ellas (ver CLS_CHKConnections); CloseWithCommit y CloseWithRollBack la regresan a Nothing.
+        ''' </summary>
+        Public Shared Property CHKConnections As Clases.CLS_CHKConnections
+
+        ''' <summary>
         ''' Arma la cadena de conexión a una base de datos.
         ''' </summary>
         Public Shared Function BuildSQLConnectionString(ByVal Server As String, ByVal User As String, ByVal Password As String, ByVal Database As String) As String
@@ -28,7 +34,7 @@ Namespace LORVAVEX.PROCNASA.DataAccess
             End Try
         End Function
 
-        Private Shared Function AbrirConexion(ByVal ConnectionString As String) As MySqlConnection
+        Friend Shared Function AbrirConexion(ByVal ConnectionString As String) As MySqlConnection
             Dim csb As New MySqlConnectionStringBuilder(ConnectionString)
             If csb.ConnectionTimeout > 5 Then csb.ConnectionTimeout = 5
             Dim cn As New MySqlConnection(csb.ConnectionString)
@@ -39,7 +45,7 @@ Namespace LORVAVEX.PROCNASA.DataAccess
             Return cn
         End Function
 
-        Private Shared Function CrearComando(ByVal Sql As String, ByVal cn As MySqlConnection, ByVal Parametros() As Object) As MySqlCommand
+        Friend Shared Function CrearComando(ByVal Sql As String, ByVal cn As MySqlConnection, ByVal Parametros() As Object) As MySqlCommand
             Dim cmd As New MySqlCommand(Sql, cn)
             If Parametros IsNot Nothing Then
                 For i As Integer = 0 To Parametros.Length - 1
@@ -48,6 +54,19 @@ Namespace LORVAVEX.PROCNASA.DataAccess
             End If
             Return cmd
         End Function
+
+        ''' <summary>
+        ''' Ejecuta la acción con el comando armado: en las conexiones de CHKConnections cuando está asignada,
+        ''' si no en una conexión propia.
+        ''' </summary>
+        Private Shared Function Ejecutar(Of T)(ByVal Sql As String, ByVal ConnectionString As String, ByVal Parametros() As Object, ByVal Accion As Func(Of MySqlCommand, T)) As T
+            If CHKConnections IsNot Nothing Then Return CHKConnections.Ejecutar(Sql, ConnectionString, Parametros, Accion)
+            Using cn As MySqlConnection = AbrirConexion(ConnectionString)
+                Using cmd As MySqlCommand = CrearComando(Sql, cn, Parametros)
+                    Return Accion(cmd)
+                End Using
+            End Using
+        End Function
 #End Region
 
 #Region "Ejecución"
@@ -55,37 +74,28 @@ Namespace LORVAVEX.PROCNASA.DataAccess
         ''' Ejecuta una consulta y regresa sus filas. Los valores van como @p0, @p1, ...
         ''' </summary>
         Public Shared Function ExecuteDatatable(ByVal Sql As String, ByVal ConnectionString As String, ByVal ParamArray Parametros() As Object) As DataTable
-            Using cn As MySqlConnection = AbrirConexion(ConnectionString)
-                Using cmd As MySqlCommand = CrearComando(Sql, cn, Parametros)
-                    Dim dt As New DataTable
-                    Using rd As MySqlDataReader = cmd.ExecuteReader()
-                        dt.Load(rd)
-                    End Using
-                    Return dt
-                End Using
-            End Using
+            Return Ejecutar(Sql, ConnectionString, Parametros,
+                            Function(cmd)
+                                Dim dt As New DataTable
+                                Using rd As MySqlDataReader = cmd.ExecuteReader()
+                                    dt.Load(rd)
+                                End Using
+                                Return dt
+                            End Function)
         End Function
 
         ''' <summary>
         ''' Ejecuta una instrucción y regresa las filas afectadas.
         ''' </summary>
         Public Shared Function ExecuteNonQuery(ByVal Sql As String, ByVal ConnectionString As String, ByVal ParamArray Parametros() As Object) As Integer
-            Using cn As MySqlConnection = AbrirConexion(ConnectionString)
-                Using cmd As MySqlCommand = CrearComando(Sql, cn, Parametros)
-                    Return cmd.ExecuteNonQuery()
-                End Using
-            End Using
+            Return Ejecutar(Sql, ConnectionString, Parametros, Function(cmd) cmd.ExecuteNonQuery())
         End Function
 
         ''' <summary>
         ''' Ejecuta una consulta y regresa el primer valor; Nothing cuando no hay filas.
         ''' </summary>
         Public Shared Function ExecuteScalar(ByVal Sql As String, ByVal ConnectionString As String, ByVal ParamArray Parametros() As Object) As Object
-            Using cn As MySqlConnection = AbrirConexion(ConnectionString)
-                Using cmd As MySqlCommand = CrearComando(Sql, cn, Parametros)
-                    Return cmd.ExecuteScalar()
-                End Using
-            End Using
+            Return Ejecutar(Sql, ConnectionString, Parametros, Function(cmd) cmd.ExecuteScalar())
         End Function
 #End Region
 

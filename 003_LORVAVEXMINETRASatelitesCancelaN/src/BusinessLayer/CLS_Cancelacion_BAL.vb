@@ -838,8 +838,9 @@ Namespace BusinessLayer
                 ' message below.
                 CancelacionesConfig.ProjectsConfig.Add(New CancelacionConfigProjectsConfig() With {.RFC = compañiaInfo.Rfc, .ProjectId = CInt(PROCNASA.GLOBAL.CONFIG.ProjectCode)})
                 ' The object returned by LoadOrSaveFromFile replaces the one built above. Its key
-                ' carries ProjectCode, so each project reads its own configuration.
-                CancelacionesConfig = CancelacionesConfig.LoadOrSaveFromFile($"ConfigFacturasCanceladas_{PROCNASA.GLOBAL.CONFIG.ProjectCode}")
+                ' carries ProjectCode, so each project reads its own configuration: the file the
+                ' settings screen (CancelationConfigForm2) writes.
+                CancelacionesConfig = CancelacionesConfig.LoadOrSaveFromFile($"CancelaNET_{PROCNASA.GLOBAL.CONFIG.ProjectCode}.xpacet")
                 ' With zero or one configured project, the list is reset to the company RFC and
                 ' the current project, so a lone entry cannot point at another project.
                 If CancelacionesConfig.ProjectsConfig.Count <= 1 Then
@@ -951,7 +952,7 @@ Namespace BusinessLayer
                                 CallBack.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = "acumuladorIteraciones", .MssgGral = IIf(String.IsNullOrWhiteSpace(recontinue), "ReponderSolicitudesCancelacion", recontinue), .MssgDet = CancelacionInfo.UUID, .StrValue = [Enum].GetName(GetType(CLS_ComprobanteInfo.eEstatusCancelacion), CancelacionInfo.EstatusCancelacion), .IntValue = idprogress})
 
                             Catch ex As Exception
-                                CallBack.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = "acumuladorIteraciones", .MssgGral = $"Error al Reponder Solicitud de Cancelación {ex.Message}", .MssgDet = (row("UUID") = [Enum].GetName(GetType(CLS_ComprobanteInfo.eEstatusCancelacion), row("Estatus Cancelación Global"))), .IntValue = idprogress})
+                                CallBack.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = "acumuladorIteraciones", .MssgGral = $"Error al Reponder Solicitud de Cancelación {ex.Message}", .MssgDet = Convert.ToString(row("UUID")), .StrValue = Convert.ToString(row("Estatus Cancelación Global")), .IntValue = idprogress})
                             End Try
                         Finally
                             idprogress += 1

@@ -483,12 +483,12 @@ Public Class CLS_Cancelacion_CHK
                 End If
 
                 If Not String.IsNullOrEmpty(stringResult) Then
-                    drs = dtRibbonConfig.Select(String.Format("( {0} )", stringResult))
+                    drs = dtRibbonConfig.Select(String.Format("( rbc_RBCId = {0} )", stringResult))
                     If Not drs Is Nothing AndAlso drs.Length > 0 Then
                         For Each dr As DataRow In drs
                             dr(Cat_Ribbonconfiguration.rbc_PRCCodigo) = "CancelaNET"
                         Next
-                        Return SqlHelper.ExecuteNonQuery(String.Format("  UPDATE cat_ribbonconfiguration SET rbc_PRCCodigo = '{0}' WHERE {1}",
+                        Return SqlHelper.ExecuteNonQuery(String.Format("  UPDATE cat_ribbonconfiguration SET rbc_PRCCodigo = '{0}' WHERE rbc_RBCId = {1}",
                                             "CancelaNET", stringResult), CONFIG.EstuderConnectionString)
                     End If
                 End If
