@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Starts the stand-ins on 127.0.0.1 unless they already answer: SAT services (8781), licence
-# service (8782, always refuses), SMTP sink (2525; mails kept in .data/smtp). Logs in .data/stubs.
+# service (8782, always refuses), SMTP sink (2525; mails kept in .data/smtp),
+# the client web service WELLARIO (8783). Logs in .data/stubs.
 set -euo pipefail
 ROOT="$(cd "$(dirname "$0")/.." && pwd)"
 LOGS="$ROOT/.data/stubs"
@@ -16,4 +17,5 @@ start() { # name port args...
 start sat 8781
 start licencia 8782
 start smtp 2525 "$ROOT/.data/smtp"
-echo "Stand-ins on 127.0.0.1: SAT 8781, licencia 8782, SMTP 2525"
+start wellario 8783
+echo "Stand-ins on 127.0.0.1: SAT 8781, licencia 8782, SMTP 2525, WELLARIO 8783"

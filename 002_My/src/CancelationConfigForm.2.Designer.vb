@@ -51,7 +51,7 @@ Partial Public NotInheritable Class CancelationConfigForm
 
     Friend WithEvents DurationSpinEdit As DevExpress.XtraEditors.SpinEdit
 
-    Friend WithEvents ThresholdItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents DurationItem As DevExpress.XtraLayout.LayoutControlItem
 
     Friend WithEvents CaptionLabelItem As DevExpress.XtraLayout.SimpleLabelItem
 
@@ -87,11 +87,11 @@ Partial Public NotInheritable Class CancelationConfigForm
 
     Friend WithEvents DetailGroup As DevExpress.XtraLayout.LayoutControlGroup
 
-    Friend WithEvents SplitGridItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LookupGridItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents SplitCodeItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents CancelButtonItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents SplitNameItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents SaveButtonItem As DevExpress.XtraLayout.LayoutControlItem
 
     Friend WithEvents FooterLayout As DevExpress.XtraLayout.LayoutControl
 
@@ -117,7 +117,7 @@ Partial Public NotInheritable Class CancelationConfigForm
 
     Friend WithEvents TagsItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents FlagItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ResetButtonItem As DevExpress.XtraLayout.LayoutControlItem
 
     Friend WithEvents ActionSpacer As DevExpress.XtraLayout.EmptySpaceItem
 

@@ -22,18 +22,18 @@ Partial Public Class CancelationConfigForm
 #Region "Declaraciones"
 
     Friend WithEvents ComboSection As DevExpress.XtraEditors.ComboBoxEdit
-    Friend WithEvents ItemSection As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ViewComboItem As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents LabelAttempts As System.Windows.Forms.Label
     Friend WithEvents LabelHours As System.Windows.Forms.Label
     Friend WithEvents SpinRejectAfterHours As DevExpress.XtraEditors.SpinEdit
     Friend WithEvents SpinRejectPrevious As DevExpress.XtraEditors.SpinEdit
     Friend WithEvents SeparatorMain As DevExpress.XtraLayout.SimpleSeparator
-    Friend WithEvents FirstRowItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents RecurrenceItem As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents ItemAttempts As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents ItemTimeInterval As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents ItemAfterHour As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents ComboRejectType As DevExpress.XtraEditors.ComboBoxEdit
-    Friend WithEvents ItemRejectType As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ComboRejectTypeItem As DevExpress.XtraLayout.LayoutControlItem
 
     Public Function GetConfig() As CLS_CancelacionConfig_Info
         Return _configInfo
@@ -61,9 +61,9 @@ Partial Public Class CancelationConfigForm
             End If
 
             ' The object returned here replaces the current config, and all later reads and writes
-            ' go to it. The path is resolved one folder above the working directory and must match
-            ' the one used in OnSaveItemClick.
-            SetConfig(GetConfig().LoadOrSaveFromFile(String.Format("..\{0}.xml", _configFilePath)))
+            ' go to it. The file is the one the business layer reads (CLS_Cancelacion_BAL.LoadXMLConfig)
+            ' and must match the one used in OnSaveItemClick.
+            SetConfig(GetConfig().LoadOrSaveFromFile(String.Format("CancelaNET_{0}.xpacet", _configFilePath)))
 
             LoadControls()
 
@@ -71,8 +71,8 @@ Partial Public Class CancelationConfigForm
 
             ' Panel2 holds the RFC and ProjectId inputs. It stays collapsed until Refresh calls
             ' EnableProjectInputs.
-            ProjectsSplitter.CollapsePanel = DevExpress.XtraEditors.SplitCollapsePanel.Panel2
-            ProjectsSplitter.Collapsed = True
+            ContentSplitter.CollapsePanel = DevExpress.XtraEditors.SplitCollapsePanel.Panel2
+            ContentSplitter.Collapsed = True
 
             DisableProjectInputs()
 
@@ -81,13 +81,13 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnSaveItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs)
+    Private Sub OnSaveItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles ItemClickButton.ItemClick
         Try
             If ValidateForm() Then
                 SaveControls()
                 ' This writes to the same file LoadOrSaveFromFile read at load. It runs only after
                 ' SaveControls has copied the controls into the config.
-                GetConfig().SaveToFile(String.Format("..\{0}.xml", _configFilePath))
+                GetConfig().SaveToFile(String.Format("CancelaNET_{0}.xpacet", _configFilePath))
                 MessageBox.Show("Se guardó la configuración satisfactoriamente", msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ' The form closes only after a successful save. Any exception leaves it open with
                 ' the user's edits intact.
@@ -98,7 +98,7 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnAddHourClick(sender As Object, e As EventArgs)
+    Private Sub OnAddHourClick(sender As Object, e As EventArgs) Handles PrimaryButton.Click
         Try
             For Each item As CancelacionConfigDailyHours In GetConfig().DailyHours
                 item.Hour.ToShortTimeString()
@@ -120,7 +120,7 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnRemoveHourClick(sender As Object, e As EventArgs)
+    Private Sub OnRemoveHourClick(sender As Object, e As EventArgs) Handles SecondaryButton.Click
         Try
             Dim indices As Integer() = PagesGridView.GetSelectedRows()
             ' Rows are deleted from the bound DailyHours list. The file changes only on Save.
@@ -134,7 +134,7 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnHourValidating(sender As Object, e As DevExpress.XtraEditors.Controls.BaseContainerValidateEditorEventArgs)
+    Private Sub OnHourValidating(sender As Object, e As DevExpress.XtraEditors.Controls.BaseContainerValidateEditorEventArgs) Handles PagesGridView.ValidatingEditor
         Try
             If e.Value Is Nothing Then
                 e.Valid = False
@@ -158,11 +158,11 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnGridMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub OnGridMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PagesGridView.MouseDown
         Try
             Dim grid As GridView = TryCast(sender, GridView)
             Dim mI As GridHitInfo = grid.CalcHitInfo(e.Location)
-            If mI.InRowCell = True AndAlso mI.Column.FieldName = HourColumn.FieldName Then
+            If mI.InRowCell = True AndAlso mI.Column.FieldName = PageNumberColumn.FieldName Then
                 grid.FocusedRowHandle = mI.RowHandle
                 grid.FocusedColumn = mI.Column
                 ' Marking the event handled stops the grid's default mouse handling on hour cells.
@@ -176,7 +176,7 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnRfcValidating(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub OnRfcValidating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TitleTextEdit.Validating
         Dim myRestriction As DevExpress.XtraEditors.TextEdit = TryCast(sender, DevExpress.XtraEditors.TextEdit)
         If Not String.IsNullOrEmpty(myRestriction.Text) Then
             Dim errorMessage As String = String.Empty
@@ -194,11 +194,11 @@ Partial Public Class CancelationConfigForm
         End If
     End Sub
 
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs)
+    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles CancelButton.Click
         EnableProjectInputs()
     End Sub
 
-    Private Sub OnDeleteProjectClick(sender As Object, e As EventArgs)
+    Private Sub OnDeleteProjectClick(sender As Object, e As EventArgs) Handles SaveButton.Click
         Try
 
             If bEnableEvents Then
@@ -239,7 +239,7 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnAddProjectClick(sender As Object, e As EventArgs)
+    Private Sub OnAddProjectClick(sender As Object, e As EventArgs) Handles ApplyButton.Click
         Try
 
             If bEnableEvents Then
@@ -248,31 +248,31 @@ Partial Public Class CancelationConfigForm
                 ' the validation Returns below.
                 Me.Cursor = Cursors.WaitCursor
 
-                If String.IsNullOrEmpty(RfcTextEdit.Text) Then
+                If String.IsNullOrEmpty(TitleTextEdit.Text) Then
                     MessageBox.Show("Debe especificar el RFC del cliente", msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Return
                 End If
 
-                If String.IsNullOrEmpty(ProjectIdTextEdit.Text) OrElse Not IsNumeric(ProjectIdTextEdit.Text) Then
+                If String.IsNullOrEmpty(TemplateLookUpEdit.Text) OrElse Not IsNumeric(TemplateLookUpEdit.Text) Then
                     MessageBox.Show("Debe especificar el ProjectId de PAC del cliente", msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Return
                 End If
 
                 ' CInt cannot fail here because IsNumeric was checked just above. ProjectId and
                 ' RFC must each be unique, and the RFC check is an exact, case-sensitive match.
-                If GetConfig().ProjectsConfig.Exists(Function(c) c.ProjectId = CInt(ProjectIdTextEdit.Text)) Then
-                    MessageBox.Show(String.Format("Ya está registrado el cliente con el project Id: {0}", ProjectIdTextEdit.Text), msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If GetConfig().ProjectsConfig.Exists(Function(c) c.ProjectId = CInt(TemplateLookUpEdit.Text)) Then
+                    MessageBox.Show(String.Format("Ya está registrado el cliente con el project Id: {0}", TemplateLookUpEdit.Text), msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Return
                 End If
 
-                If GetConfig().ProjectsConfig.Exists(Function(c) c.RFC = RfcTextEdit.Text) Then
-                    MessageBox.Show(String.Format("Ya está registrado el cliente con el RFC: {0}", RfcTextEdit.Text), msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If GetConfig().ProjectsConfig.Exists(Function(c) c.RFC = TitleTextEdit.Text) Then
+                    MessageBox.Show(String.Format("Ya está registrado el cliente con el RFC: {0}", TitleTextEdit.Text), msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Return
                 End If
 
                 ' This adds to the list bound to LookupGrid. DisableProjectInputs then clears and
                 ' collapses the entry panel and re-enables Save and Cancel.
-                GetConfig().ProjectsConfig.Add(New CancelacionConfigProjectsConfig() With {.RFC = RfcTextEdit.Text, .ProjectId = CInt(ProjectIdTextEdit.Text)})
+                GetConfig().ProjectsConfig.Add(New CancelacionConfigProjectsConfig() With {.RFC = TitleTextEdit.Text, .ProjectId = CInt(TemplateLookUpEdit.Text)})
                 DisableProjectInputs()
             End If
 
@@ -284,7 +284,7 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnReloadClick(sender As Object, e As EventArgs)
+    Private Sub OnReloadClick(sender As Object, e As EventArgs) Handles ResetButton.Click
         If bEnableEvents Then
             Try
                 ' Clearing the flag while running makes the other handlers that check
@@ -303,7 +303,7 @@ Partial Public Class CancelationConfigForm
 
 #Region "Updates de Labels con imagenes"
 
-    Private Sub OnEmailSettingsClick(sender As Object, e As EventArgs)
+    Private Sub OnEmailSettingsClick(sender As Object, e As EventArgs) Handles BrowseButton.Click
         If bEnableEvents Then
             bEnableEvents = False
             Me.Cursor = Cursors.WaitCursor
@@ -426,12 +426,12 @@ Partial Public Class CancelationConfigForm
     Public Function ValidateForm()
         Try
             If String.IsNullOrWhiteSpace(NameTextEdit.Text.Trim()) Then
-                SettingsTabs.SelectedTabPage = EmailTab
+                SettingsTabs.SelectedTabPage = AdvancedTab
                 NameTextEdit.Focus()
                 MessageBox.Show("El email del administrador es obligatorio", msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return False
             ElseIf Not CLS_Email.IsValidEmailAddress(NameTextEdit.Text.Trim()) Then
-                SettingsTabs.SelectedTabPage = EmailTab
+                SettingsTabs.SelectedTabPage = AdvancedTab
                 NameTextEdit.Focus()
                 MessageBox.Show("El correo no es válido", msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return False
@@ -449,11 +449,11 @@ Partial Public Class CancelationConfigForm
     ''' restores Save and Cancel.
     ''' </summary>
     Private Sub DisableProjectInputs()
-        RfcTextEdit.Enabled = False
-        ProjectIdTextEdit.Enabled = False
-        RfcTextEdit.Text = String.Empty
-        ProjectIdTextEdit.EditValue = Nothing
-        ProjectsSplitter.Collapsed = True
+        TitleTextEdit.Enabled = False
+        TemplateLookUpEdit.Enabled = False
+        TitleTextEdit.Text = String.Empty
+        TemplateLookUpEdit.EditValue = Nothing
+        ContentSplitter.Collapsed = True
         CancelButton.Enabled = True
         SaveButton.Enabled = True
     End Sub
@@ -463,15 +463,15 @@ Partial Public Class CancelationConfigForm
     ''' saved with a half-entered project.
     ''' </summary>
     Private Sub EnableProjectInputs()
-        RfcTextEdit.Enabled = True
-        ProjectIdTextEdit.Enabled = True
-        RfcTextEdit.Text = String.Empty
-        ProjectIdTextEdit.EditValue = Nothing
+        TitleTextEdit.Enabled = True
+        TemplateLookUpEdit.Enabled = True
+        TitleTextEdit.Text = String.Empty
+        TemplateLookUpEdit.EditValue = Nothing
 
-        ProjectsSplitter.Collapsed = False
+        ContentSplitter.Collapsed = False
         CancelButton.Enabled = False
         SaveButton.Enabled = False
-        RfcTextEdit.Focus()
+        TitleTextEdit.Focus()
 
     End Sub
 

@@ -12,17 +12,17 @@ Partial NotInheritable Class CancelationConfigForm
                 For Each project As LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo In lstProjects
                     dt.Rows.Add(project.Id, project.ConfigurationName)
                 Next
-                riluAuthorizer.Properties.DataSource = dt
-                riluAuthorizer.Properties.ValueMember = "Id"
+                TemplateLookUpEdit.Properties.DataSource = dt
+                TemplateLookUpEdit.Properties.ValueMember = "Id"
                 ' The editor shows and stores the project number; the configuration name appears
                 ' only in the popup.
-                riluAuthorizer.Properties.DisplayMember = "Id"
-                riluAuthorizer.Properties.BestFitMode = DevExpress.XtraEditors.Controls.BestFitMode.BestFitResizePopup
+                TemplateLookUpEdit.Properties.DisplayMember = "Id"
+                TemplateLookUpEdit.Properties.BestFitMode = DevExpress.XtraEditors.Controls.BestFitMode.BestFitResizePopup
                 ' The popup is as tall as the project count, so every project shows without
                 ' scrolling.
-                riluAuthorizer.Properties.DropDownRows = lstProjects.Count
-                riluAuthorizer.Properties.SearchMode = DevExpress.XtraEditors.Controls.SearchMode.AutoComplete
-                riluAuthorizer.Properties.AutoSearchColumnIndex = 1
+                TemplateLookUpEdit.Properties.DropDownRows = lstProjects.Count
+                TemplateLookUpEdit.Properties.SearchMode = DevExpress.XtraEditors.Controls.SearchMode.AutoComplete
+                TemplateLookUpEdit.Properties.AutoSearchColumnIndex = 1
             End If
         End If
     End Sub

@@ -248,7 +248,7 @@ Partial Public NotInheritable Class CancelationConfigForm
         '
         Me.PageNumberColumn.Caption = "Producto/Servicio"
         Me.PageNumberColumn.ColumnEdit = Me.TimeRepositoryEdit
-        Me.PageNumberColumn.FieldName = "Codigo"
+        Me.PageNumberColumn.FieldName = "Hour"
         Me.PageNumberColumn.FilterMode = DevExpress.XtraGrid.ColumnFilterMode.DisplayText
         Me.PageNumberColumn.Name = "CestaProductosServicios"
         Me.PageNumberColumn.OptionsFilter.AllowAutoFilter = False
@@ -263,9 +263,9 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.TimeRepositoryEdit.AppearanceFocused.ForeColor = System.Drawing.Color.Black
         Me.TimeRepositoryEdit.AppearanceFocused.Options.UseForeColor = True
         Me.TimeRepositoryEdit.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        Me.TimeRepositoryEdit.DisplayFormat.FormatString = "dd/MMM/yyyy"
+        Me.TimeRepositoryEdit.DisplayFormat.FormatString = "HH:mm"
         Me.TimeRepositoryEdit.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.TimeRepositoryEdit.Mask.EditMask = "dd/MMM/yyyy"
+        Me.TimeRepositoryEdit.Mask.EditMask = "HH:mm"
         Me.TimeRepositoryEdit.Name = "RepositoryItemButtonEdit2"
         '
         'MainRibbonPage
@@ -481,7 +481,7 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.StartTimeEdit.MenuManager = Me.RibbonControl
         Me.StartTimeEdit.Name = "TimeEditReplicador"
         Me.StartTimeEdit.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        Me.StartTimeEdit.Properties.Mask.EditMask = "dd/MMM/yyyy"
+        Me.StartTimeEdit.Properties.Mask.EditMask = "HH:mm"
         Me.StartTimeEdit.Size = New System.Drawing.Size(50, 20)
         Me.StartTimeEdit.StyleController = Me.MainLayout
         Me.StartTimeEdit.TabIndex = 11
@@ -932,7 +932,7 @@ Partial Public NotInheritable Class CancelationConfigForm
         'LookupKeyColumn
         '
         Me.LookupKeyColumn.Caption = "Nombre del Certificado"
-        Me.LookupKeyColumn.FieldName = "NumeroCertificado"
+        Me.LookupKeyColumn.FieldName = "RFC"
         Me.LookupKeyColumn.Name = "GridColumn6"
         Me.LookupKeyColumn.OptionsColumn.AllowEdit = False
         Me.LookupKeyColumn.OptionsColumn.ReadOnly = True
@@ -942,7 +942,7 @@ Partial Public NotInheritable Class CancelationConfigForm
         'LookupValueColumn
         '
         Me.LookupValueColumn.Caption = "Archivo PFX"
-        Me.LookupValueColumn.FieldName = "pfx"
+        Me.LookupValueColumn.FieldName = "ProjectId"
         Me.LookupValueColumn.Name = "GridColumn7"
         Me.LookupValueColumn.OptionsColumn.AllowEdit = False
         Me.LookupValueColumn.Visible = True

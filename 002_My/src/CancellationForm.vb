@@ -1725,8 +1725,8 @@ Public NotInheritable Class CancellationForm
 
             If Not listUUIDs Is Nothing AndAlso listUUIDs.Count > 0 Then
                 Dim frmRequest As New CancellationRequestForm
-                frmRequest.SetUuidList(listUUIDs)
-                frmRequest.SetAutoSend(bAceptar)
+                frmRequest.UuidList = listUUIDs
+                frmRequest.AutoSend = bAceptar
                 frmRequest.ShowDialog()
                 Me.InvoiceGrid.DataSource = BuildCancellationTable(True)
             End If

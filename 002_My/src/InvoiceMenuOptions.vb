@@ -143,8 +143,8 @@ Public NotInheritable Class InvoiceMenuOptions
         Dim TipoCancelacion As Facturak.EntityObjects.CLS_FacturasCancelacion_Info.eTipoCancelacion = ParameterList(0)
         ' Cancellation types other than Normal and TestMode do nothing and show no message.
         If TipoCancelacion = Facturak.EntityObjects.CLS_FacturasCancelacion_Info.eTipoCancelacion.Normal OrElse TipoCancelacion = Facturak.EntityObjects.CLS_FacturasCancelacion_Info.eTipoCancelacion.TestMode Then
-          Dim frm As New InvoiceCancellationForm
-          frm.CancelationType(TipoCancelacion)
+          Dim frm As New CancelationsForm
+          frm.SetCancelationType(TipoCancelacion)
           SatelliteLauncher.RunSingleInstance(frm)
         End If
       Else
@@ -248,7 +248,7 @@ Public NotInheritable Class InvoiceMenuOptions
         Dim TipoCancelacion As Facturak.EntityObjects.CLS_FacturasCancelacion_Info.eTipoCancelacion = ParameterList(0)
         If TipoCancelacion = Facturak.EntityObjects.CLS_FacturasCancelacion_Info.eTipoCancelacion.Normal OrElse TipoCancelacion = Facturak.EntityObjects.CLS_FacturasCancelacion_Info.eTipoCancelacion.TestMode Then
           Dim frm As New CancelacionDetailForm()
-          frm.SetTipoCancelacion(TipoCancelacion)
+          frm.TipoCancelacion = TipoCancelacion
           SatelliteLauncher.RunSingleInstance(frm)
         End If
       Else
@@ -577,7 +577,7 @@ Public NotInheritable Class InvoiceMenuOptions
         Try
           ' Integer.Parse rejects decimals and blank text with a FormatException, which is caught
           ' below.
-          frm.Mode(Integer.Parse(ParameterList(0)))
+          frm.Mode = Integer.Parse(ParameterList(0))
           frm.ShowDialog()
         Finally
           frm.Dispose()

@@ -59,7 +59,7 @@ Public NotInheritable Class MainForm
                 MySplashScreenManager.SetWaitFormDescription(My.Resources.PleaseWait)
 
                 'Lanzar el proceso que va a ejecutar la operación administrativa
-                System.Diagnostics.Process.Start(My.Application.Info.AssemblyName, String.Format(My.Resources.StartProcess2Parameters, GLOBAL.gUsuario.Login, GLOBAL.gUsuario.Password))
+                System.Diagnostics.Process.Start(My.Application.Info.AssemblyName, String.Format(My.Resources.StartProcess2Parameters, [GLOBAL].gUsuario.Login, [GLOBAL].gUsuario.Password))
             Catch exc As Exception
                 ' The wait form is closed before the message box so the warning is not hidden
                 ' behind it. The visibility check lets Finally skip a second close.
@@ -100,7 +100,7 @@ Public NotInheritable Class MainForm
                 MySplashScreenManager.SetWaitFormDescription(My.Resources.PleaseWait)
 
                 'Lanzar el proceso que va a ejecutar la operación administrativa
-                System.Diagnostics.Process.Start(My.Application.Info.AssemblyName, String.Format(My.Resources.StartProcess3Parameters, GLOBAL.gUsuario.Login, GLOBAL.gUsuario.Password, 0))
+                System.Diagnostics.Process.Start(My.Application.Info.AssemblyName, String.Format(My.Resources.StartProcess3Parameters, [GLOBAL].gUsuario.Login, [GLOBAL].gUsuario.Password, 0))
             Catch exc As Exception
                 If MySplashScreenManager.IsSplashFormVisible Then MySplashScreenManager.CloseWaitForm()
                 MessageBox.Show(String.Format(My.Resources.CannotLoadProgramForm, exc.Message), My.Resources.ProgramConfigurationError, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -136,7 +136,7 @@ Public NotInheritable Class MainForm
                 MySplashScreenManager.SetWaitFormDescription(My.Resources.PleaseWait)
 
                 'Lanzar el proceso que va a ejecutar la operación administrativa
-                System.Diagnostics.Process.Start(My.Application.Info.AssemblyName, String.Format(My.Resources.StartProcess3Parameters, GLOBAL.gUsuario.Login, GLOBAL.gUsuario.Password, 1))
+                System.Diagnostics.Process.Start(My.Application.Info.AssemblyName, String.Format(My.Resources.StartProcess3Parameters, [GLOBAL].gUsuario.Login, [GLOBAL].gUsuario.Password, 1))
             Catch exc As Exception
                 If MySplashScreenManager.IsSplashFormVisible Then MySplashScreenManager.CloseWaitForm()
                 MessageBox.Show(String.Format(My.Resources.CannotLoadProgramForm, exc.Message), My.Resources.ProgramConfigurationError, MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -95,6 +95,11 @@ Module SatelliteLauncher
         AuditaNet = 1
         ValidaNet = 2
         Facturak = 3
+        ' Names the cancellation forms use: eFacturas is Facturak's former name, Clientes the invoices
+        ' issued to customers (Facturak) and Proveedores those received from suppliers (AuditaNet).
+        eFacturas = Facturak
+        Clientes = Facturak
+        Proveedores = AuditaNet
     End Enum
 
     Function ShowSatelliteReport(ByVal projectCodes As Dictionary(Of Satellite, Integer), ByVal uuid As String, ByVal bookId As Integer, ByVal preferredSatellite As Satellite, ByVal searchAll As Boolean) As Boolean
@@ -139,9 +144,9 @@ Module SatelliteLauncher
                                     Dim oExcercise As New CoreFoundation.eBook.BusinessLayer.CLS_ReportBAL()
                                     Dim oReportInfo As CoreFoundation.eBook.EntityObjects.CLS_ReportInfo
                                     If (String.Equals(pEntidad.Origen.Trim(), "Cancelación de comprobante".Trim())) Then
-                                        oReportInfo = oExcercise.GetReport("EF. Correo y leyenda")
-                                    Else
                                         oReportInfo = oExcercise.GetReport("EF. Correo y leyenda, cancelación")
+                                    Else
+                                        oReportInfo = oExcercise.GetReport("EF. Correo y leyenda")
                                     End If
                                     Dim params As ArrayList = New ArrayList()
                                     Dim psRecordIds As String = String.Empty

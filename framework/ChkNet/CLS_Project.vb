@@ -48,7 +48,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer
     ''' <summary>
     ''' Proyectos registrados en el sistema local.
     ''' </summary>
-    Public Class CLS_Project
+    Partial Public Class CLS_Project
         ''' <summary>
         ''' Regresa el proyecto registrado en la tabla Proyectos del sistema, o Nothing.
         ''' </summary>

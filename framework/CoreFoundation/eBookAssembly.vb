@@ -58,7 +58,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
     ''' <summary>
     ''' Libros registrados en el catálogo MAESTRA.
     ''' </summary>
-    Public Class CLS_Book
+    Partial Public Class CLS_Book
         ''' <summary>Id del libro en MAESTRA; 0 cuando no está registrado.</summary>
         Public Function GetId(ByVal BookName As String) As Integer
             Try
@@ -73,7 +73,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
     ''' <summary>
     ''' Libro de reportes: cada reporte con el procedimiento almacenado que da sus datos.
     ''' </summary>
-    Public Class CLS_ReportBAL
+    Partial Public Class CLS_ReportBAL
         Public Const BookName As String = "Reportes"
 
         Public Shared Function GetBookStructure(ByVal AssemblyName As String) As CLS_BookStructure

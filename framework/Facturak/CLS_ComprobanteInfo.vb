@@ -13,9 +13,19 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak
             CanceladoConAceptacion = 3
             AceptacionCancelacion = 4
             PlazoVencido = 5
+            ' SolicitudPendiente y ListaParaCancelar valen lo mismo que EnProceso; van antes de él para que el nombre
+            ' del valor 6 (ToString, GetName) siga siendo EnProceso.
+            ''' <summary>Solicitud de un proveedor que espera respuesta.</summary>
+            SolicitudPendiente = 6
+            ''' <summary>Solicitud lista para aceptarse o rechazarse.</summary>
+            ListaParaCancelar = 6
             EnProceso = 6
             SolicitudRechazada = 7
             RechazoCancelacion = 8
+            ''' <summary>Solicitud aceptada por la compañía (el mismo valor que AceptacionCancelacion).</summary>
+            Aceptada = 4
+            ''' <summary>Solicitud rechazada por la compañía (el mismo valor que RechazoCancelacion).</summary>
+            Rechazada = 8
         End Enum
 
 #Region "Propiedades"

@@ -14,7 +14,8 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
             Return CLS_BookStructure.Create(AssemblyName, BookName, "Solicitudes de cancelación", "RFCEmisor:CAMPO:13", "RFCReceptor:CAMPO:13", "UUID:CAMPO:36",
                                             "FechaSolicitud:FECHA", "EmisorRazonSocial:CAMPO:255", "ReceptorRazonSocial:CAMPO:255", "FechaEmision:FECHA", "Total:NUMERICO",
                                             "EstatusCancelacion:ENTERO", "EmailEmisor:CAMPO:500", "EmailReceptor:CAMPO:500", "MotivoCancelacion:MEMO", "FechaCancelacion:FECHA",
-                                            "FolioSerie:CAMPO:25", "FolioNumber:CAMPO:40", "UsuarioEstatus:CAMPO:50", "Tipo:ENTERO", "Estatus:CAMPO:50")
+                                            "FolioSerie:CAMPO:25", "FolioNumber:CAMPO:40", "UsuarioEstatus:CAMPO:50", "Tipo:ENTERO", "Estatus:CAMPO:50",
+                                            "TipoComprobante:CAMPO:5", "ComprobanteId:ENTERO", "ComprobanteBookId:ENTERO", "OperacionId:ENTERO", "OperacionBookId:ENTERO", "FechaVerificacion:FECHA")
         End Function
 
         ''' <summary>

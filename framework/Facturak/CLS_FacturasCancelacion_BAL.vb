@@ -12,10 +12,22 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.EntityObjects
     ''' Solicitud de cancelación de un CFDI, emitido (Tipo Emitidas) o recibido de un proveedor
     ''' (Tipo Recibidas), con la respuesta que se le dio.
     ''' </summary>
-    Public Class CLS_FacturasCancelacion_Info
+    Partial Public Class CLS_FacturasCancelacion_Info
+        ''' <summary>
+        ''' Tipo de la solicitud. Las pantallas y las opciones nombran los dos tipos de varias maneras:
+        ''' Normal, Recibidos y PorCancelar son Emitidas (solicitudes de la compañía a sus clientes);
+        ''' TestMode, Enviados, EnviadaAProveedor y Default son Recibidas (solicitudes de los proveedores).
+        ''' </summary>
         Public Enum eTipoCancelacion
             Emitidas = 0
             Recibidas = 1
+            Normal = 0
+            TestMode = 1
+            Recibidos = 0
+            Enviados = 1
+            PorCancelar = 0
+            EnviadaAProveedor = 1
+            [Default] = 1
         End Enum
 
         Public Property Id As Integer

@@ -6,7 +6,7 @@ Namespace LORVAVEX.PROCNASA.BusinessLayer
     ''' <summary>
     ''' Configuración de conexiones del sistema, leída del archivo Config99.xml junto al programa.
     ''' </summary>
-    Public Class CLS_Config99
+    Partial Public Class CLS_Config99
         Public Const ArchivoConfiguracion As String = "Config99.xml"
 
 #Region "Propiedades"
@@ -21,7 +21,7 @@ Namespace LORVAVEX.PROCNASA.BusinessLayer
         Public Property CONN_STRING_PASS As String = String.Empty
         ''' <summary>Conexión al sistema (eBook) con el nombre que usa el código del sistema.</summary>
         Public Property CONN_STRING_BOOK As String = String.Empty
-        ''' <summary>Clave (Id) del proyecto activo; vacía hasta que se elige un proyecto.</summary>
+        ''' <summary>Clave (Id) del proyecto activo: la del archivo de configuración (Proyecto) hasta que se elige otro.</summary>
         Public Property ProjectCode As String = String.Empty
         Public Property ProjectName As String = String.Empty
         Public Property LicenseSerial As String = String.Empty
@@ -63,6 +63,7 @@ Namespace LORVAVEX.PROCNASA.BusinessLayer
                 CONN_STRING_BOOK = SystemConnectionString
                 UrlServicioSAT = If(x.Element("ServicioSAT")?.Value, String.Empty)
                 UrlServicioLicencias = If(x.Element("ServicioLicencias")?.Value, String.Empty)
+                ProjectCode = If(x.Element("Proyecto")?.Value, String.Empty)
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_Config99.Read: {0}", ex.Message))
             End Try

@@ -28,7 +28,7 @@ namespace DevExpress.Utils
         }
     }
 
-    public class AppearanceOptions
+    public partial class AppearanceOptions
     {
         public bool UseFont { get; set; }
         public bool UseForeColor { get; set; }
@@ -39,7 +39,7 @@ namespace DevExpress.Utils
     public class TextOptions { public HorzAlignment HAlignment { get; set; } }
 
     /// <summary>Colours and font of an element; the controls copy the values set onto their WinForms parts.</summary>
-    public class AppearanceObject
+    public partial class AppearanceObject
     {
         public Font Font { get; set; }
         public Color ForeColor { get; set; }

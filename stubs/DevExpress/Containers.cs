@@ -30,7 +30,7 @@ namespace DevExpress.XtraLayout
     public enum SizeConstraintsType { Default, Custom }
     public enum TextAlignModeItem { UseParentOptions, AutoSize, CustomSize }
 
-    public class LayoutItemToolTipOptions { public string ToolTipTitle { get; set; } public string IconToolTipTitle { get; set; } }
+    public partial class LayoutItemToolTipOptions { public string ToolTipTitle { get; set; } public string IconToolTipTitle { get; set; } }
 
     /// <summary>An element of a layout: its place and size are given relative to its group.</summary>
     public class BaseLayoutItem : Component

@@ -10,7 +10,7 @@ HTTP on 127.0.0.1:8781; form-encoded POST (or GET query), XML answers:
   cancelar    uuid, emisor[, receptor, total, motivo]        acuse; EstatusUUID 201 done, 202 already cancelled,
               205 unknown UUID, 203 emisor does not own it, 206 not cancellable; a CFDI that needs the
               receiver's acceptance becomes a request pending for the receiver ("En proceso")
-  pendientes  receptor                                       <Pendientes><UUID/>...</Pendientes>
+  pendientes  receptor                                       <Pendientes><UUID RfcEmisor= Total=/>...</Pendientes>
   respuesta   receptor, uuid, respuesta (Aceptacion|Rechazo)[, motivo]
               acuse; EstatusUUID 1000 recorded, 1001 no request pending for that receiver
   acuse       uuid                                           the last acuse of the UUID (404 when none)
@@ -86,7 +86,7 @@ def handle(path, p):
     if path == "pendientes":
         root = ET.Element("Pendientes")
         for u in PENDIENTES.get(p.get("receptor", ""), []):
-            ET.SubElement(root, "UUID").text = u
+            ET.SubElement(root, "UUID", RfcEmisor=CFDIS[u]["emisor"], Total=CFDIS[u]["total"]).text = u
         return 200, root
     if path == "respuesta":
         receptor, respuesta = p.get("receptor", ""), p.get("respuesta", "")

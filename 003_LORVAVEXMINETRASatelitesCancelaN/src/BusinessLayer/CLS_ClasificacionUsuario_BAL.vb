@@ -8,7 +8,7 @@ Namespace BusinessLayer
     ''' Libro de clasificaciones de usuarios: encabezado (Clave, Nombre, Clasificacion) y detalle con los usuarios
     ''' (tabla de encabezados más "Detalle", columna Usuario).
     ''' </summary>
-    Public Class CLS_ClasificacionUsuario_BAL
+    Partial Public Class CLS_ClasificacionUsuario_BAL
         Public Const BookName As String = "ClasificacionUsuario"
 
         Public Function GetBookStructure(ByVal AssemblyName As String) As CLS_BookStructure

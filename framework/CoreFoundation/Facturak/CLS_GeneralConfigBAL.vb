@@ -7,7 +7,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.Facturak
     ''' <summary>
     ''' Configuración general de la facturación.
     ''' </summary>
-    Public Class CLS_GeneralConfigInfo
+    Partial Public Class CLS_GeneralConfigInfo
         Public Property Id As Integer
         ''' <summary>True cuando los CFDI se timbran y cancelan ante el SAT; False en pruebas.</summary>
         Public Property CFDIEnProduccion As Boolean
