@@ -24,7 +24,7 @@ Module SatelliteLauncher
             ' The third argument is the createdNew out value. It comes back True only when this
             ' call created the mutex, so a second launch with the same name gets False and shows
             ' the message instead of running the form.
-            Dim mutApp As New System.Threading.Mutex(True, AppInstanceIdentifier, GrantedAccess)
+            Dim mutApp As New CLS_Mutex(True, AppInstanceIdentifier, GrantedAccess)
             Using mutApp
                 If (GrantedAccess) Then
                     ' Application.Run blocks until the form closes, so the mutex stays owned for

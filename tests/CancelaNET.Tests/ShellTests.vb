@@ -128,7 +128,7 @@ Public Class ShellTests
     <Fact>
     Public Sub UnaSolaInstancia_SegundaVezAvisa()
         Dim Nombre As String = String.Format("Global\MINETRA_LORVAVEX_{0}_{1}_{2}", [GLOBAL].CONFIG.ProjectCode, Process.GetCurrentProcess().ProcessName, "CancelacionDetailForm")
-        Using Primera As New Threading.Mutex(True, Nombre)
+        Using Primera As New CLS_Mutex(True, Nombre, False)
             Dim Opcion As New InvoiceMenuOptions("OPCIONCN088")
             Opcion.ParameterList.Add("0")
             Dim Textos As List(Of String) = Mensajes(AddressOf Opcion.PerformOption)
