@@ -451,6 +451,27 @@ namespace DevExpress.XtraGrid.Views.Base
         }
         public void SetRowCellValue(int rowHandle, string fieldName, object value) => SetRowCellValue(rowHandle, Col(fieldName), value);
 
+        /// <summary>A value typed into the grid; one typed into the new-item row first adds and commits a new item
+        /// to the data source, with list events off, as the grid already shows that row.</summary>
+        internal void PushCellValue(int rowHandle, GridColumn column, object value)
+        {
+            if (Source != null && rowHandle == Source.Count && Source.AllowNew)
+            {
+                Source.RaiseListChangedEvents = false;
+                try
+                {
+                    var item = Source.AddNew();
+                    SetRowCellValue(rowHandle = Source.IndexOf(item), column, value);
+                    (item as IEditableObject)?.EndEdit();
+                    (Source.List as ICancelAddNew)?.EndNew(rowHandle);
+                    ((ICancelAddNew)Source).EndNew(rowHandle);
+                }
+                finally { Source.RaiseListChangedEvents = true; }
+                return;
+            }
+            SetRowCellValue(rowHandle, column, value);
+        }
+
         public int FocusedRowHandle
         {
             get => Grid.CurrentCell?.RowIndex ?? (RowCount > 0 && Grid.CurrentRow != null ? Grid.CurrentRow.Index : InvalidRowHandle);
@@ -565,7 +586,7 @@ namespace DevExpress.XtraGrid.Views.Base
             BackgroundColor = SystemColors.Window;
             DataError += (s, e) => e.ThrowException = false;
             CellValueNeeded += (s, e) => e.Value = view.CellValue(e.RowIndex, view.ColumnOf(e.ColumnIndex));
-            CellValuePushed += (s, e) => view.SetRowCellValue(e.RowIndex, view.ColumnOf(e.ColumnIndex), e.Value);
+            CellValuePushed += (s, e) => view.PushCellValue(e.RowIndex, view.ColumnOf(e.ColumnIndex), e.Value);
             CellFormatting += (s, e) => view.OnCellFormatting(e);
             CellValidating += (s, e) =>
             {
@@ -575,6 +596,9 @@ namespace DevExpress.XtraGrid.Views.Base
             };
             DataBindingComplete += (s, e) => view.UpdateFooter();
         }
+        /// <summary>Mono's grid would call AddNew on the bound list here and, re-entering itself, commit that item
+        /// empty and leave the typed values on a second, uncommitted one; the view adds the item when a value is typed.</summary>
+        protected override void OnUserAddedRow(DataGridViewRowEventArgs e) { }
         protected override void OnMouseDown(MouseEventArgs e) { if (!view.OnMouseDown(e)) base.OnMouseDown(e); }
         protected override void OnPaint(PaintEventArgs e) { view.ApplyOptions(); base.OnPaint(e); }
     }

@@ -1,4 +1,4 @@
-' Estructura del libro "GeneralConfig" que instalan los CHK: Id, CFDIEnProduccion TINYINT(1), IdGuardataProject INT.
+' Estructura del libro "GeneralConfig" que instalan los CHK: Id, CFDIEnProduccion TINYINT(1), IdGuardataProject INT, PSECFDIconsultas INT, CFDVersion INT.
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
 Imports LORVAVEX.PROCNASA
 
@@ -6,7 +6,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.Facturak
     Partial Public Class CLS_GeneralConfigBAL
 
         Public Function GetBookStructure(ByVal AssemblyName As String) As CLS_BookStructure
-            Return CLS_BookStructure.Create(AssemblyName, BookName, "Configuración general", "CFDIEnProduccion:CHECK", "IdGuardataProject:ENTERO")
+            Return CLS_BookStructure.Create(AssemblyName, BookName, "Configuración general", "CFDIEnProduccion:CHECK", "IdGuardataProject:ENTERO", "PSECFDIconsultas:ENTERO", "CFDVersion:ENTERO")
         End Function
 
         ''' <summary>
