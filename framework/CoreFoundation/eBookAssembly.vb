@@ -59,14 +59,9 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
     ''' Libros registrados en el catálogo MAESTRA.
     ''' </summary>
     Partial Public Class CLS_Book
-        ''' <summary>Id del libro en MAESTRA; 0 cuando no está registrado.</summary>
+        ''' <summary>Id del libro en MAESTRA (otro nombre de GetBookId); 0 cuando no está registrado.</summary>
         Public Function GetId(ByVal BookName As String) As Integer
-            Try
-                Dim Id As Object = SqlHelper.ExecuteScalar("SELECT Id FROM MAESTRA WHERE Nombre = @p0", [GLOBAL].CONFIG.SystemConnectionString, BookName)
-                Return If(Id Is Nothing, 0, CInt(Id))
-            Catch ex As Exception
-                Throw New Exception(String.Format("CLS_Book.GetId: {0}", ex.Message))
-            End Try
+            Return GetBookId(BookName)
         End Function
     End Class
 

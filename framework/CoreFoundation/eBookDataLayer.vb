@@ -61,7 +61,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
         ''' </summary>
         Public Shared Function InsertinBook(ByVal BookName As String, ByVal Campos As List(Of eBOOK.DataLayer.CLS_FieldValues), ByVal Detalle As Object, ByVal ConnectionString As String) As Integer
             Try
-                Dim Tabla As String = TablaDelLibro(BookName, ConnectionString)
+                Dim Tabla As String = eBook.BusinessLayer.CLS_BookStructure.GetTableName(BookName, ConnectionString)
                 Dim Columnas As String = String.Join(", ", Campos.Select(Function(c) c.FieldName))
                 Dim Valores As String = String.Join(", ", Campos.Select(Function(c, i) "@p" & i))
                 Dim Sql As String = String.Format("INSERT INTO {0} ({1}) VALUES ({2}); SELECT LAST_INSERT_ID();", Tabla, Columnas, Valores)
@@ -76,7 +76,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
         ''' </summary>
         Public Shared Function UpdateinBook(ByVal BookName As String, ByVal Campos As List(Of eBOOK.DataLayer.CLS_FieldValues), ByVal Detalle As Object, ByVal Id As Integer, ByVal ConnectionString As String) As Integer
             Try
-                Dim Tabla As String = TablaDelLibro(BookName, ConnectionString)
+                Dim Tabla As String = eBook.BusinessLayer.CLS_BookStructure.GetTableName(BookName, ConnectionString)
                 Dim Asignaciones As String = String.Join(", ", Campos.Select(Function(c, i) String.Format("{0} = @p{1}", c.FieldName, i)))
                 Dim Valores As New List(Of Object)(Campos.Select(Function(c) c.Value))
                 Valores.Add(Id)
@@ -85,12 +85,6 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
             Catch ex As Exception
                 Throw New Exception(String.Format("Functions.UpdateinBook: {0}", ex.Message))
             End Try
-        End Function
-
-        Private Shared Function TablaDelLibro(ByVal BookName As String, ByVal ConnectionString As String) As String
-            Dim Tabla As String = New eBOOK.DataLayer.CLS_MAESTRA With {.ConnectionString = ConnectionString}.GetHeaderTableName(BookName)
-            If String.IsNullOrWhiteSpace(Tabla) Then Throw New Exception(String.Format("El libro {0} no está registrado.", BookName))
-            Return Tabla
         End Function
     End Class
 End Namespace

@@ -15,7 +15,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
         ''' </summary>
         Public Shared Function Leer(Of T As New)(ByVal BookName As String, ByVal Campo As String, ByVal Valor As Object, ByVal ConnectionString As String) As T
             Try
-                Dim Tabla As String = TablaDelLibro(BookName, ConnectionString)
+                Dim Tabla As String = eBook.BusinessLayer.CLS_BookStructure.GetTableName(BookName, ConnectionString)
                 Dim Sql As String = If(Campo Is Nothing, String.Format("SELECT * FROM {0} ORDER BY Id", Tabla), String.Format("SELECT * FROM {0} WHERE {1} = @p0 ORDER BY Id", Tabla, Campo))
                 Dim dt As DataTable = SqlHelper.ExecuteDatatable(Sql, ConnectionString, Valor)
                 If dt.Rows.Count = 0 Then Return Nothing
@@ -51,12 +51,6 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_LibroEntidades.Guardar: {0}", ex.Message))
             End Try
-        End Function
-
-        Private Shared Function TablaDelLibro(ByVal BookName As String, ByVal ConnectionString As String) As String
-            Dim Tabla As String = New CLS_MAESTRA With {.ConnectionString = ConnectionString}.GetHeaderTableName(BookName)
-            If String.IsNullOrWhiteSpace(Tabla) Then Throw New Exception(String.Format("El libro {0} no está registrado.", BookName))
-            Return Tabla
         End Function
 
         Private Shared Function Propiedades(ByVal Tipo As Type) As IEnumerable(Of PropertyInfo)
