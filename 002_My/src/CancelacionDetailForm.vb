@@ -304,7 +304,7 @@ Public NotInheritable Class CancelacionDetailForm
                         'CONSULTA LAS PENDIENTES
                         _fbal.ConsultarRespuestasPendientesDeClientes(0,
                                                                       lMessageBuilder,
-                                                                      lRFCsRelated(projectConfig.RFC),
+                                                                      If(lRFCsRelated.ContainsKey(projectConfig.RFC), lRFCsRelated(projectConfig.RFC), New List(Of String)),
                                                                       True)
                     Case CLS_FacturasCancelacion_Info.eTipoCancelacion.EnviadaAProveedor
                         ' Requests sent to suppliers need no selection. All pending ones are
@@ -1158,7 +1158,7 @@ Public NotInheritable Class CancelacionDetailForm
     ''' Needs a default company and throws when there is none. Builds a one-project default from the
     ''' company RFC and the current ProjectCode, then replaces it with what LoadOrSaveFromFile
     ''' returns for the file named after the start-up project. For example, project 12 gives
-    ''' ConfigCancelaNet_12.xml.
+    ''' CancelaNET_12.xpacet.
     ''' </summary>
     Public Sub InitConfiguration()
         Dim lCompaniaInfo As LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.DefaultBooks.CLS_CompaniaInfo =
@@ -1174,7 +1174,7 @@ Public NotInheritable Class CancelacionDetailForm
                                       {.RFC = lCompaniaInfo.Rfc,
                                        .ProjectId = CInt(LORVAVEX.PROCNASA.[GLOBAL].CONFIG.ProjectCode)})
 
-        Me.mConfig = Me.mConfig.LoadOrSaveFromFile($"ConfigCancelaNet_{Me.lastConnectedProject}.xml")
+        Me.mConfig = Me.mConfig.LoadOrSaveFromFile($"CancelaNET_{Me.lastConnectedProject}.xpacet")
 
         ' With one project or none in the file, the list is rebuilt from the current company. The
         ' stored RFC and ProjectId of a single-project file are therefore never used, and only a

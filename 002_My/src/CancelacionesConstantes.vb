@@ -52,8 +52,12 @@ Friend Module CancelacionesConstantes
     Public Const TITLE As String = "Monitor de cancelaciones"
     Public Const VERSION_INFO As String = "CancelaNET 1.0"
     Public Const VAR_ANSWER_PROV_MSG_SENDED As String = "Monitor de respuestas de cancelación iniciado."
-    ''' <summary>Configuración del monitor, junto al programa.</summary>
-    Public Const ARCHIVO_CONFIGURACION_PROYECTOS As String = "CancelaNET_Proyectos.xml"
+    ''' <summary>Configuración del monitor: el archivo del proyecto que escribe CancelationConfigForm2.</summary>
+    Public ReadOnly Property ARCHIVO_CONFIGURACION_PROYECTOS As String
+        Get
+            Return $"CancelaNET_{LORVAVEX.PROCNASA.[GLOBAL].CONFIG.ProjectCode}.xpacet"
+        End Get
+    End Property
     Public Const FORMAT_FECHA_HOY As String = "yyyyMMdd"
     Public Const FORMAT_FECHA_HORA As String = "dd/MM/yyyy HH:mm:ss"
     ''' <summary>Columna con el estatus de cancelación (número) y la de su texto.</summary>

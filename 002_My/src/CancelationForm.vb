@@ -212,9 +212,9 @@ Public NotInheritable Class CancelationForm
 
         'guardar empresa actual en los proyectos configurados
         CurrentConfigProjects.ProjectsConfig.Add(New CancelacionConfigProjectsConfig() With {.RFC = _empresa.Rfc, .ProjectId = CInt(CONFIG.ProjectCode)})
-        ' One file per project code. For example, code 12 reads "CancelacionConfig_12.xml". CInt
+        ' One file per project code. For example, code 12 reads "CancelaNET_12.xpacet". CInt
         ' throws if ProjectCode is not numeric.
-        CurrentConfigProjects = CurrentConfigProjects.LoadOrSaveFromFile(String.Format("CancelacionConfig_{0}.xml", CONFIG.ProjectCode))
+        CurrentConfigProjects = CurrentConfigProjects.LoadOrSaveFromFile(String.Format("CancelaNET_{0}.xpacet", CONFIG.ProjectCode))
         ' A file with zero or one entries is reduced to the current company only, so a single
         ' entry naming another project is ignored.
         If CurrentConfigProjects.ProjectsConfig.Count <= 1 Then

@@ -191,7 +191,7 @@ Public NotInheritable Class CancelationsForm
                     ConfigureCancelacion(cancelacion)
                     Select Case GetCancelationType()
                         Case CLS_FacturasCancelacion_Info.eTipoCancelacion.Emitidas
-                            cancelacion.ConsultarRespuestasPendientesDeClientes(0, consultedUuids, uuidsByRfc(project.RFC), True)
+                            cancelacion.ConsultarRespuestasPendientesDeClientes(0, consultedUuids, If(uuidsByRfc.ContainsKey(project.RFC), uuidsByRfc(project.RFC), New List(Of String)), True)
                         Case CLS_FacturasCancelacion_Info.eTipoCancelacion.Recibidas
                             cancelacion.ConsultarRespuestasPendientesAProveedores(consultedUuids, True)
                             cancelacion.AutoCompletarInformacionComprobantes()
@@ -1066,7 +1066,7 @@ Public NotInheritable Class CancelationsForm
                         cancelaciones = cancelacionBal.GetCancelacionesPendientes(GetCancelationType(), refreshStatus)
                     End If
                 Else
-                    cancelaciones = cancelacionBal.GetCancelaciones(_consultedUuids(project.RFC))
+                    cancelaciones = cancelacionBal.GetCancelaciones(If(_consultedUuids.ContainsKey(project.RFC), _consultedUuids(project.RFC), Nothing))
                 End If
                 If cancelaciones IsNot Nothing Then
                     ' The status text, preview note and confirmed columns are added when the query

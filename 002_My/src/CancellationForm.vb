@@ -120,7 +120,7 @@ Public NotInheritable Class CancellationForm
                     ' project connected before.
                     TryConnectProject(Proyecto.ProjectId)
                     lastVerify = GetLastVerify()
-                    If Not IsNothing(lastVerify) AndAlso Date.Compare(CDate(strVigenciaLicencia), CDate(lastVerify)) < 0 Then
+                    If Not IsNothing(lastVerify) AndAlso (Not IsDate(strVigenciaLicencia) OrElse Date.Compare(CDate(strVigenciaLicencia), CDate(lastVerify)) < 0) Then
                         strVigenciaLicencia = CStr(CDate(lastVerify))
                     End If
                 Next
@@ -311,10 +311,8 @@ Public NotInheritable Class CancellationForm
                     Select Case GetCancelType()
                         Case CLS_FacturasCancelacion_Info.eTipoCancelacion.Recibidos
                             ' In Recibidos mode dicUUIDs holds only the issuer RFCs of the
-                            ' selected rows, so every configured project RFC must be among them.
-                            ' Otherwise the indexer throws KeyNotFoundException and the run ends
-                            ' in the Catch below, after the earlier projects were already queried.
-                            xBAL3.ConsultarRespuestasPendientesDeClientes(0, Verificado, dicUUIDs(Empresa.RFC), True)
+                            ' selected rows; a project with none of them is queried for none.
+                            xBAL3.ConsultarRespuestasPendientesDeClientes(0, Verificado, If(dicUUIDs.ContainsKey(Empresa.RFC), dicUUIDs(Empresa.RFC), New List(Of String)), True)
                         Case CLS_FacturasCancelacion_Info.eTipoCancelacion.Enviados
                             xBAL3.ConsultarRespuestasPendientesAProveedores(Verificado, True)
                             If String.IsNullOrEmpty(m_Configuracion.GeneralConfig.DataSource) Then

@@ -379,7 +379,7 @@ Public Class CancellationForm2
                     If lastComprobantes Is Nothing OrElse lastComprobantes.Length <= 0 Then Throw New Exception("No se detectaron facturas relacionadas al DataSet Seleccionado.")
 
                     'Se recupera el detalle de la relación de cancelación generada en la aplicación
-                    DestinationComprobante = dal_Cancelacion.GetCancelacionInfo(row(gkcEBookMaster_ID).ToString)
+                    DestinationComprobante = dal_Cancelacion.GetCancelacionInfo(row("UUID").ToString)
 
                     If DestinationComprobante Is Nothing Then
                         Throw New Exception("No se detectó la relación DB de Cancelación en el DataSet seleccionado.")
@@ -404,7 +404,7 @@ Public Class CancellationForm2
                             If (Not String.IsNullOrWhiteSpace(strUUID)) Then
                                 strUUID &= ";"
                             End If
-                            strUUID &= String.Format("<UUID>{0}</UUID>")
+                            strUUID &= String.Format("<UUID>{0}</UUID>", DestinationComprobante.UUID)
                         End If
 
                     Else
@@ -415,7 +415,7 @@ Public Class CancellationForm2
                             If (Not String.IsNullOrWhiteSpace(strUUID)) Then
                                 strUUID &= ";"
                             End If
-                            strUUID &= String.Format("<UUID>{0}</UUID>")
+                            strUUID &= String.Format("<UUID>{0}</UUID>", DestinationComprobante.UUID)
                         End If
                     End If
 

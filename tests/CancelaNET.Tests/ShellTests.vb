@@ -36,7 +36,7 @@ Public Class ShellTests
         Directory.Delete(Temporal, True)
     End Sub
 
-    ''' <summary>(1) Lee la configuración, revisa la base, abre la ventana principal; sus tres botones vuelven a abrir el programa con el usuario.</summary>
+    ''' <summary>(1) Lee la configuración, revisa la base, abre la ventana principal; sus tres botones vuelven a abrir el programa con el usuario en la pantalla de cancelación que nombran.</summary>
     <Fact>
     Public Sub Inicio_LeeConfiguracionAbreVentanaYRelanzaConElUsuario()
         [GLOBAL].CONFIG = Nothing
@@ -69,7 +69,7 @@ Public Class ShellTests
                 Environment.CurrentDirectory = Actual
             End Try
         End Using
-        Assert.Equal({"ADMIN ADMIN", "ADMIN ADMIN 0", "ADMIN ADMIN 1"}, File.ReadAllLines(Anotados))
+        Assert.Equal({"ADMIN ADMIN -1043518358", "ADMIN ADMIN OPCIONCN089 0", "ADMIN ADMIN OPCIONCN089 1"}, File.ReadAllLines(Anotados))
     End Sub
 
     ''' <summary>(2) Con clave y contraseña buenas sigue con el usuario; una opción desconocida lo dice.</summary>
