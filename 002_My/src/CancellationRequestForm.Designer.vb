@@ -192,7 +192,7 @@ Partial Class CancellationRequestForm
         'IssuerRfcColumn
         '
         Me.IssuerRfcColumn.Caption = "RFC Emisor"
-        Me.IssuerRfcColumn.FieldName = "RFCEmisor"
+        Me.IssuerRfcColumn.FieldName = "RFC Emisor"
         Me.IssuerRfcColumn.Name = "__transmitter"
         Me.IssuerRfcColumn.Visible = True
         Me.IssuerRfcColumn.VisibleIndex = 0
@@ -209,7 +209,7 @@ Partial Class CancellationRequestForm
         'RequestDateColumn
         '
         Me.RequestDateColumn.Caption = "Fecha Solicitud"
-        Me.RequestDateColumn.FieldName = "FechaSolicitud"
+        Me.RequestDateColumn.FieldName = "Fecha Solicitudud"
         Me.RequestDateColumn.Name = "__requestDate"
         Me.RequestDateColumn.OptionsColumn.AllowEdit = False
         Me.RequestDateColumn.Visible = True
@@ -218,7 +218,7 @@ Partial Class CancellationRequestForm
         'IssuerNameColumn
         '
         Me.IssuerNameColumn.Caption = "Razón Social Emisor"
-        Me.IssuerNameColumn.FieldName = "Emisor"
+        Me.IssuerNameColumn.FieldName = "Razón Social Emisor"
         Me.IssuerNameColumn.Name = "__razonEmisor"
         Me.IssuerNameColumn.OptionsColumn.AllowEdit = False
         Me.IssuerNameColumn.Visible = True
@@ -227,7 +227,7 @@ Partial Class CancellationRequestForm
         'IssueDateColumn
         '
         Me.IssueDateColumn.Caption = "Fecha Emisión"
-        Me.IssueDateColumn.FieldName = "FechaEmision"
+        Me.IssueDateColumn.FieldName = "Fecha de Emisión"
         Me.IssueDateColumn.Name = "__dateEmision"
         Me.IssueDateColumn.OptionsColumn.AllowEdit = False
         Me.IssueDateColumn.Visible = True
@@ -254,7 +254,7 @@ Partial Class CancellationRequestForm
         'IssuerEmailColumn
         '
         Me.IssuerEmailColumn.Caption = "Email Responsable Emisor"
-        Me.IssuerEmailColumn.FieldName = "EmailEmisor"
+        Me.IssuerEmailColumn.FieldName = "Email Emisor"
         Me.IssuerEmailColumn.Name = "__email"
         Me.IssuerEmailColumn.Visible = True
         Me.IssuerEmailColumn.VisibleIndex = 6
@@ -270,7 +270,7 @@ Partial Class CancellationRequestForm
         'CancelReasonColumn
         '
         Me.CancelReasonColumn.Caption = "Motivo de Cancelación"
-        Me.CancelReasonColumn.FieldName = "MotivoCancelacion"
+        Me.CancelReasonColumn.FieldName = "Motivo De Cancelación"
         Me.CancelReasonColumn.Name = "__cancelationMotivo"
         Me.CancelReasonColumn.Visible = True
         Me.CancelReasonColumn.VisibleIndex = 8

@@ -84,6 +84,7 @@ Public NotInheritable Class CancellationRequestForm
                 ' The table has to exist before the thread starts, because the loader adds its
                 ' rows to it.
                 CancellationTable = __cancelacionBal.ConfiguracionTablaComprobantes()
+                CancellationTable.Columns.AddRange({New DataColumn("SalidaSAT"), New DataColumn("MensajeErrorProcess")})
 
                 __autoRunCancelacion.RunMethod(New Threading.Thread(Sub() AutoRunCancelacionGetResponse()))
             End If
@@ -105,8 +106,8 @@ Public NotInheritable Class CancellationRequestForm
             ' visible ones.
             For Each rowItem As DataRow In CancellationTable.Rows
                 rowItem("SalidaSAT") = ReferenceEdit.Text
-                rowItem("EmailEmisor") = ReasonEdit.Text
-                rowItem("MotivoCancelacion") = NoteBox.Text
+                rowItem("Email Emisor") = ReasonEdit.Text
+                rowItem("Motivo De Cancelación") = NoteBox.Text
             Next
 
             ' The inputs are cleared, so applying again needs a new note.
@@ -133,7 +134,7 @@ Public NotInheritable Class CancellationRequestForm
             If bEnableEvents Then
                 __autoRunCancelacion.RunMethod(New Threading.Thread(
                                                Sub()
-                                                   ' Per-invoice progress arrives as grdRow.NewValues,
+                                                   ' Per-invoice progress arrives as acumuladorIteraciones,
                                                    ' matched to a row by UUID.
                                                    __cancelacionBal.ReponderSolicitudesCancelacion(__autoRunCancelacion, CancellationTable, AutoSend)
                                                End Sub))
@@ -174,17 +175,17 @@ Public NotInheritable Class CancellationRequestForm
                     ' the reply fill them.
                     Dim dtrDatosCancelacion = CancellationTable.NewRow
                     dtrDatosCancelacion("Id") = dtsfacturasEmisroRFC.Id
-                    dtrDatosCancelacion("RFCEmisor") = dtsfacturasEmisroRFC.RFCEmisor
-                    dtrDatosCancelacion("RFCReceptor") = dtsfacturasEmisroRFC.RFCReceptor
+                    dtrDatosCancelacion("RFC Emisor") = dtsfacturasEmisroRFC.RFCEmisor
+                    dtrDatosCancelacion("RFC Receptor") = dtsfacturasEmisroRFC.RFCReceptor
                     dtrDatosCancelacion("UUID") = dtsfacturasEmisroRFC.UUID
-                    dtrDatosCancelacion("FechaSolicitud") = dtsfacturasEmisroRFC.FechaSolicitud
-                    dtrDatosCancelacion("Emisor") = dtsfacturasEmisroRFC.EmisorRazonSocial
-                    dtrDatosCancelacion("Receptor") = dtsfacturasEmisroRFC.ReceptorRazonSocial
-                    dtrDatosCancelacion("FechaEmision") = dtsfacturasEmisroRFC.FechaEmision
+                    dtrDatosCancelacion("Fecha Solicitudud") = dtsfacturasEmisroRFC.FechaSolicitud
+                    dtrDatosCancelacion("Razón Social Emisor") = dtsfacturasEmisroRFC.EmisorRazonSocial
+                    dtrDatosCancelacion("Razón Social Receptor") = dtsfacturasEmisroRFC.ReceptorRazonSocial
+                    dtrDatosCancelacion("Fecha de Emisión") = dtsfacturasEmisroRFC.FechaEmision
                     dtrDatosCancelacion("Total") = dtsfacturasEmisroRFC.Total
-                    dtrDatosCancelacion("Estatus") = dtsfacturasEmisroRFC.EstatusCancelacion
-                    dtrDatosCancelacion("EmailEmisor") = dtsfacturasEmisroRFC.EmailEmisor
-                    dtrDatosCancelacion("MotivoCancelacion") = dtsfacturasEmisroRFC.MotivoCancelacion
+                    dtrDatosCancelacion("Estatus Cancelación Global") = dtsfacturasEmisroRFC.EstatusCancelacion
+                    dtrDatosCancelacion("Email Emisor") = dtsfacturasEmisroRFC.EmailEmisor
+                    dtrDatosCancelacion("Motivo De Cancelación") = dtsfacturasEmisroRFC.MotivoCancelacion
                     ' If an error stops the loop, rows already added stay in the table, but the
                     ' grid is not bound.
                     CancellationTable.Rows.Add(dtrDatosCancelacion)
@@ -222,14 +223,14 @@ Public NotInheritable Class CancellationRequestForm
             ' gral.Procesando locks the form and shows the splash. Every background run must end
             ' with Ok or grd.CargaInicialGridError, or the form stays locked with the wait cursor.
             Select Case responseName
-                Case "grd.CargaInicialGridError"
+                Case "grd.CargaInicialGridError", "iniciarSinchronizacionEvent"
                     Cursor = Cursors.Default
                     bEnableEvents = True
                     If __loadingSplash.Visible Then : __loadingSplash.Hide() : End If
                     If Not String.IsNullOrWhiteSpace(e.Response.MssgError) Then
                         MessageBox.Show(e.Response.MssgError, CONST_WARNING_MESSAGE, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
-                Case "gral.Procesando"
+                Case "gral.Procesando", "ReponderSolicitudesCancelacion"
                     bEnableEvents = False
                     Cursor = Cursors.WaitCursor
                     __loadingSplash.Show(e.Response.MssgGral, e.Response.MssgDet)
@@ -241,7 +242,7 @@ Public NotInheritable Class CancellationRequestForm
                     ' The view is grouped by RFC, so groups are expanded to show the rows.
                     InvoiceGridView.ExpandAllGroups()
                     InvoiceGridView.BestFitColumns()
-                Case "grdRow.NewValues"
+                Case "grdRow.NewValues", "acumuladorIteraciones"
                     ' Only the first row with the UUID is updated. If no row matches, the step is
                     ' dropped.
                     Dim rows As DataRow() = CancellationTable.Select(String.Format("{0}='{1}'", "UUID", e.Response.MssgDet))
@@ -250,7 +251,7 @@ Public NotInheritable Class CancellationRequestForm
                         rows(0)("Estatus") = e.Response.StrValue
                         InvoiceGrid.RefreshDataSource()
                     End If
-                Case "Ok"
+                Case "Ok", "iniciarSinchronizacionCompleted"
                     Cursor = Cursors.Default
                     bEnableEvents = True
                     If __loadingSplash.Visible Then : __loadingSplash.Hide() : End If

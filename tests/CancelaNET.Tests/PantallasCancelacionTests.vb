@@ -1,0 +1,129 @@
+Imports System.Collections.Specialized
+Imports System.IO
+Imports System.Net
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks
+Imports LORVAVEX.MINETRA.Satelites.Facturak
+Imports LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
+Imports LORVAVEX.MINETRA.Satelites.Facturak.EntityObjects
+Imports LORVAVEX.PROCNASA
+Imports LORVAVEX.PROCNASA.BusinessLayer
+
+''' <summary>
+''' Las pantallas de cancelación de CancelaNet (002_My) manejadas por sus propios botones, contra la base, el SAT
+''' de pruebas y el buzón SMTP. Los mensajes que abren se contestan "Sí" y se anotan.
+''' </summary>
+Public Class PantallasCancelacionTests
+    Private Const Proveedor As String = "PRV010101AB2"
+    Private ReadOnly Compania As String
+    Private ReadOnly Textos As New List(Of String)
+
+    Public Sub New()
+        Configuracion.Cargar()
+        [GLOBAL].CONFIG.ProjectCode = "1"
+        Compania = New CLS_CompaniaBAL().GetCompaniaInfo.Rfc
+    End Sub
+
+    ''' <summary>(2) CancellationRequestForm acepta las solicitudes que recibe, con avance por renglón y aviso al proveedor.</summary>
+    <Fact>
+    Public Sub RespuestaDeSolicitudes_AceptaEnElSatYAvisaAlProveedor()
+        Dim a = Solicitud(), b = Solicitud()
+        Dim correo As String = "prov" & Guid.NewGuid.ToString("N").Substring(0, 10) & "@pruebas.local"
+        Using frm As New CancellationRequestForm With {.UuidList = New List(Of String) From {a.UUID, b.UUID}, .AutoSend = True}, r As Timer = Responder()
+            frm.Show()
+            Esperar(Function() frm.InvoiceGrid.DataSource IsNot Nothing AndAlso frm.bEnableEvents)
+            frm.NoteBox.Text = "Procede la cancelación"
+            frm.ReasonEdit.Text = correo
+            frm.SearchButton.PerformClick()
+            frm.CancelItem.PerformClick()
+            Esperar(Function() Textos.Contains("Cancelación de Facturas Automática Finalizada"))
+            Assert.All(frm.CancellationTable.Rows.Cast(Of DataRow), Sub(f) Assert.Equal("ReponderSolicitudesCancelacion", f("MensajeErrorProcess")))
+        End Using
+        For Each s In {a, b}
+            Assert.Equal("Cancelado con aceptación", New CLS_CancelacionCFDI().ConsultarEstatus(s.UUID, Proveedor, Compania, s.Total).EstatusCancelacion)
+            Assert.Equal(CInt(CLS_ComprobanteInfo.eEstatusCancelacion.AceptacionCancelacion), New CLS_FacturasCancelacion_BAL().GetCancelacionInfo(s.UUID).EstatusCancelacion)
+        Next
+        Dim aviso As XElement = Correos(correo).Single
+        Assert.Contains(a.UUID, aviso.<Cuerpo>.Value)
+        Assert.Contains(b.UUID, aviso.<Cuerpo>.Value)
+    End Sub
+
+    ''' <summary>(4) CancellationForm2 cruza la solicitud elegida con la hoja de Excel y la rechaza en segundo plano.</summary>
+    <Fact>
+    Public Sub CancelacionesConExcel_RechazaLaSolicitudElegida()
+        Dim s = Solicitud()
+        Dim hoja As String = Path.Combine(Path.GetTempPath(), s.UUID & ".xlsx")
+        Using libro As New NPOI.XSSF.UserModel.XSSFWorkbook, flujo As New FileStream(hoja, FileMode.Create)
+            Dim h = libro.CreateSheet("Solicitudes")
+            h.CreateRow(0).CreateCell(0).SetCellValue("Id")
+            h.CreateRow(1).CreateCell(0).SetCellValue(s.Id)
+            libro.Write(flujo)
+        End Using
+        Using frm As New CancellationForm2, r As Timer = Responder()
+            frm.Show()
+            ' Lo que el botón de importar hace con el archivo elegido en su diálogo.
+            GetType(CancellationForm2).GetField("dt_Cancelar", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, CLS_Excel.GetExcelDataSet(hoja).Tables(0))
+            frm.DetailsView.FocusedRowHandle = Renglon(frm.DetailsView, "UUID", s.UUID)
+            frm.RejectCancelButton.PerformClick()
+            Esperar(Function() Textos.Any(Function(t) t.StartsWith("Respuesta de solicitudes de cancelación: se respondieron 1 de 1")))
+            Dim fila As DataRow = frm.DetailsView.GetDataRow(Renglon(frm.DetailsView, "UUID", s.UUID))
+            Assert.Equal(CInt(CLS_ComprobanteInfo.eEstatusCancelacion.RechazoCancelacion), CInt(fila("EstatusCancelacion")))
+        End Using
+        Assert.Equal("Solicitud rechazada", New CLS_CancelacionCFDI().ConsultarEstatus(s.UUID, Proveedor, Compania, s.Total).EstatusCancelacion)
+    End Sub
+
+#Region "Auxiliares"
+    ''' <summary>
+    ''' Una solicitud del proveedor a la compañía, pendiente en el SAT de pruebas y dada de alta en el libro.
+    ''' </summary>
+    Private Function Solicitud() As CLS_FacturasCancelacion_Info
+        Dim info As New CLS_FacturasCancelacion_Info With {.UUID = Guid.NewGuid.ToString.ToUpper, .RFCEmisor = Proveedor, .RFCReceptor = Compania,
+            .EmisorRazonSocial = "Proveedor de pruebas", .ReceptorRazonSocial = "Lorvavex", .FechaEmision = Today, .FechaSolicitud = Now, .Total = 348,
+            .EstatusCancelacion = CInt(CLS_ComprobanteInfo.eEstatusCancelacion.EnProceso), .EmailEmisor = "proveedor@pruebas.local",
+            .EmailReceptor = "cuentas@pruebas.local", .FolioSerie = "P", .FolioNumber = "7", .Tipo = CLS_FacturasCancelacion_Info.eTipoCancelacion.Recibidas}
+        Using w As New WebClient
+            w.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & "cfdi", New NameValueCollection From {{"uuid", info.UUID}, {"emisor", Proveedor}, {"receptor", Compania}, {"total", "348"}})
+        End Using
+        Call New CLS_CancelacionCFDI().CancelarCFDI(info.UUID, Proveedor, Compania, info.Total, "02")
+        info.Id = New CLS_FacturasCancelacion_BAL().Save(info)
+        Return info
+    End Function
+
+    ''' <summary>Contesta "Sí" a cada mensaje que se abra y anota su texto en Textos.</summary>
+    Private Function Responder() As Timer
+        Dim Reloj As New Timer With {.Interval = 100}
+        AddHandler Reloj.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                       If f.GetType().Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
+                                       Textos.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                                       f.DialogResult = DialogResult.Yes
+                                   Next
+                               End Sub
+        Reloj.Start()
+        Return Reloj
+    End Function
+
+    ''' <summary>Atiende la pantalla hasta que se cumple la condición (a lo más 60 s).</summary>
+    Private Shared Sub Esperar(ByVal Condicion As Func(Of Boolean))
+        Dim Limite As Date = Now.AddSeconds(60)
+        Do Until Condicion()
+            If Now > Limite Then Throw New TimeoutException("La pantalla no terminó")
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+    End Sub
+
+    Private Shared Function Renglon(ByVal Vista As DevExpress.XtraGrid.Views.Grid.GridView, ByVal Columna As String, ByVal Valor As String) As Integer
+        Return Enumerable.Range(0, Vista.RowCount).First(Function(i) Convert.ToString(Vista.GetRowCellValue(i, Columna)) = Valor)
+    End Function
+
+    Private Shared Function Correos(ByVal Texto As String) As List(Of XElement)
+        Dim Carpeta As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until File.Exists(Path.Combine(Carpeta.FullName, "LORVAVEX.slnx"))
+            Carpeta = Carpeta.Parent
+        Loop
+        Return Directory.GetFiles(Path.Combine(Carpeta.FullName, ".data", "smtp"), "*.xml").Select(Function(f) XElement.Load(f)).Where(Function(m) m.ToString.Contains(Texto)).ToList
+    End Function
+#End Region
+End Class
