@@ -9,3 +9,5 @@ ALTER TABLE FacturasCancelacion
   ADD COLUMN IF NOT EXISTS OperacionId INT NULL,
   ADD COLUMN IF NOT EXISTS OperacionBookId INT NULL,
   ADD COLUMN IF NOT EXISTS FechaVerificacion DATETIME NULL;
+-- CancelInvoicesForm shows and requires the issuer's name of the invoices to cancel.
+ALTER TABLE ComprobantesACancelar ADD COLUMN IF NOT EXISTS NombreEmisor VARCHAR(255) NULL;

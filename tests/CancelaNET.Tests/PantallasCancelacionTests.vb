@@ -73,6 +73,27 @@ Public Class PantallasCancelacionTests
         Assert.Equal("Solicitud rechazada", New CLS_CancelacionCFDI().ConsultarEstatus(s.UUID, Proveedor, Compania, s.Total).EstatusCancelacion)
     End Sub
 
+    ''' <summary>(5) CancelInvoicesForm trae los comprobantes vigentes del libro y cancela el elegido en el SAT de pruebas.</summary>
+    <Fact>
+    Public Sub CancelarFacturas_CancelaLaVigenteElegida()
+        Dim uuid As String = Guid.NewGuid.ToString.ToUpper
+        Using w As New WebClient
+            w.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & "cfdi", New NameValueCollection From {{"uuid", uuid}, {"emisor", Compania}, {"receptor", Proveedor}, {"total", "75"}, {"cancelable", "Cancelable sin aceptación"}})
+        End Using
+        Dim dal As New LORVAVEX.MINETRA.Satelites.CancelaNET.DataLayer.CLS_ComprobantesACancelar_DAL
+        dal.Insert(New LORVAVEX.MINETRA.Satelites.CancelaNET.EntityObjects.CLS_ComprobantesACancelar_Info With {.UUID = uuid, .RFCEmisor = Compania, .RFCReceptor = Proveedor, .Serie = "C", .Folio = "9", .Total = 75, .FechaEmision = Today})
+        Using frm As New CancelInvoicesForm, r As Timer = Responder()
+            frm.Show()
+            frm.GetInvoicesButton.PerformClick()
+            Assert.Contains("Comprobantes obtenidos satisfactoriamente. Para realizar la cancelación, seleccione uno o más comprobantes.", Textos)
+            frm.MainView.FocusedRowHandle = Renglon(frm.MainView, "UUID", uuid)
+            frm.CancelSelectionButton.PerformClick()
+            Esperar(Function() Textos.Contains("La Cancelación se ha completado."))
+            Assert.Equal("Cancelado", frm.MainView.GetRowCellValue(Renglon(frm.MainView, "UUID", uuid), "Estatus"))
+        End Using
+        Assert.True(dal.GetEntityObject(uuid).Cancelado)
+    End Sub
+
 #Region "Auxiliares"
     ''' <summary>
     ''' Una solicitud del proveedor a la compañía, pendiente en el SAT de pruebas y dada de alta en el libro.
