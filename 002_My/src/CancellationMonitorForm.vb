@@ -127,7 +127,10 @@ Partial Public NotInheritable Class CancellationMonitorForm
                 Dim monitorRunning As Boolean = MonitorMustBeExecuted()
 
                 If monitorRunning Then
+                    ' The toggle runs only while events are enabled: the monitor stops while the settings are open.
+                    bEnableEvents = True
                     StartStopButton.PerformClick()
+                    bEnableEvents = False
                 End If
 
                 Try

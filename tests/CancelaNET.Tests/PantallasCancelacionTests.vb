@@ -94,6 +94,33 @@ Public Class PantallasCancelacionTests
         Assert.True(dal.GetEntityObject(uuid).Cancelado)
     End Sub
 
+    ''' <summary>(6) El monitor en modo silencioso consulta las solicitudes de los proveedores, avisa al administrador, envía el libro de resultados y se cierra.</summary>
+    <Fact>
+    Public Sub Monitor_SilenciosoConsultaAvisaEnviaElLibroYSeCierra()
+        Dim admin As String = "mon" & Guid.NewGuid.ToString("N").Substring(0, 10) & "@pruebas.local"
+        Dim cfg As New LORVAVEX.MINETRA.Satelites.CancelaNET.EntityObjects.CLS_CancelacionConfig_Info
+        cfg.GeneralConfig.SearchForSupplierCancellation = True
+        cfg.GeneralConfig.AdminEmail = admin
+        cfg.ProjectsConfig.Add(New LORVAVEX.MINETRA.Satelites.CancelaNET.EntityObjects.CancelacionConfigProjectsConfig With {.RFC = Compania, .ProjectId = 1})
+        cfg.EmailConfig = New LORVAVEX.MINETRA.Satelites.CancelaNET.EntityObjects.CancelacionConfigEmailConfig With {.Server = "127.0.0.1", .Port = 2525, .Login = "cancelanet@lorvavex.local", .Password = CLS_Encryption.Encrypt("clave")}
+        cfg.SaveToFile("CancelaNET_1.xpacet")
+        Dim uuid As String = Guid.NewGuid.ToString.ToUpper
+        Using w As New WebClient
+            w.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & "cfdi", New NameValueCollection From {{"uuid", uuid}, {"emisor", Proveedor}, {"receptor", Compania}, {"total", "90"}})
+        End Using
+        Call New CLS_CancelacionCFDI().CancelarCFDI(uuid, Proveedor, Compania, 90, "02")
+        Using frm As New CancellationMonitorForm, r As Timer = Responder()
+            frm.SetSilent(True)
+            frm.Show()
+            Esperar(Function() frm.IsDisposed)
+            frm.TrayIcon.Dispose()
+        End Using
+        Assert.Equal(CInt(CLS_ComprobanteInfo.eEstatusCancelacion.EnProceso), New CLS_FacturasCancelacion_BAL().GetCancelacionInfo(uuid).EstatusCancelacion)
+        Assert.Single(Correos(uuid), Function(m) m.<Asunto>.Value.Length > 0 AndAlso m.<Para>.<Direccion>.Value = "admin@lorvavex.local")
+        Dim libro As XElement = Correos(admin).Single
+        Assert.Equal("Notificación de cancelación", libro.<Asunto>.Value)
+    End Sub
+
 #Region "Auxiliares"
     ''' <summary>
     ''' Una solicitud del proveedor a la compañía, pendiente en el SAT de pruebas y dada de alta en el libro.
