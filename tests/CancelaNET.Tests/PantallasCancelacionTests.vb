@@ -121,6 +121,24 @@ Public Class PantallasCancelacionTests
         Assert.Equal("Notificación de cancelación", libro.<Asunto>.Value)
     End Sub
 
+    ''' <summary>(7) CancelationForm (modo 0) lista las facturas del año y guarda el estado que el SAT da a las que no lo tienen.</summary>
+    <Fact>
+    Public Sub LiberarUuid_LlenaElEstadoDelSatYLoGuarda()
+        Dim uuid As String = Guid.NewGuid.ToString.ToUpper
+        Using w As New WebClient
+            w.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & "cfdi", New NameValueCollection From {{"uuid", uuid}, {"emisor", Compania}, {"receptor", Proveedor}, {"total", "120"}})
+        End Using
+        Call New CLS_FacturasCancelacion_BAL().Save(New CLS_FacturasCancelacion_Info With {.UUID = uuid, .RFCEmisor = Compania, .RFCReceptor = Proveedor, .Total = 120,
+            .FechaEmision = Today, .FechaSolicitud = Now, .Tipo = CLS_FacturasCancelacion_Info.eTipoCancelacion.Emitidas})
+        Using frm As New CancelationForm With {.Mode = 0}, r As Timer = Responder()
+            frm.Show()
+            frm.RefreshButton.PerformClick()
+            Assert.Equal("VIGENTE", frm.DataView.GetRowCellValue(Renglon(frm.DataView, "UUID", uuid), "Estatus"))
+        End Using
+        Assert.Equal("VIGENTE", New CLS_FacturasCancelacion_BAL().GetCancelacionInfo(uuid).Estatus)
+        Assert.Empty(Textos)
+    End Sub
+
 #Region "Auxiliares"
     ''' <summary>
     ''' Una solicitud del proveedor a la compañía, pendiente en el SAT de pruebas y dada de alta en el libro.
