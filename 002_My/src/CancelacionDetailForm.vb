@@ -253,10 +253,10 @@ Public NotInheritable Class CancelacionDetailForm
                     Dim RFC As String = CStr(Me.MainGridView.GetRowCellValue(ix, "RFC".ToUpper))
                     tmpRFC = CStr(Me.MainGridView.GetRowCellValue(ix, CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper))
 
-                    ' One selected row whose status is not Cancelado aborts the whole verification
+                    ' One selected row whose status is not pending (EnProceso) aborts the whole verification
                     ' before the confirmation, so no row is queried. A null status cell makes CInt
                     ' throw, which lands in the catch below.
-                    If EstatusSat <> CLS_ComprobanteInfo.eEstatusCancelacion.Cancelado Then
+                    If EstatusSat <> CLS_ComprobanteInfo.eEstatusCancelacion.EnProceso Then
                         MessageBox.Show(
                             String.Format("El estatus del Comprobante no es Cancelado. Se requiere El estatus 'Cancelado' para poder realizar la Aceptación/Rechazo." & vbCrLf & vbCrLf & "Serie/Folio: {0}" & vbCrLf & "RFC Emisor: {1}", Folio, RFC),
                             MINETRA.CONSTANTES.gc_ERRS_SHOW_MUNSSG,
@@ -416,11 +416,7 @@ Public NotInheritable Class CancelacionDetailForm
             Dim lInvoiceNumber As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.
                                                                                         gFieldNameComprobanteId_FolioNumber.
                                                                                         ToUpper))
-            Dim lDocType As String = CStr(Me.MainGridView.
-                                           GetRowCellValue(lIndex, If(TipoCancelacion = CLS_FacturasCancelacion_Info.
-                                                                                        eTipoCancelacion.PorCancelar,
-                                                  CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper,
-                                                  CLS_FacturasCancelacion_Info.gFieldName_RFCEmisor.ToUpper)))
+            Dim lDocType As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper))
 
             ' Must run before LoadGeneralConfiguracion, so the configuration read belongs to the
             ' row's project.
@@ -495,9 +491,7 @@ Public NotInheritable Class CancelacionDetailForm
             End If
 
             Dim lIndex As Integer = gcSelectedIndexes(0)
-            Dim lDocType As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, If(TipoCancelacion = CLS_FacturasCancelacion_Info.eTipoCancelacion.PorCancelar,
-                                                                                     CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper,
-                                                                                     CLS_FacturasCancelacion_Info.gFieldName_RFCEmisor.ToUpper)))
+            Dim lDocType As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper))
             Dim lUUID As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldName_UUID.ToUpper))
             Dim lInvoiceNumber As Integer = CInt(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldNameComprobanteId_FolioNumber.ToUpper))
 
@@ -571,9 +565,7 @@ Public NotInheritable Class CancelacionDetailForm
             End If
 
             Dim lIndex As Integer = gcSelectedIndexes(0)
-            Dim lDocType As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, If(TipoCancelacion = CLS_FacturasCancelacion_Info.eTipoCancelacion.PorCancelar,
-                                                                                     CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper,
-                                                                                     CLS_FacturasCancelacion_Info.gFieldName_RFCEmisor.ToUpper)))
+            Dim lDocType As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper))
             Dim lUUID As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldName_UUID.ToUpper))
             Dim lInvoiceNumber As Integer = CInt(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldNameComprobanteId_FolioNumber.ToUpper))
 
@@ -647,9 +639,7 @@ Public NotInheritable Class CancelacionDetailForm
 
             lIndex = lSelectedIndexes(0)
             Dim lCancelacionBal As CLS_CancelacionCFDI
-            Dim lDocType As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, If(TipoCancelacion = CLS_FacturasCancelacion_Info.eTipoCancelacion.PorCancelar,
-                                                                                     CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper,
-                                                                                     CLS_FacturasCancelacion_Info.gFieldName_RFCEmisor.ToUpper)))
+            Dim lDocType As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper))
             ' Selects the row's project before GetCancelacionInfo, so the record comes from the
             ' right database.
             Me.SetConfigDataSource(lDocType)
@@ -665,7 +655,7 @@ Public NotInheritable Class CancelacionDetailForm
                                 MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
-            If lCancelacion.EstatusCancelacion <> CLS_ComprobanteInfo.eEstatusCancelacion.Cancelado Then
+            If lCancelacion.EstatusCancelacion <> CLS_ComprobanteInfo.eEstatusCancelacion.EnProceso Then
                 If lSplash.IsSplashFormVisible Then lSplash.CloseWaitForm()
                 MessageBox.Show(String.Format("El estatus del comprobante {0}{1} del RFC {2} no es 'Cancelado'. Se requiere el estatus 'Cancelado' para poder realizar la Aceptación/Rechazo.",
                                               lCancelacion.FolioSerie, lCancelacion.FolioNumber, lCancelacion.RFCEmisor),
@@ -786,9 +776,7 @@ Public NotInheritable Class CancelacionDetailForm
 
             lIndex = lSelectedIndexes(0)
             Dim lCancelacionBal As CLS_CancelacionCFDI
-            Dim lDocType As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, If(TipoCancelacion = CLS_FacturasCancelacion_Info.eTipoCancelacion.PorCancelar,
-                                                                                     CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper,
-                                                                                     CLS_FacturasCancelacion_Info.gFieldName_RFCEmisor.ToUpper)))
+            Dim lDocType As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper))
             Me.SetConfigDataSource(lDocType)
             Dim lGeneralConfig = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.Facturak.CLS_GeneralConfigBAL().LoadGeneralConfiguracion()
             Dim lComprobanteBal As New CLS_ComprobanteBAL
@@ -802,7 +790,7 @@ Public NotInheritable Class CancelacionDetailForm
                                 MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
-            If lCancelacion.EstatusCancelacion <> CLS_ComprobanteInfo.eEstatusCancelacion.Cancelado Then
+            If lCancelacion.EstatusCancelacion <> CLS_ComprobanteInfo.eEstatusCancelacion.EnProceso Then
                 If lSplash.IsSplashFormVisible Then lSplash.CloseWaitForm()
                 MessageBox.Show(String.Format("El estatus del comprobante {0}{1} del RFC {2} no es 'Cancelado'. Se requiere el estatus 'Cancelado' para poder realizar la Aceptación/Rechazo.",
                                               lCancelacion.FolioSerie, lCancelacion.FolioNumber, lCancelacion.RFCEmisor),

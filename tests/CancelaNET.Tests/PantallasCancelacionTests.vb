@@ -18,6 +18,8 @@ Public Class PantallasCancelacionTests
     Private Const Proveedor As String = "PRV010101AB2"
     Private ReadOnly Compania As String
     Private ReadOnly Textos As New List(Of String)
+    ''' <summary>Dirección que se escribe en el diálogo de destinatario de correo.</summary>
+    Private Correo As String
 
     Public Sub New()
         Configuracion.Cargar()
@@ -139,6 +141,23 @@ Public Class PantallasCancelacionTests
         Assert.Empty(Textos)
     End Sub
 
+    ''' <summary>(3) CancelacionDetailForm (OPCIONCN088 1) acepta la solicitud elegida con el destinatario y el motivo del diálogo de correo.</summary>
+    <Fact>
+    Public Sub DetalleDeSolicitudes_AceptaLaElegidaYAvisaAlDestinatario()
+        Dim s = Solicitud()
+        Correo = "det" & Guid.NewGuid.ToString("N").Substring(0, 10) & "@pruebas.local"
+        Using frm As New CancelacionDetailForm With {.TipoCancelacion = CLS_FacturasCancelacion_Info.eTipoCancelacion.EnviadaAProveedor}, r As Timer = Responder()
+            frm.Show()
+            frm.MainGridView.FocusedRowHandle = Renglon(frm.MainGridView, "UUID", s.UUID)
+            frm.RespuestaAceptar.PerformClick()
+            Assert.Contains("La respuesta de cancelación se ha enviado correctamente.", Textos)
+        End Using
+        Assert.Equal("Cancelado con aceptación", New CLS_CancelacionCFDI().ConsultarEstatus(s.UUID, Proveedor, Compania, s.Total).EstatusCancelacion)
+        Dim aviso As XElement = Correos(Correo).Single
+        Assert.Contains(s.UUID, aviso.<Cuerpo>.Value)
+        Assert.Contains("Motivo del diálogo", aviso.<Cuerpo>.Value)
+    End Sub
+
 #Region "Auxiliares"
     ''' <summary>
     ''' Una solicitud del proveedor a la compañía, pendiente en el SAT de pruebas y dada de alta en el libro.
@@ -156,11 +175,17 @@ Public Class PantallasCancelacionTests
         Return info
     End Function
 
-    ''' <summary>Contesta "Sí" a cada mensaje que se abra y anota su texto en Textos.</summary>
+    ''' <summary>Contesta "Sí" a cada mensaje que se abra y anota su texto en Textos; llena y acepta el diálogo de destinatario.</summary>
     Private Function Responder() As Timer
         Dim Reloj As New Timer With {.Interval = 100}
         AddHandler Reloj.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                       Dim dialogo = TryCast(f, EmailRecipientDialog)
+                                       If dialogo IsNot Nothing AndAlso dialogo.Visible AndAlso dialogo.DialogResult = DialogResult.None Then
+                                           dialogo.EmailEdit.Text = Correo
+                                           dialogo.MessageEdit.Text = "Motivo del diálogo"
+                                           dialogo.SaveButtonItem.PerformClick()
+                                       End If
                                        If f.GetType().Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
                                        Textos.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                                        f.DialogResult = DialogResult.Yes
