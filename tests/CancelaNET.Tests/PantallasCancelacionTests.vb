@@ -27,6 +27,27 @@ Public Class PantallasCancelacionTests
         Compania = New CLS_CompaniaBAL().GetCompaniaInfo.Rfc
     End Sub
 
+    ''' <summary>
+    ''' (1) CancellationForm (OPCIONCN089 1): "Verificar" consulta al SAT las solicitudes pendientes de los proveedores y da de alta
+    ''' la nueva. La lista que arma después lee columnas por claves ocultas y queda sin datos (README).
+    ''' </summary>
+    <Fact>
+    Public Sub Cancelaciones_VerificarDaDeAltaLaSolicitudDelProveedor()
+        Dim uuid As String = Guid.NewGuid.ToString.ToUpper
+        Using w As New WebClient
+            w.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & "cfdi", New NameValueCollection From {{"uuid", uuid}, {"emisor", Proveedor}, {"receptor", Compania}, {"total", "64"}})
+        End Using
+        Call New CLS_CancelacionCFDI().CancelarCFDI(uuid, Proveedor, Compania, 64, "02")
+        Using frm As New CancellationForm, r As Timer = Responder()
+            frm.SetCancelType(CLS_FacturasCancelacion_Info.eTipoCancelacion.Enviados)
+            frm.Show()
+            frm.SendButton.PerformClick()
+        End Using
+        Dim info As CLS_FacturasCancelacion_Info = New CLS_FacturasCancelacion_BAL().GetCancelacionInfo(uuid)
+        Assert.Equal(CLS_FacturasCancelacion_Info.eTipoCancelacion.Recibidas, info.Tipo)
+        Assert.Equal({CInt(CLS_ComprobanteInfo.eEstatusCancelacion.EnProceso), 64}, {info.EstatusCancelacion, CInt(info.Total)})
+    End Sub
+
     ''' <summary>(2) CancellationRequestForm acepta las solicitudes que recibe, con avance por renglón y aviso al proveedor.</summary>
     <Fact>
     Public Sub RespuestaDeSolicitudes_AceptaEnElSatYAvisaAlProveedor()
