@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # Starts the stand-ins on 127.0.0.1 unless they already answer: SAT services (8781), licence
 # service (8782, always refuses), SMTP sink (2525; mails kept in .data/smtp),
-# the client web service WELLARIO (8783). Logs in .data/stubs.
+# the client web service WELLARIO (8783), the SAT 69 / 69-B list files (8784). Logs in .data/stubs.
 set -euo pipefail
 ROOT="$(cd "$(dirname "$0")/.." && pwd)"
 LOGS="$ROOT/.data/stubs"
@@ -18,4 +18,5 @@ start sat 8781
 start licencia 8782
 start smtp 2525 "$ROOT/.data/smtp"
 start wellario 8783
-echo "Stand-ins on 127.0.0.1: SAT 8781, licencia 8782, SMTP 2525, WELLARIO 8783"
+start listas 8784
+echo "Stand-ins on 127.0.0.1: SAT 8781, licencia 8782, SMTP 2525, WELLARIO 8783, listas 8784"

@@ -13,7 +13,6 @@ using LORVAVEX.MINETRA.WinForms.Common;
 using LORVAVEX.MINETRA.WinForms.Common.Classes;
 using LORVAVEX.PROCNASA.BackgroundTask;
 using System.Threading;
-using GeneralLib.Common.Minetra;
 
 /// <summary>
 /// Operator screen for blacklist downloads. Work runs in CLS_DownloadBL, and every screen update
@@ -108,7 +107,7 @@ public sealed class BlackListForm : LORVAVEX.MINETRA.WinForms.eBookGeneralRibbon
             ISAUTO = false,
             SERVER0 = false,
             FORM = true,
-            SERVER0IP = "203.0.113.10",
+            SERVER0IP = LORVAVEX.PROCNASA.GLOBAL.CONFIG.SERVER0IP,
             SERVER0PORT = 3578
 
 

@@ -25,7 +25,7 @@ using LORVAVEX.EVRERA.BackgroundTask;
 using LORVAVEX.EVRERA.Controls;
 
 using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.EntityObjects;
-using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.EntityObjects.CLS_Enums_Info;
+using static LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.EntityObjects.CLS_Enums_Info;
 using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.EntityObjects.Process;
 using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.BusinessLayer.Comprobantes;
 using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.BusinessLayer;
@@ -448,7 +448,7 @@ public sealed class InvoicesForm : eBookGeneralRibbonForm
          ISAUTO = false,
          SERVER0 = false,
          FORM = true,
-         SERVER0IP = "http://localhost",
+         SERVER0IP = LORVAVEX.PROCNASA.GLOBAL.CONFIG.SERVER0IP,
          SERVER0PORT = 3578
       };
    }

@@ -311,7 +311,7 @@ public sealed partial class InvoiceReportForm : eBookGeneralRibbonForm
             ISAUTO = false,
             SERVER0 = false,
             FORM = true,
-            SERVER0IP = "workstation-01.example",
+            SERVER0IP = LORVAVEX.PROCNASA.GLOBAL.CONFIG.SERVER0IP,
             SERVER0PORT = 3578
         };
 

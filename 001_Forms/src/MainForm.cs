@@ -46,7 +46,7 @@ public sealed class MainForm : eBookGeneralRibbonForm
             ISAUTO = false,
             SERVER0 = false,
             FORM = true,
-            SERVER0IP = "10.175.1.42",
+            SERVER0IP = LORVAVEX.PROCNASA.GLOBAL.CONFIG.SERVER0IP,
             SERVER0PORT = 3578
         };
     }

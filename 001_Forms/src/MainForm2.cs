@@ -56,9 +56,8 @@ public sealed class MainForm2 : MinetraMainMenuRibbonMDIForm
 		if (!string.IsNullOrEmpty(lastDownload))
 		{
 			AlertInfo alertInfo;
-			// Convert.ToDateTime parses with the current culture and throws FormatException on
-			// text it cannot read; nothing here catches it, so the load handler fails.
-			DateTime lastDownloadDate = Convert.ToDateTime(lastDownload);
+			// The log gives the date as "yyyy-MM-dd HH:mm:ss", read the same in every culture.
+			DateTime lastDownloadDate = Convert.ToDateTime(lastDownload, System.Globalization.CultureInfo.InvariantCulture);
 			int days = 0;
 			// TimeSpan.Days counts whole days only, so 4 days 23 hours gives 4 and no alert; the
 			// alert starts at 5 full days.

@@ -221,7 +221,7 @@ public sealed partial class NodeSelectionForm : LORVAVEX.MINETRA.WinForms.eBookG
             ISAUTO = false,
             SERVER0 = false,
             FORM = true,
-            SERVER0IP = "172.16.0.160",
+            SERVER0IP = LORVAVEX.PROCNASA.GLOBAL.CONFIG.SERVER0IP,
             SERVER0PORT = 3578                
         };
     }

@@ -20,6 +20,7 @@ using LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects;
 using LORVAVEX.MINETRA.WinForms.eBook;
 using LORVAVEX.PROCNASA.BusinessLayer;
 using BlackListsNETCore;
+using LORVAVEX_BlackListNET_App.Forms;
 using static LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.EntityObjects.CLS_Enums_Info;
 
 /// <summary>
@@ -163,10 +164,8 @@ public sealed class OptionRunner : BaseMenuOptions
                 break;
 
             case "MINETRA_BLACKLISTS_NET_GUARDAR_PDF":
-                if (this.m_ParameterList != null && this.m_ParameterList.Count > 0)
+                if (this.m_ParameterList != null && this.m_ParameterList.Count > 1)
                 {
-                    // Position 1 is required here: a list with exactly one entry throws when it is
-                    // indexed.
                     ExecutePDF(m_ParameterList[0].ToString(), CLS_Enums_Info.InvoicesModule.Sym, m_ParameterList[1].ToString());
                 }
                 break;
@@ -186,7 +185,7 @@ public sealed class OptionRunner : BaseMenuOptions
                 break;
 
             case "MINETRA_BLACKLISTS_NET_GUARDARREC_PDF":
-                if (this.m_ParameterList != null && this.m_ParameterList.Count > 0)
+                if (this.m_ParameterList != null && this.m_ParameterList.Count > 1)
                 {
                     ExecutePDF(m_ParameterList[0].ToString(), CLS_Enums_Info.InvoicesModule.Rec, m_ParameterList[1].ToString());
                 }
@@ -200,7 +199,7 @@ public sealed class OptionRunner : BaseMenuOptions
                 break;
 
             case "MINETRA_BLACKLISTS_NET_GUARDAR_XMLREC_SYM":
-                if (this.m_ParameterList != null && this.m_ParameterList.Count > 0)
+                if (this.m_ParameterList != null && this.m_ParameterList.Count > 1)
                 {
                     // The XMLREC_SYM key passes the Rec module and the PDF_SYM key passes Sym; the
                     // module follows the code as written, not the key name.
@@ -209,7 +208,7 @@ public sealed class OptionRunner : BaseMenuOptions
                 break;
 
             case "MINETRA_BLACKLISTS_NET_GUARDARREC_PDF_SYM":
-                if (this.m_ParameterList != null && this.m_ParameterList.Count > 0)
+                if (this.m_ParameterList != null && this.m_ParameterList.Count > 1)
                 {
                     ExecuteDownloadPDF(m_ParameterList[0].ToString(), CLS_Enums_Info.InvoicesModule.Sym, m_ParameterList[1].ToString());
                 }

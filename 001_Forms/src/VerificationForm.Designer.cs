@@ -1350,7 +1350,7 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
             info.ISAUTO = false;
             info.SERVER0 = false;
             info.FORM = true;
-            info.SERVER0IP = "10.2.0.56";
+            info.SERVER0IP = LORVAVEX.PROCNASA.GLOBAL.CONFIG.SERVER0IP;
             info.SERVER0PORT = 3578;
         }
         return info;

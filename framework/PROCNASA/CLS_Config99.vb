@@ -64,6 +64,8 @@ Namespace LORVAVEX.PROCNASA.BusinessLayer
                 UrlServicioSAT = If(x.Element("ServicioSAT")?.Value, String.Empty)
                 UrlServicioLicencias = If(x.Element("ServicioLicencias")?.Value, String.Empty)
                 ProjectCode = If(x.Element("Proyecto")?.Value, String.Empty)
+                SERVER0IP = If(x.Element("SERVER0IP")?.Value, String.Empty)
+                UrlServicioListas = If(x.Element("ServicioListasSAT")?.Value, String.Empty)
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_Config99.Read: {0}", ex.Message))
             End Try

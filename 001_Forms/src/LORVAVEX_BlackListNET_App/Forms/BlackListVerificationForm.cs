@@ -255,7 +255,7 @@ namespace LORVAVEX_BlackListNET_App.Forms
                 ISAUTO = false,
                 SERVER0 = false,
                 FORM = true,
-                SERVER0IP = "172.16.230.37",
+                SERVER0IP = LORVAVEX.PROCNASA.GLOBAL.CONFIG.SERVER0IP,
                 SERVER0PORT = 3578
             };
             return oEntityDB;

@@ -1,0 +1,20 @@
+namespace LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.EntityObjects
+{
+    /// <summary>
+    /// Enumeraciones de BlackListsNET: artículo de las listas, tipo de verificación, origen de los
+    /// comprobantes, módulo y las banderas de los procesos.
+    /// </summary>
+    public sealed class CLS_Enums_Info
+    {
+        public enum ArticleType { Article69, Article69B }
+        public enum VerificationType { Penality, Invoices }
+        public enum OriginType { CFDI, CFD, CFDINetos }
+        public enum InvoicesModule { Sfo, Sym, Rec, Sre }
+        public enum SaveInvoiceTotals { Yes, No }
+        public enum ConcentratedReport { Yes, No }
+        public enum DeleteFile { Yes, No }
+        public enum TotalInvoices { Yes, No }
+        public enum SendMail { Yes, No }
+        public enum eCFDDirection { CFD, CFDI }
+    }
+}
