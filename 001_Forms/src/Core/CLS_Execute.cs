@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Security.Cryptography;
+using System.Text.RegularExpressions;
 using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.BusinessLayer.GeneralConfig;
 using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.DataLayer;
 using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.EntityObjects.GeneralConfig;
@@ -27,7 +28,8 @@ namespace BlackListsNETCore
         /// <summary>
         /// Ejecuta el comando de la opción y el módulo; regresa el número de archivos que trató.
         /// PRC_DUPLIFILE (Integrador, Headquarter): en las carpetas de descarga, de los archivos de igual
-        /// contenido deja el más reciente, borra los demás y anota cada uno en la bitácora como duplicado.
+        /// contenido deja el más reciente, borra los demás y anota cada uno en la bitácora como duplicado
+        /// (con la fecha en que se descargó).
         /// </summary>
         public int ExecuteOption(Options option, Modulos module, Commands command)
         {
@@ -54,9 +56,10 @@ namespace BlackListsNETCore
                     {
                         foreach (FileInfo copia in iguales.OrderByDescending(f => f.LastWriteTime).Skip(1))
                         {
-                            DateTime ahora = DateTime.Now;
+                            DateTime descargado = copia.LastWriteTime;
                             copia.Delete();
-                            bitacora.Insertar(Path.GetFileNameWithoutExtension(copia.Name), copia.FullName, ahora, ahora, 0, 0, 0, "Duplicado de " + iguales.OrderByDescending(f => f.LastWriteTime).First().Name);
+                            bitacora.Insertar(Regex.Replace(Path.GetFileNameWithoutExtension(copia.Name), @"_\d{17}$", string.Empty), copia.FullName, descargado, descargado, 0, 0, 0,
+                                "Duplicado de " + iguales.OrderByDescending(f => f.LastWriteTime).First().Name);
                             borrados++;
                         }
                     }
