@@ -9,6 +9,7 @@ Imports LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
 Imports LORVAVEX.MINETRA.Satelites.Facturak.EntityObjects
 Imports LORVAVEX.PROCNASA
 Imports LORVAVEX.PROCNASA.BusinessLayer
+Imports LORVAVEX.PROCNASA.DataAccess
 
 ''' <summary>
 ''' Las pantallas de cancelación de CancelaNet (002_My) manejadas por sus propios botones, contra la base, el SAT
@@ -28,24 +29,42 @@ Public Class PantallasCancelacionTests
     End Sub
 
     ''' <summary>
-    ''' (1) CancellationForm (OPCIONCN089 1): "Verificar" consulta al SAT las solicitudes pendientes de los proveedores y da de alta
-    ''' la nueva. La lista que arma después lee columnas por claves ocultas y queda sin datos (README).
+    ''' (1) CancellationForm en modo automático (OPCIONCN089 1 MANUAL), en un libro propio cuya compañía tiene una solicitud nueva
+    ''' en el SAT: la da de alta, avisa por correo (la lista que arma lee columnas por claves ocultas: README) y se cierra sola.
     ''' </summary>
     <Fact>
-    Public Sub Cancelaciones_VerificarDaDeAltaLaSolicitudDelProveedor()
-        Dim uuid As String = Guid.NewGuid.ToString.ToUpper
-        Using w As New WebClient
-            w.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & "cfdi", New NameValueCollection From {{"uuid", uuid}, {"emisor", Proveedor}, {"receptor", Compania}, {"total", "64"}})
-        End Using
-        Call New CLS_CancelacionCFDI().CancelarCFDI(uuid, Proveedor, Compania, 64, "02")
-        Using frm As New CancellationForm, r As Timer = Responder()
-            frm.SetCancelType(CLS_FacturasCancelacion_Info.eTipoCancelacion.Enviados)
-            frm.Show()
-            frm.SendButton.PerformClick()
-        End Using
-        Dim info As CLS_FacturasCancelacion_Info = New CLS_FacturasCancelacion_BAL().GetCancelacionInfo(uuid)
-        Assert.Equal(CLS_FacturasCancelacion_Info.eTipoCancelacion.Recibidas, info.Tipo)
-        Assert.Equal({CInt(CLS_ComprobanteInfo.eEstatusCancelacion.EnProceso), 64}, {info.EstatusCancelacion, CInt(info.Total)})
+    Public Sub CancelacionAutomatica_ConsultaAvisaYSeCierra()
+        Dim anterior As LORVAVEX.PROCNASA.BusinessLayer.CLS_Config99 = [GLOBAL].CONFIG
+        Dim base As String = "c2_auto_" & Process.GetCurrentProcess().Id
+        Dim rfc As String = "AUT" & Guid.NewGuid.ToString("N").Substring(0, 9).ToUpper
+        Dim cs As String = New MySqlConnector.MySqlConnectionStringBuilder(anterior.SystemConnectionString) With {.Database = base}.ConnectionString
+        SqlHelper.ExecuteNonQuery(String.Format("DROP DATABASE IF EXISTS {0}; CREATE DATABASE {0}", base), anterior.SystemConnectionString)
+        Try
+            For Each script As String In {"10_ebook.sql", "30_cancelanet.sql", "60_cancelaciones.sql"}
+                Dim texto As String = File.ReadAllText(Path.Combine(Raiz, "db", script)).Split({"USE Estuder;"}, StringSplitOptions.None)(0)
+                SqlHelper.ExecuteNonQuery(Text.RegularExpressions.Regex.Replace(texto, "^USE .*$", "", Text.RegularExpressions.RegexOptions.Multiline), cs)
+            Next
+            ' Otra compañía, sin proyecto registrado, con una solicitud ya respondida y verificada.
+            SqlHelper.ExecuteNonQuery("UPDATE Compania SET Rfc = @p0, RazonSocial = @p0; DELETE FROM Proyectos; INSERT INTO FacturasCancelacion (UUID, Tipo, EstatusCancelacion, FechaVerificacion) VALUES ('R', 1, 4, NOW())", cs, rfc)
+            [GLOBAL].CONFIG = New LORVAVEX.PROCNASA.BusinessLayer.CLS_Config99("Pruebas") With {.SystemConnectionString = cs, .EstuderConnectionString = anterior.EstuderConnectionString, .ProjectCode = "0", .UrlServicioSAT = anterior.UrlServicioSAT}
+            Dim uuid As String = Guid.NewGuid.ToString.ToUpper
+            Using w As New WebClient
+                w.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & "cfdi", New NameValueCollection From {{"uuid", uuid}, {"emisor", Proveedor}, {"receptor", rfc}, {"total", "19"}})
+            End Using
+            Call New CLS_CancelacionCFDI().CancelarCFDI(uuid, Proveedor, rfc, 19, "02")
+            Using frm As New CancellationForm, r As Timer = Responder()
+                frm.SetCancelType(CLS_FacturasCancelacion_Info.eTipoCancelacion.Enviados)
+                frm.SetAutoMode(True)
+                frm.Show()
+                Esperar(Function() frm.IsDisposed)
+            End Using
+            Assert.Empty(Textos)
+            Assert.Equal(CInt(CLS_ComprobanteInfo.eEstatusCancelacion.EnProceso), New CLS_FacturasCancelacion_BAL().GetCancelacionInfo(uuid).EstatusCancelacion)
+            Assert.Contains(Correos(rfc), Function(m) m.<Para>.<Direccion>.Value = "admin@lorvavex.local")
+        Finally
+            [GLOBAL].CONFIG = anterior
+            SqlHelper.ExecuteNonQuery(String.Format("DROP DATABASE IF EXISTS {0}", base), anterior.SystemConnectionString)
+        End Try
     End Sub
 
     ''' <summary>(2) CancellationRequestForm acepta las solicitudes que recibe, con avance por renglón y aviso al proveedor.</summary>
@@ -230,12 +249,17 @@ Public Class PantallasCancelacionTests
         Return Enumerable.Range(0, Vista.RowCount).First(Function(i) Convert.ToString(Vista.GetRowCellValue(i, Columna)) = Valor)
     End Function
 
-    Private Shared Function Correos(ByVal Texto As String) As List(Of XElement)
+    ''' <summary>Carpeta de la copia de trabajo.</summary>
+    Private Shared Function Raiz() As String
         Dim Carpeta As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         Do Until File.Exists(Path.Combine(Carpeta.FullName, "LORVAVEX.slnx"))
             Carpeta = Carpeta.Parent
         Loop
-        Return Directory.GetFiles(Path.Combine(Carpeta.FullName, ".data", "smtp"), "*.xml").Select(Function(f) XElement.Load(f)).Where(Function(m) m.ToString.Contains(Texto)).ToList
+        Return Carpeta.FullName
+    End Function
+
+    Private Shared Function Correos(ByVal Texto As String) As List(Of XElement)
+        Return Directory.GetFiles(Path.Combine(Raiz, ".data", "smtp"), "*.xml").Select(Function(f) XElement.Load(f)).Where(Function(m) m.ToString.Contains(Texto)).ToList
     End Function
 #End Region
 End Class
