@@ -89,7 +89,7 @@ Public Class CLS_ImportAndValidateCFDXMLBAL
 
             Log("Obteniendo la configuración y la interfaz...")
             ''Primero validamos que existan las configuraciones necesarias
-            gGeneralConfig = New CLS_GeneralConfigBAL().LoadGeneralConfiguracion()
+            gGeneralConfig = New CoreFoundation.eBook.BusinessLayer.Facturak.CLS_GeneralConfigBAL().LoadGeneralConfiguracion()
             If gGeneralConfig Is Nothing Then
                 Throw New Exception("No existe configuración general de facturak.")
             End If

@@ -6,7 +6,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
     ''' Instalador de un ensamble en la base del sistema: instala los libros que el ensamble declara y avisa el
     ''' avance. Cada ensamble (CHK) lo hereda y agrega sus pasos.
     ''' </summary>
-    Public MustInherit Class CLS_AssemblyStructure
+    Partial Public MustInherit Class CLS_AssemblyStructure
 
         ''' <summary>Avance de la instalación de los libros, de 0 a 100.</summary>
         Public Event ProgressPercent(ByVal Percent As Integer)

@@ -11,23 +11,14 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer
             DateField
             DoubleField
             BooleanField
+            Text
+            Numeric
+            Number
+            [Char]
+            Key
         End Enum
     End Module
 
-    ''' <summary>
-    ''' Nombre, valor y tipo de un campo que se escribe en un libro.
-    ''' </summary>
-    Public Class CLS_FieldValues
-        Public Property FieldName As String
-        Public Property Value As Object
-        Public Property Type As ModEnums.FieldType
-
-        Public Sub New(ByVal FieldName As String, ByVal Value As Object, ByVal Type As ModEnums.FieldType)
-            Me.FieldName = FieldName
-            Me.Value = Value
-            Me.Type = Type
-        End Sub
-    End Class
 
     ''' <summary>
     ''' Catálogo MAESTRA de libros: cada libro con la tabla que guarda sus encabezados.
@@ -40,7 +31,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer
         ''' </summary>
         Public Function GetHeaderTableName(ByVal BookName As String) As String
             Try
-                Dim Tabla As Object = SqlHelper.ExecuteScalar("SELECT TablaEncabezado FROM MAESTRA WHERE Nombre = @p0", ConnectionString, BookName)
+                Dim Tabla As Object = SqlHelper.ExecuteScalar("SELECT TablaEncabezado FROM MAESTRA WHERE Nombre = @p0", If(ConnectionString, PROCNASA.[GLOBAL].CONFIG.SystemConnectionString), BookName)
                 If Tabla Is Nothing OrElse IsDBNull(Tabla) Then Return String.Empty
                 Return CStr(Tabla)
             Catch ex As Exception
@@ -52,14 +43,29 @@ End Namespace
 
 Namespace LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
     ''' <summary>
+    ''' Nombre, valor y tipo de un campo que se escribe en un libro.
+    ''' </summary>
+    Public Class CLS_FieldValues
+        Public Property FieldName As String
+        Public Property Value As Object
+        Public Property Type As eBOOK.DataLayer.ModEnums.FieldType
+
+        Public Sub New(ByVal FieldName As String, ByVal Value As Object, ByVal Type As eBOOK.DataLayer.ModEnums.FieldType)
+            Me.FieldName = FieldName
+            Me.Value = Value
+            Me.Type = Type
+        End Sub
+    End Class
+
+    ''' <summary>
     ''' Altas y cambios de registros en la tabla de encabezados de un libro.
     ''' </summary>
-    Public NotInheritable Class Functions
+    Partial Public NotInheritable Class Functions
 
         ''' <summary>
         ''' Inserta un registro en el libro y regresa su Id.
         ''' </summary>
-        Public Shared Function InsertinBook(ByVal BookName As String, ByVal Campos As List(Of eBOOK.DataLayer.CLS_FieldValues), ByVal Detalle As Object, ByVal ConnectionString As String) As Integer
+        Public Shared Function InsertinBook(ByVal BookName As String, ByVal Campos As List(Of CLS_FieldValues), ByVal Detalle As Object, ByVal ConnectionString As String) As Integer
             Try
                 Dim Tabla As String = eBook.BusinessLayer.CLS_BookStructure.GetTableName(BookName, ConnectionString)
                 Dim Columnas As String = String.Join(", ", Campos.Select(Function(c) c.FieldName))
@@ -74,7 +80,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
         ''' <summary>
         ''' Actualiza el registro Id del libro y regresa las filas afectadas.
         ''' </summary>
-        Public Shared Function UpdateinBook(ByVal BookName As String, ByVal Campos As List(Of eBOOK.DataLayer.CLS_FieldValues), ByVal Detalle As Object, ByVal Id As Integer, ByVal ConnectionString As String) As Integer
+        Public Shared Function UpdateinBook(ByVal BookName As String, ByVal Campos As List(Of CLS_FieldValues), ByVal Detalle As Object, ByVal Id As Integer, ByVal ConnectionString As String) As Integer
             Try
                 Dim Tabla As String = eBook.BusinessLayer.CLS_BookStructure.GetTableName(BookName, ConnectionString)
                 Dim Asignaciones As String = String.Join(", ", Campos.Select(Function(c, i) String.Format("{0} = @p{1}", c.FieldName, i)))

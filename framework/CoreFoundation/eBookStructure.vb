@@ -124,9 +124,9 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
         ''' </summary>
         Public Shared Function InsertarFilaPredeterminada(ByVal BookName As String, ByVal CampoClave As String, ByVal ConnectionString As String, ByVal ParamArray NombresYValores() As Object) As Boolean
             Try
-                Dim Campos As New List(Of eBOOK.DataLayer.CLS_FieldValues)
+                Dim Campos As New List(Of Common.DataLayer.CLS_FieldValues)
                 For i As Integer = 0 To NombresYValores.Length - 1 Step 2
-                    Campos.Add(New eBOOK.DataLayer.CLS_FieldValues(CStr(NombresYValores(i)), NombresYValores(i + 1), eBOOK.DataLayer.ModEnums.FieldType.StringField))
+                    Campos.Add(New Common.DataLayer.CLS_FieldValues(CStr(NombresYValores(i)), NombresYValores(i + 1), eBOOK.DataLayer.ModEnums.FieldType.StringField))
                 Next
                 Dim Tabla As String = GetTableName(BookName, ConnectionString)
                 Dim Existentes As Object = If(CampoClave Is Nothing,

@@ -37,7 +37,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.Estuder.BusinessLayer
     ''' <summary>
     ''' Menú de Estuder.
     ''' </summary>
-    Public Class CLS_MENU
+    Partial Public Class CLS_MENU
 
         ''' <summary>
         ''' Regresa los elementos que coinciden con los datos que trae Filtro (OptionName, ProgramCode, ParentId),

@@ -130,7 +130,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
     ''' <summary>
     ''' Comprobantes recibidos (libro RecibidasConPago de ValidaNET).
     ''' </summary>
-    Public Class CLS_ReceivedComprobanteBAL
+    Partial Public Class CLS_ReceivedComprobanteBAL
         Public Const BookName As String = "RecibidasConPago"
         Private _ConnectionString As String
 

@@ -29,7 +29,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak
     ''' <summary>
     ''' Facturación de operaciones.
     ''' </summary>
-    Public Class CLS_OperacionBAL
+    Partial Public Class CLS_OperacionBAL
         Private Shared ReadOnly cfdi As XNamespace = "http://www.sat.gob.mx/cfd/4"
 
         ''' <summary>

@@ -6,7 +6,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
     ''' <summary>
     ''' Libro de las series de folios de los comprobantes.
     ''' </summary>
-    Public Class CLS_SerieBAL
+    Partial Public Class CLS_SerieBAL
         Public Const BookName As String = "Series"
 
         Public Function GetSeriesBookStructure(ByVal AssemblyName As String) As CLS_BookStructure

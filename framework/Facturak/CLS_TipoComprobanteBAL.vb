@@ -6,7 +6,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
     ''' <summary>
     ''' Libro de los tipos de comprobante (CFDI) con el formato de impresión de cada uno.
     ''' </summary>
-    Public Class CLS_TipoComprobanteBAL
+    Partial Public Class CLS_TipoComprobanteBAL
         Public Const BookName As String = "TipoOperacion"
 
         Public Function GetTipoOperacionBookStructure() As CLS_BookStructure

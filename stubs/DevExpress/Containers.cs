@@ -393,7 +393,7 @@ namespace DevExpress.XtraSplashScreen
 {
     /// <summary>Shows a wait form of the given type over its parent form. The caption and description go to the
     /// form's SetCaption / SetDescription methods when it has them, else to its title.</summary>
-    public class SplashScreenManager : Component
+    public partial class SplashScreenManager : Component
     {
         readonly Form parent;
         readonly Type formType;
@@ -418,7 +418,9 @@ namespace DevExpress.XtraSplashScreen
             if (parent != null && parent.Visible) { wait.StartPosition = FormStartPosition.Manual; wait.Location = new Point(parent.Left + (parent.Width - wait.Width) / 2, parent.Top + (parent.Height - wait.Height) / 2); }
             if (parent != null && parent.Visible && !parent.InvokeRequired) wait.Show(parent); else wait.Show();
             wait.Refresh();
+            OnShown();
         }
+        partial void OnShown();
         public void CloseWaitForm() => OnForm(f => { f.Close(); f.Dispose(); wait = null; });
         public void SetWaitFormCaption(string caption) => Send("SetCaption", caption);
         public void SetWaitFormDescription(string description) => Send("SetDescription", description);

@@ -260,7 +260,7 @@ Public Class CLS_DigitalDocumentsDAL
             Dim Maestra As CLS_MAESTRA = New CLS_MAESTRA With {.ConnectionString = Me.ConnectionString}
             Dim Header As String = Maestra.GetHeaderTableName(DigitalDocumentsEnum.Book.Value)
             Dim str As New FileStream(DocumentInfo.FileFullName, FileMode.Open, FileAccess.Read)
-            Dim Data(str.Length) As Byte
+            Dim Data(str.Length - 1) As Byte
             str.Read(Data, 0, Data.Length)
             str.Close()
             ' The binary goes in as a parameter rather than into the SQL text. Only the Id is
@@ -346,7 +346,7 @@ Public Class CLS_DigitalDocumentsDAL
                             End If
                         End If
                         Dim fs As FileStream = New FileStream(FileData.FullName, FileMode.OpenOrCreate, FileAccess.Read)
-                        Dim bin() As Byte = New Byte(fs.Length) {}
+                        Dim bin() As Byte = New Byte(fs.Length - 1) {}
                         fs.Read(bin, 0, fs.Length)
                         ' 3,145,728 bytes is 3 × 1024 × 1024, so files over 3 MiB are rejected.
                         If fs.Length > 3145728 Then

@@ -26,7 +26,7 @@ Namespace DataLayer
                 ' stays inside the SQL literal (A'B becomes A''B).
                 Dim ownerKey As String = If(DigitalDocumentInfo.ClavePropietario, String.Empty).Replace("'", "''")
                 ' Id is an Integer, so it goes into the condition unquoted.
-                Dim condition As String = String.Format("NUM_EMPRESA='{0}' AND NUM_DOC={1}", ownerKey, DigitalDocumentInfo.Id)
+                Dim condition As String = String.Format("NUM_EMPRESA='{0}' AND Id_Digital_Doc={1}", ownerKey, DigitalDocumentInfo.Id)
 
                 ' An empty table name means the book has no header table, and the read stops with
                 ' an error.

@@ -18,7 +18,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks
     ''' <summary>
     ''' Libro de proveedores.
     ''' </summary>
-    Public Class CLS_SupplierBAL
+    Partial Public Class CLS_SupplierBAL
         Public Const BookName As String = "Supplier"
 
         ''' <summary>

@@ -545,7 +545,7 @@ Public Class CLS_Digitalizador
 
         Try
             Try
-                Dim DigitalConfiguracion As String = "Digital_Notas_Observaciones"
+                Dim DigitalConfiguracion As String = "Digital_Notes"
 
                 digitalConfiguracionBookInfo = New CLS_BookInfo()
                 digitalConfiguracionBookInfo.ActualFolio = 1
