@@ -61,3 +61,13 @@ ALTER TABLE GeneralConfig ADD COLUMN IF NOT EXISTS ImportedDirectory VARCHAR(500
 UPDATE GeneralConfig SET ImportedDirectory = '/tmp/validanet/importadas', ImportInputDirectory = '/tmp/validanet/entrada' WHERE ImportedDirectory IS NULL;
 -- The supplier of the seed received invoices, with the mailbox its import results go to.
 INSERT INTO Supplier (Rfc, Email) SELECT 'PRO010101AB1', 'facturas@proveedoruno.example' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM Supplier WHERE Rfc = 'PRO010101AB1');
+-- The import sessions' log (RECEIVECFD) and the report "ReporteDeImportacion" over it that ValidaNET's menu opens.
+CREATE TABLE IF NOT EXISTS ImportCFD (
+  Id INT AUTO_INCREMENT PRIMARY KEY, Sesion DATETIME NULL, FileName VARCHAR(255) NULL, UUID VARCHAR(36) NULL, EmisorRFC VARCHAR(13) NULL,
+  IsValid TINYINT(1) NOT NULL DEFAULT 0, Imported TINYINT(1) NOT NULL DEFAULT 0, ResultMessage TEXT NULL
+);
+INSERT IGNORE INTO MAESTRA (Nombre, Descripcion, TablaEncabezado) VALUES ('ImportCFD', 'Importaciones de CFD', 'ImportCFD');
+CREATE PROCEDURE IF NOT EXISTS spReporteDeImportacion()
+  SELECT Id, Sesion, FileName, UUID, EmisorRFC, IsValid, Imported, ResultMessage FROM ImportCFD ORDER BY Id DESC;
+INSERT INTO Reportes (Nombre, Descripcion, Procedimiento)
+  SELECT 'ReporteDeImportacion', 'Importaciones realizadas', 'spReporteDeImportacion' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM Reportes WHERE Nombre = 'ReporteDeImportacion');

@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # Starts the stand-ins on 127.0.0.1 unless they already answer: SAT services (8781), licence
 # service (8782, always refuses), SMTP sink (2525; mails kept in .data/smtp),
-# the client web service WELLARIO (8783), Server Zero (8784; what processes report kept in
+# the client web service WELLARIO (8783), Server Zero (8785; what processes report kept in
 # .data/serverzero). Logs in .data/stubs.
 set -euo pipefail
 ROOT="$(cd "$(dirname "$0")/.." && pwd)"
@@ -19,5 +19,5 @@ start sat 8781
 start licencia 8782
 start smtp 2525 "$ROOT/.data/smtp"
 start wellario 8783
-start serverzero 8784 "$ROOT/.data/serverzero"
-echo "Stand-ins on 127.0.0.1: SAT 8781, licencia 8782, SMTP 2525, WELLARIO 8783, Servidor Cero 8784"
+start serverzero 8785 "$ROOT/.data/serverzero"
+echo "Stand-ins on 127.0.0.1: SAT 8781, licencia 8782, SMTP 2525, WELLARIO 8783, Servidor Cero 8785"

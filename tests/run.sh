@@ -15,7 +15,7 @@ MONO_IOMAP=all xvfb-run -a mono "$RUNNER" $DLLS -noshadow -parallel none 2>&1 | 
 python3 - "$OUT" <<'PY'
 import re, sys
 t = f = 0
-for m in re.finditer(r"Total: (\d+), Errors: (\d+), Failed: (\d+), Skipped: (\d+)", open(sys.argv[1]).read()):
+for m in re.finditer(r"Total:\s+(\d+),\s+Errors:\s+(\d+),\s+Failed:\s+(\d+),\s+Skipped:\s+(\d+)", open(sys.argv[1]).read()):
     total, err, fail, skip = map(int, m.groups())
     t += total - fail - skip; f += fail + err
 print(f"{t} passed, {f} failed")

@@ -31,11 +31,12 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.Estuder.BusinessLayer
         End Enum
 
         ''' <summary>
-        ''' Elementos del ribbon; columnas en el orden de Enumeraciones.Cat_Ribbonconfiguration.
+        ''' Elementos del ribbon; columnas en el orden de Enumeraciones.Cat_Ribbonconfiguration, y la descripción y el
+        ''' programa otra vez con los nombres Description y ProgramCode.
         ''' </summary>
         Public Function GetSimpleTable() As DataTable
             Try
-                Return SqlHelper.ExecuteDatatable("SELECT rbc_RBCId, rbc_PRCCodigo, rbc_RBCDescripcion, rbc_RBCTipoItem, rbc_RBCParentId FROM cat_ribbonconfiguration ORDER BY rbc_RBCId",
+                Return SqlHelper.ExecuteDatatable("SELECT rbc_RBCId, rbc_PRCCodigo, rbc_RBCDescripcion, rbc_RBCTipoItem, rbc_RBCParentId, rbc_RBCDescripcion AS Description, rbc_PRCCodigo AS ProgramCode FROM cat_ribbonconfiguration ORDER BY rbc_RBCId",
                                                   [GLOBAL].CONFIG.EstuderConnectionString)
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_RibbonConfiguration.GetSimpleTable: {0}", ex.Message))
@@ -43,11 +44,11 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.Estuder.BusinessLayer
         End Function
 
         ''' <summary>
-        ''' Opciones de menú que el ribbon puede abrir: Id y texto (menu_MNUNombreCaption).
+        ''' Opciones de menú que el ribbon puede abrir: Id y texto (menu_MNUNombreCaption, también llamado Opcion).
         ''' </summary>
         Public Function GetOptionMenu() As DataTable
             Try
-                Return SqlHelper.ExecuteDatatable("SELECT m.menu_MNUId, m.menu_MNUNombreCaption FROM cat_menu m INNER JOIN cat_opcionesmenu o ON o.img_MNUId = m.menu_MNUId ORDER BY m.menu_MNUId",
+                Return SqlHelper.ExecuteDatatable("SELECT m.menu_MNUId, m.menu_MNUNombreCaption, m.menu_MNUNombreCaption AS Opcion FROM cat_menu m INNER JOIN cat_opcionesmenu o ON o.img_MNUId = m.menu_MNUId ORDER BY m.menu_MNUId",
                                                   [GLOBAL].CONFIG.EstuderConnectionString)
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_RibbonConfiguration.GetOptionMenu: {0}", ex.Message))

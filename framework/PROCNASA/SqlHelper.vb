@@ -60,7 +60,7 @@ Namespace LORVAVEX.PROCNASA.DataAccess
         ''' si no en una conexión propia.
         ''' </summary>
         Private Shared Function Ejecutar(Of T)(ByVal Sql As String, ByVal ConnectionString As String, ByVal Parametros() As Object, ByVal Accion As Func(Of MySqlCommand, T)) As T
-            Sql = TSql.Rewrite(Sql, Function(c) CInt(ExecuteScalar(String.Format("SELECT CASE WHEN {0} THEN 1 ELSE 0 END", c), ConnectionString)) = 1)
+            Sql = TSql.Rewrite(Sql, Function(c) Cumple(c, ConnectionString))
             If CHKConnections IsNot Nothing Then Return CHKConnections.Ejecutar(Sql, ConnectionString, Parametros, Accion)
             Using cn As MySqlConnection = AbrirConexion(ConnectionString)
                 Using cmd As MySqlCommand = CrearComando(Sql, cn, Parametros)

@@ -17,6 +17,19 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
             Next
         End Sub
     End Class
+
+    Partial Public Class CLS_Book
+        ''' <summary>
+        ''' Datos del libro con ese Id en MAESTRA (nombre, descripción, tabla), sin leer su tabla; Nothing cuando no
+        ''' está. Así no retiene la tabla dentro de la transacción de una instalación que luego la cambia.
+        ''' </summary>
+        Public Function GetBook(ByVal Id As Integer) As EntityObjects.CLS_BookInfo
+            Dim dt As DataTable = SqlHelper.ExecuteDatatable("SELECT Id, Nombre, Descripcion, TablaEncabezado FROM MAESTRA WHERE Id = @p0", ConnectionString, Id)
+            If dt.Rows.Count = 0 Then Return Nothing
+            Return New EntityObjects.CLS_BookInfo With {.Id = Id, .Name = CStr(dt.Rows(0)("Nombre")), .Description = Convert.ToString(dt.Rows(0)("Descripcion")),
+                                                        .HeaderTableName = CStr(dt.Rows(0)("TablaEncabezado"))}
+        End Function
+    End Class
 End Namespace
 
 Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks
@@ -73,7 +86,8 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks
         ''' <summary>Integrador predeterminado (el que guarda los certificados del timbrado parcial); lo crea cuando falta.</summary>
         Public Function GetOrCreateDefaultIntegrador() As EntityObjects.InternalBooks.CLS_IntegradorConfigInfo
             Dim Bal As New InternalBooks.CLS_IntegradorConfigBAL
-            CLS_BookStructure.InsertarFilaPredeterminada(InternalBooks.CLS_IntegradorConfigBAL.BookName, "Nombre", [GLOBAL].CONFIG.SystemConnectionString, "Nombre", "eIntegradorProveedores", "Descripcion", "Proveedores")
+            InternalBooks.CLS_IntegradorConfigBAL.GetBookStructure("ValidaNet").Install([GLOBAL].CONFIG.SystemConnectionString)
+            CLS_BookStructure.InsertarFilaPredeterminada(InternalBooks.CLS_IntegradorConfigBAL.BookName, "Clave", [GLOBAL].CONFIG.SystemConnectionString, "Clave", "eIntegradorProveedores", "Descripcion", "Proveedores", "Activo", 1)
             Return New EntityObjects.InternalBooks.CLS_IntegradorConfigInfo With {.Id = Bal.GetId("eIntegradorProveedores"), .Nombre = "eIntegradorProveedores"}
         End Function
     End Class
@@ -83,22 +97,6 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
     Public Class CLS_IntegradorConfigInfo
         Public Property Id As Integer
         Public Property Nombre As String
-    End Class
-End Namespace
-
-Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
-    ''' <summary>Integradores (importaciones de catálogos) que el menú abre por Id.</summary>
-    Public Class CLS_IntegradorConfigBAL
-        Public Const BookName As String = "IntegradorConfig"
-        Public Shared Function GetBookStructure(ByVal AssemblyName As String) As CLS_BookStructure
-            Return CLS_BookStructure.Create(AssemblyName, BookName, "Integradores", "Nombre:CAMPO:100", "Descripcion:CAMPO:255")
-        End Function
-        ''' <summary>Id del integrador; 0 cuando no existe.</summary>
-        Public Function GetId(ByVal Nombre As String) As Integer
-            Dim Id As Object = SqlHelper.ExecuteScalar(String.Format("SELECT Id FROM {0} WHERE Nombre = @p0", CLS_BookStructure.GetTableName(BookName, [GLOBAL].CONFIG.SystemConnectionString)),
-                                                       [GLOBAL].CONFIG.SystemConnectionString, Nombre)
-            Return If(Id Is Nothing, 0, CInt(Id))
-        End Function
     End Class
 End Namespace
 

@@ -24,6 +24,18 @@ Namespace LORVAVEX.PROCNASA.DataAccess
         End Function
 
         ''' <summary>
+        ''' Indica si se cumple la condición de un IF de T-SQL (ver TSql). Se pregunta en una conexión propia, fuera
+        ''' de la transacción de una instalación, para no retener la estructura de las tablas que consulta.
+        ''' </summary>
+        Friend Shared Function Cumple(ByVal Condicion As String, ByVal ConnectionString As String) As Boolean
+            Using cn As MySqlConnection = AbrirConexion(ConnectionString)
+                Using cmd As MySqlCommand = CrearComando(String.Format("SELECT CASE WHEN {0} THEN 1 ELSE 0 END", Condicion), cn, Nothing)
+                    Return CInt(cmd.ExecuteScalar()) = 1
+                End Using
+            End Using
+        End Function
+
+        ''' <summary>
         ''' Ejecuta una instrucción cuyos parámetros van por nombre (@Nombre); regresa las filas afectadas.
         ''' </summary>
         Public Shared Function ExecuteNonQuery(ByVal Sql As String, ByVal ConnectionString As String, ByVal Nombres() As String, ByVal Valores() As Object) As Integer

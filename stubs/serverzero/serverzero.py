@@ -51,6 +51,6 @@ class Server(socketserver.ThreadingTCPServer):
 
 
 if __name__ == "__main__":
-    port = int(sys.argv[1]) if len(sys.argv) > 1 else 8784
+    port = int(sys.argv[1]) if len(sys.argv) > 1 else 8785
     with Server(("127.0.0.1", port), Handler) as s:
         s.serve_forever()

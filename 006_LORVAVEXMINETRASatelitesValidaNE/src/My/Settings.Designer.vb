@@ -20,7 +20,7 @@ Namespace My
             End Get
         End Property
 
-        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("8784")>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("8785")>
         Public ReadOnly Property ServerZeroPort() As Integer
             Get
                 Return CType(Me("ServerZeroPort"), Integer)
