@@ -4,7 +4,7 @@ Namespace LORVAVEX.PROCNASA.DataAccess
     ''' <summary>
     ''' Acceso a las bases de datos del sistema. El servidor SQL es MariaDB en modo MSSQL.
     ''' </summary>
-    Public NotInheritable Class SqlHelper
+    Partial Public NotInheritable Class SqlHelper
 
 #Region "Conexión"
         ''' <summary>
@@ -60,6 +60,7 @@ Namespace LORVAVEX.PROCNASA.DataAccess
         ''' si no en una conexión propia.
         ''' </summary>
         Private Shared Function Ejecutar(Of T)(ByVal Sql As String, ByVal ConnectionString As String, ByVal Parametros() As Object, ByVal Accion As Func(Of MySqlCommand, T)) As T
+            Sql = TSql.Rewrite(Sql, Function(c) Cumple(c, ConnectionString))
             If CHKConnections IsNot Nothing Then Return CHKConnections.Ejecutar(Sql, ConnectionString, Parametros, Accion)
             Using cn As MySqlConnection = AbrirConexion(ConnectionString)
                 Using cmd As MySqlCommand = CrearComando(Sql, cn, Parametros)
