@@ -39,7 +39,8 @@ CREATE TABLE IF NOT EXISTS FileAttach (
   FileData LONGBLOB NULL, ContentType VARCHAR(100) NULL, AttachDate DATETIME NULL
 );
 CREATE TABLE IF NOT EXISTS InterfaseBetaConfig (
-  Id INT AUTO_INCREMENT PRIMARY KEY, SendResultsToSuppliers TINYINT(1) NOT NULL DEFAULT 0, SendResultEmail TINYINT(1) NOT NULL DEFAULT 0, EmailForResults VARCHAR(500) NULL
+  Id INT AUTO_INCREMENT PRIMARY KEY, SendResultsToSuppliers TINYINT(1) NOT NULL DEFAULT 0, SendResultEmail TINYINT(1) NOT NULL DEFAULT 0, EmailForResults VARCHAR(500) NULL,
+  ImportPath VARCHAR(500) NULL, ProcessedPath VARCHAR(500) NULL, OrdenarProcesadosPor INT NULL, AutoStart TINYINT(1) NOT NULL DEFAULT 0, CloseWhenFinish TINYINT(1) NOT NULL DEFAULT 0
 );
 INSERT IGNORE INTO MAESTRA (Nombre, Descripcion, TablaEncabezado) VALUES
   ('Digital_Documentos', 'Documentos digitales', 'Digital_Documentos'), ('Digital_Notes', 'Notas y/u Observaciones', 'Digital_Notes'),
@@ -57,7 +58,10 @@ INSERT INTO InterfaseBetaConfig (SendResultsToSuppliers, SendResultEmail, EmailF
   SELECT 1, 1, 'admin@lorvavex.local' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM InterfaseBetaConfig);
 ALTER TABLE GeneralConfig ADD COLUMN IF NOT EXISTS ImportedDirectory VARCHAR(500) NULL, ADD COLUMN IF NOT EXISTS ImportInputDirectory VARCHAR(500) NULL,
   ADD COLUMN IF NOT EXISTS ValidateXMLforWebService TINYINT(1) NOT NULL DEFAULT 0, ADD COLUMN IF NOT EXISTS ValidarSoloEnSAT TINYINT(1) NOT NULL DEFAULT 0,
-  ADD COLUMN IF NOT EXISTS IsPDFRequired TINYINT(1) NOT NULL DEFAULT 0, ADD COLUMN IF NOT EXISTS IsDigitalizadorValidaNET TINYINT(1) NOT NULL DEFAULT 0;
+  ADD COLUMN IF NOT EXISTS IsPDFRequired TINYINT(1) NOT NULL DEFAULT 0, ADD COLUMN IF NOT EXISTS IsDigitalizadorValidaNET TINYINT(1) NOT NULL DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS ImportProcessSortBy INT NULL, ADD COLUMN IF NOT EXISTS ValInterna VARCHAR(128) NULL, ADD COLUMN IF NOT EXISTS FormatOutputName VARCHAR(255) NULL,
+  ADD COLUMN IF NOT EXISTS ValListas VARCHAR(255) NULL, ADD COLUMN IF NOT EXISTS OldDaysAllowedForImport INT NULL, ADD COLUMN IF NOT EXISTS AllowImportUnauthorized TINYINT(1) NOT NULL DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS ImportCFDIdentity TINYINT(1) NOT NULL DEFAULT 0, ADD COLUMN IF NOT EXISTS IsAutomaticSending2Guardata TINYINT(1) NOT NULL DEFAULT 0, ADD COLUMN IF NOT EXISTS IdSINFProject INT NULL;
 UPDATE GeneralConfig SET ImportedDirectory = '/tmp/validanet/importadas', ImportInputDirectory = '/tmp/validanet/entrada' WHERE ImportedDirectory IS NULL;
 -- The supplier of the seed received invoices, with the mailbox its import results go to.
 INSERT INTO Supplier (Rfc, Email) SELECT 'PRO010101AB1', 'facturas@proveedoruno.example' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM Supplier WHERE Rfc = 'PRO010101AB1');

@@ -95,7 +95,7 @@ Namespace LORVAVEX.PROCNASA.BusinessLayer
     ''' <summary>
     ''' Libros de Excel: leerlos (NPOI) y exportar a ellos una rejilla.
     ''' </summary>
-    Public Class CLS_Excel
+    Partial Public Class CLS_Excel
         ''' <summary>
         ''' Lee el libro (.xls o .xlsx): una tabla por hoja, con los encabezados de su primer renglón como columnas
         ''' (texto) y un renglón por cada renglón con datos.

@@ -41,7 +41,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak
 End Namespace
 
 Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
-    Public Class CLS_InterfaseBetaConfigInfo
+    Partial Public Class CLS_InterfaseBetaConfigInfo
         Public Property Id As Integer
         Public Property SendResultsToSuppliers As Boolean
         Public Property SendResultEmail As Boolean
@@ -87,7 +87,12 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
 
         ''' <summary>Agrega un renglón por cada XML de la carpeta, con lo que se pudo leer de él.</summary>
         Public Sub LoadFilesFromDirectory(ByVal Directorio As String)
-            For Each Archivo As String In Directory.GetFiles(Directorio, "*.xml").Concat(Directory.GetFiles(Directorio, "*.XML")).Distinct.OrderBy(Function(a) a)
+            LoadFiles(Directory.GetFiles(Directorio, "*.xml").Concat(Directory.GetFiles(Directorio, "*.XML")).Distinct.OrderBy(Function(a) a))
+        End Sub
+
+        ''' <summary>Agrega un renglón por cada archivo, con lo que se pudo leer de él.</summary>
+        Public Sub LoadFiles(ByVal Rutas As IEnumerable(Of String))
+            For Each Archivo As String In Rutas
                 Dim r As DataRow = ImportCFDXMLTable.NewRow
                 r("CFDFileName") = Archivo : r("FileName") = Path.GetFileName(Archivo) : r("CreationDate") = Now : r("CFDDirection") = CLS_ComprobanteInfo.eCFDDirection.eIn
                 r("IsActive") = True : r("Imported") = False : r("IsResultSent") = False

@@ -275,7 +275,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
     End Class
 
     ''' <summary>Permisos de las ventanas de ValidaNET (libro Permisos: Componente, Tipo, Estatus).</summary>
-    Public Class CLS_PermissionBAL
+    Partial Public Class CLS_PermissionBAL
         Public Sub VerifyValidaNETPermissions()
             CLS_BookStructure.Create("ValidaNet", "Permisos", "Permisos", "Componente:CAMPO:50", "Tipo:CAMPO:1", "Estatus:CHECK").Install([GLOBAL].CONFIG.SystemConnectionString)
             For Each Ventana As String In {"XFEC630011", "XFEC630013", "XFEC630016"}
@@ -350,7 +350,8 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
     Partial Public Class CLS_InterfaseBetaConfigBAL
         Public Const BookName As String = "InterfaseBetaConfig"
         Public Function GetBookStructure(ByVal AssemblyName As String) As CLS_BookStructure
-            Return CLS_BookStructure.Create(AssemblyName, BookName, "Interfase de recepción", "SendResultsToSuppliers:CHECK", "SendResultEmail:CHECK", "EmailForResults:CAMPO:500")
+            Return CLS_BookStructure.Create(AssemblyName, BookName, "Interfase de recepción", "SendResultsToSuppliers:CHECK", "SendResultEmail:CHECK", "EmailForResults:CAMPO:500",
+                                            "ImportPath:CAMPO:500", "ProcessedPath:CAMPO:500", "OrdenarProcesadosPor:ENTERO", "AutoStart:CHECK", "CloseWhenFinish:CHECK")
         End Function
     End Class
 End Namespace

@@ -40,8 +40,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
         Public Sub VerifyReceivedCFDRows(ByVal Crear As Boolean)
             If Not Crear Then Return
             GetReceivedBookStructure("ValidaNet").Install([GLOBAL].CONFIG.SystemConnectionString)
-            CLS_BookStructure.Create("ValidaNet", CoreFoundation.eBook.BusinessLayer.Facturak.CLS_GeneralConfigBAL.BookName, "Configuración general", "ImportedDirectory:CAMPO:500",
-                "ImportInputDirectory:CAMPO:500", "ValidateXMLforWebService:CHECK", "ValidarSoloEnSAT:CHECK", "IsPDFRequired:CHECK", "IsDigitalizadorValidaNET:CHECK").Install([GLOBAL].CONFIG.SystemConnectionString)
+            Call New CoreFoundation.eBook.BusinessLayer.Facturak.CLS_GeneralConfigBAL().GetBookStructure("ValidaNet").Install([GLOBAL].CONFIG.SystemConnectionString)
         End Sub
 
         ''' <summary>Vista con los datos de cada factura recibida que los reportes agregan.</summary>

@@ -153,12 +153,10 @@ Partial Class MyApplication
                         PerformFormatosDeImpresion(Nothing)
                         End
                     Case "63"
-                        Dim xForma = New xFEC630010
-                        xForma.ShowDialog()
+                        PerformReceivedInvoices(Nothing, "10")
                         End
                     Case "63.12"
-                        Dim xForma = New xFEC630012
-                        xForma.ShowDialog()
+                        PerformReceivedInvoices(Nothing, "12")
                         End
                     Case "82"
                         Dim xForma = New xFEC820010()
@@ -228,8 +226,7 @@ Partial Class MyApplication
                         PerformParamValidaNET(AppParams.Trim.ToUpper)
                         End
                     Case "63.14"
-                        Dim xForma = New xFEC630014()
-                        xForma.ShowDialog()
+                        PerformReceivedInvoices(Nothing, "14")
                         End
                     Case "PCAN"
                         If IO.File.Exists("CancelaNet.exe") Then

@@ -6,6 +6,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.Facturak
             VersionCFDv32 = 0
             VersionCFDv33 = 1
             VersionCFDv4 = 2
+            CFDI40 = 2
         End Enum
 
         ''' <summary>Versión de CFDI con que se factura; decide las pantallas de Facturak que se abren.</summary>
