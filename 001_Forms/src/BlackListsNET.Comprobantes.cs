@@ -21,7 +21,7 @@ using LORVAVEX.MINETRA.WinForms.Common;
 using LORVAVEX.MINETRA.WinForms.Common.Classes;
 using LORVAVEX.MINETRA.WinForms.eBook;
 
-using LORVAVEX.EVRERA.BackgroundTask;
+using LORVAVEX.PROCNASA.BackgroundTask;
 using LORVAVEX.EVRERA.Controls;
 
 using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.EntityObjects;

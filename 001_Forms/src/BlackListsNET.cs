@@ -153,7 +153,7 @@ public sealed partial class ArticleUploadForm : LORVAVEX.MINETRA.WinForms.eBookG
     {
         // The status bar item takes the form's Name, which the designer sets to "frmDatosArchivo"
         // rather than the class name.
-        FormNameBarStaticItem.Name = Name;
+        FormNameBarStaticItem.Caption = Name;
 }
 
     /// <summary>

@@ -283,7 +283,7 @@ public sealed partial class DigitalizerRibbonForm
 		this.iReport.ImageOptions.LargeImageIndex = 0;
 		this.iReport.Name = "iRMClear";
 		this.iReport.RibbonStyle = DevExpress.XtraBars.Ribbon.RibbonItemStyles.Large;
-		this.iReport.ItemClick += new DevExpress.XtraBars.ItemClickEventHandler(this.iProcess_Click);
+		this.iReport.ItemClick += new DevExpress.XtraBars.ItemClickEventHandler(this.iReport_Click);
 		//
 		//iRMDelete
 		//
@@ -292,7 +292,7 @@ public sealed partial class DigitalizerRibbonForm
 		this.iProcess.ImageOptions.LargeImageIndex = 1;
 		this.iProcess.Name = "iRMDelete";
 		this.iProcess.RibbonStyle = DevExpress.XtraBars.Ribbon.RibbonItemStyles.Large;
-		this.iProcess.ItemClick += new DevExpress.XtraBars.ItemClickEventHandler(this.iReport_Click);
+		this.iProcess.ItemClick += new DevExpress.XtraBars.ItemClickEventHandler(this.iProcess_Click);
 		//
 		//iProcess
 		//

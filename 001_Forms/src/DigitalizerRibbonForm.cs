@@ -190,10 +190,9 @@ public sealed partial class DigitalizerRibbonForm : LORVAVEX.MINETRA.WinForms.eB
 	private void iProcess_Click(object sender, ItemClickEventArgs e)
 	{
 		ArticleUploadForm objRM_ProcessForm = new ArticleUploadForm();
-		// These are the last values reported by the job's callback, or 0 if it has not reported
-		// yet.
-		objRM_ProcessForm.SetDocId(this.m_intCountProcesses);
-		objRM_ProcessForm.SetBookId(this.m_intMaxProcesses);
+		// The list's book and the RFC's row in it, as the job found them on its last run.
+		objRM_ProcessForm.SetDocId(this.m_objCLS_DigitalizadorBL.DocId);
+		objRM_ProcessForm.SetBookId(this.m_objCLS_DigitalizadorBL.BookId);
         objRM_ProcessForm.SetArticleType(this.GetArticleType());
         objRM_ProcessForm.SetRfc(this.GetRfc());
         ((Form)objRM_ProcessForm).ShowDialog();

@@ -16,4 +16,24 @@ public static class ImageResources
     {
         return new Bitmap(16, 16);
     }
+
+    public static Image GetBitmapSecondary()
+    {
+        return new Bitmap(16, 16);
+    }
+
+    public static Image GetBitmapQuinary()
+    {
+        return new Bitmap(16, 16);
+    }
+
+    public static Image GetBitmapSenary()
+    {
+        return new Bitmap(16, 16);
+    }
+
+    public static Image GetBitmapSeptenary()
+    {
+        return new Bitmap(16, 16);
+    }
 }

@@ -8,8 +8,6 @@ using System.Windows.Forms;
 using DevExpress.XtraBars;
 using DevExpress.XtraGrid.Views.Grid;
 
-using LORVAVEX.PROCNASA.Graph;
-using LORVAVEX.PROCNASA.Daos;
 using LORVAVEX.PROCNASA.Controls;
 using LORVAVEX.PROCNASA.BackgroundTask;
 
@@ -19,7 +17,6 @@ using LORVAVEX.MINETRA.WinForms.Common.Classes;
 using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.EntityObjects;
 using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.EntityObjects.Process;
 using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.BusinessLayer.Process;
-using LORVAVEX.MINETRA.Satelites.BlackListsNET.WebClient.ClientLorvavex;
 
 public sealed partial class InvoiceReportForm : eBookGeneralRibbonForm
 {
@@ -244,7 +241,7 @@ public sealed partial class InvoiceReportForm : eBookGeneralRibbonForm
                 // Both addresses are read after the recipient dialog closes, whatever button
                 // closed it.
                 _sMailFrom = _objProcessSendMail.MailFrom.Text;
-                _sMailTo = _objProcessSendMail.MailCc.Text;
+                _sMailTo = _objProcessSendMail.MailTo.Text;
 
                 // These flags repeat the ones set before the report run, so mailing runs in form
                 // mode without the server path.

@@ -162,7 +162,7 @@ partial class NodeSelectionForm
         // treeListColumn6
         // 
         this.treeListColumn6.Caption = "LDTABLENAME";
-        this.treeListColumn6.FieldName = "default";
+        this.treeListColumn6.FieldName = "LDTABLENAME";
         this.treeListColumn6.Name = "treeListColumn6";
         this.treeListColumn6.OptionsColumn.AllowEdit = false;
         // 

@@ -3,7 +3,6 @@ using System.Data;
 using System.Windows.Forms;
 using DevExpress.XtraTreeList.Nodes;
 using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.BusinessLayer.Process;
-using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.EntityObjects.Administration;
 using LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.EntityObjects.Process;
 using LORVAVEX.PROCNASA.BackgroundTask;
 using LORVAVEX.PROCNASA.Controls;
@@ -78,9 +77,8 @@ public sealed partial class NodeSelectionForm : LORVAVEX.MINETRA.WinForms.eBookG
         // its name from its own DEFAULT.
         if (ParentNode.Nodes.Count == 0)
         {
-            // The node's MODALIDAD text is put into the filter expression as-is, so it must be a
-            // valid literal on its own, such as a number.
-            DataRow[] dataRows = dtblListasNegraTable.Select("MODALIDAD = " + strLista + "");
+            // MODALIDAD is the key (CODIGO) of the node's parent.
+            DataRow[] dataRows = dtblListasNegraTable.Select("CODIGO = '" + strLista + "'");
             if (dataRows.Length != 0)
             {
                 strRuta = ConstruirConsulta(dtblListasNegraTable, dataRows[0]["MODALIDAD"].ToString()) + " → " + dataRows[0]["DEFAULT"].ToString();
@@ -96,11 +94,9 @@ public sealed partial class NodeSelectionForm : LORVAVEX.MINETRA.WinForms.eBookG
         // gives just "C".
         string strItemPath = (string.IsNullOrEmpty(strRuta) ? strDefault : strRuta + " → " + strDefault) ?? string.Empty;
 
-        // Output columns take the node's fields crosswise: MODALIDAD gets NAME and DEFAULT gets
-        // PATH. Callers read the table by this mapping.
         DataRow = OutputTable.NewRow();
-        DataRow["MODALIDAD"] = strName;
-        DataRow["DEFAULT"] = strPath;
+        DataRow["MODALIDAD"] = strLista;
+        DataRow["DEFAULT"] = strDefault;
         DataRow["NAME"] = string.IsNullOrEmpty(strNombre) ? strDefault : strNombre;
         DataRow["PATH"] = strItemPath;
         DataRow["LDTABLENAME"] = strTableName;
@@ -180,8 +176,8 @@ public sealed partial class NodeSelectionForm : LORVAVEX.MINETRA.WinForms.eBookG
             foreach (TreeListNode NodoHijo in ParentNode.Nodes)
             {
                 DataRow = OutputTable.NewRow();
-                DataRow["MODALIDAD"] = NodoHijo.GetValue("NAME").ToString();
-                DataRow["DEFAULT"] = NodoHijo.GetValue("PATH").ToString();
+                DataRow["MODALIDAD"] = NodoHijo.GetValue("MODALIDAD").ToString();
+                DataRow["DEFAULT"] = NodoHijo.GetValue("DEFAULT").ToString();
 
                 // A child that has sublists keeps its own DEFAULT as NAME. A leaf child takes the
                 // DEFAULT of the parent passed in.
@@ -238,7 +234,7 @@ public sealed partial class NodeSelectionForm : LORVAVEX.MINETRA.WinForms.eBookG
 
             string PATH = string.Empty;
 
-            DataRow[] dataRows = dt.Select("MODALIDAD = " + strItem + "");
+            DataRow[] dataRows = dt.Select("CODIGO = '" + strItem + "'");
 
             if (dataRows.Length > 0)
             {

@@ -199,18 +199,16 @@ public sealed class OptionRunner : BaseMenuOptions
                 break;
 
             case "MINETRA_BLACKLISTS_NET_GUARDAR_XMLREC_SYM":
-                if (this.m_ParameterList != null && this.m_ParameterList.Count > 1)
+                if (this.m_ParameterList != null && this.m_ParameterList.Count > 0)
                 {
-                    // The XMLREC_SYM key passes the Rec module and the PDF_SYM key passes Sym; the
-                    // module follows the code as written, not the key name.
-                    ExecuteDownloadPDF(m_ParameterList[0].ToString(), CLS_Enums_Info.InvoicesModule.Rec, m_ParameterList[1].ToString());
+                    ExecuteXML(m_ParameterList[0].ToString(), CLS_Enums_Info.InvoicesModule.Sym);
                 }
                 break;
 
             case "MINETRA_BLACKLISTS_NET_GUARDARREC_PDF_SYM":
                 if (this.m_ParameterList != null && this.m_ParameterList.Count > 1)
                 {
-                    ExecuteDownloadPDF(m_ParameterList[0].ToString(), CLS_Enums_Info.InvoicesModule.Sym, m_ParameterList[1].ToString());
+                    ExecuteDownloadPDF(m_ParameterList[0].ToString(), CLS_Enums_Info.InvoicesModule.Rec, m_ParameterList[1].ToString());
                 }
                 break;
 

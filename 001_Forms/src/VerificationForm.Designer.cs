@@ -1496,10 +1496,10 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
             EntityObjects.Process.CLS_LorvavexProcess_Info befInfo = CreateProcessInfo();
             verificationProcess = new BusinessLayer.Process.CLS_VerificationLNBL(befInfo, string.Empty);
             verificationProcess.OnCallback += VerificationProcess_OnCallback;
-            if (this.GetArticleType() == EntityObjects.CLS_Enums_Info.ArticleType.Artículo_69A) {
-                verificationProcess.LoadDefaultValues(EntityObjects.CLS_Enums_Info.OriginType.Empresa, Convert.ToInt32(EntityObjects.CLS_Enums_Info.ArticleType.Artículo_69A), this.GetVerificationType());
+            if (this.GetArticleType() == EntityObjects.CLS_Enums_Info.ArticleType.Article69) {
+                verificationProcess.LoadDefaultValues(EntityObjects.CLS_Enums_Info.OriginType.Empresa, Convert.ToInt32(EntityObjects.CLS_Enums_Info.ArticleType.Article69), this.GetVerificationType());
             } else {
-                verificationProcess.LoadDefaultValues(EntityObjects.CLS_Enums_Info.OriginType.Empresa, Convert.ToInt32(EntityObjects.CLS_Enums_Info.ArticleType.Artículo_69B), this.GetVerificationType());
+                verificationProcess.LoadDefaultValues(EntityObjects.CLS_Enums_Info.OriginType.Empresa, Convert.ToInt32(EntityObjects.CLS_Enums_Info.ArticleType.Article69B), this.GetVerificationType());
             }
             Article69BTypeComboBox.SelectedIndex = 0;
         }
@@ -1613,7 +1613,7 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
                     _with9.TimerValueLabel.Text = e.StrValue != null ? e.StrValue : string.Empty;
                     break;
                 case "Show_Amount":
-                    if (_with9.GetArticleType() == EntityObjects.CLS_Enums_Info.ArticleType.Artículo_69A) {
+                    if (_with9.GetArticleType() == EntityObjects.CLS_Enums_Info.ArticleType.Article69) {
                         _with9.Article69AGridView.Columns["MontoTotal"].DisplayFormat.FormatString = "c";
                         _with9.Article69AGridView.Columns["MontoTotal"].DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom;
                         _with9.Article69BGridView.Columns["MontoTotal"].DisplayFormat.FormatString = "c";
@@ -1665,7 +1665,7 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
                     _with9.lastRowId = e.IntValue;
                     break;
                 case "Show_Report":
-                    new LORVAVEX.MINETRA.WinForms.eBOOK.Forms.xEBR170010() {ReportSource = (System.Data.DataSet)e.Obj, RPTPath = e.StrValue}.ShowDialog();
+                    new LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBR170010() {ReportSource = (System.Data.DataSet)e.Obj, RPTPath = e.StrValue}.ShowDialog();
                     break;
                 case "Return_Section_Menu":
                     _with9.InvestigationStatusBarSubItem = new DevExpress.XtraBars.BarSubItem();

@@ -52,6 +52,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
                 Case "ENTERO" : Return "INT NULL"
                 Case "CHECK" : Return "TINYINT(1) NOT NULL DEFAULT 0"
                 Case "MEMO" : Return "TEXT NULL"
+                Case "BINARIO" : Return "LONGBLOB NULL"
                 Case Else : Return String.Format("VARCHAR({0}) NULL", If(Length > 0, Length, 255))
             End Select
         End Function

@@ -31,11 +31,11 @@ Namespace LORVAVEX.PROCNASA.Controls
         Private ReadOnly Descripcion As New Label With {.Dock = DockStyle.Top, .Height = 36}
         Private ReadOnly Barra As New System.Windows.Forms.ProgressBar With {.Dock = DockStyle.Top, .Height = 18}
 
-        Public Sub New(ByVal Ventana As Form)
+        Public Sub New(ByVal Ventana As Control)
             Me.New(Ventana, eLoadingType.Default, HorzAlignment.Center)
         End Sub
 
-        Public Sub New(ByVal Ventana As Form, ByVal Tipo As eLoadingType, ByVal Alineacion As HorzAlignment)
+        Public Sub New(ByVal Ventana As Control, ByVal Tipo As eLoadingType, ByVal Alineacion As HorzAlignment)
             Dim Texto As ContentAlignment = If(Alineacion = HorzAlignment.Near, ContentAlignment.MiddleLeft, If(Alineacion = HorzAlignment.Far, ContentAlignment.MiddleRight, ContentAlignment.MiddleCenter))
             Titulo.TextAlign = Texto
             Descripcion.TextAlign = Texto

@@ -47,8 +47,7 @@ namespace BlackListsNET.Tests
                 Assert.Equal(new[] { "69 Incumplidos|1 de 2|False", "69 No_localizados|1 de 1|True" },
                     rejilla.Rows.Cast<DataRow>().Select(r => r["COLUMN1"] + "|" + r["COLUMN3"] + "|" + r["VERIFY"]));
                 Assert.Equal(new[] { "Salmon", "0" }, marcas);
-                Assert.Single(Directory.GetFiles(e.Csv, "Incumplidos_*.csv"));
-                Assert.Single(Directory.GetFiles(e.Xml, "No_localizados_*.xml"));
+                Assert.True(File.Exists(Path.Combine(e.Csv, "Incumplidos.csv")) && File.Exists(Path.Combine(e.Xml, "No_localizados.xml")));
                 Assert.Equal(new[] { "AAA010101AAA|Alfa, S.A.", "HHO070707HH8|Horizonte" },
                     e.Tabla("SELECT RFC, Nombre FROM ListasNegrasSAT ORDER BY RFC").Rows.Cast<DataRow>().Select(r => r[0] + "|" + r[1]));
                 Assert.Equal(new[] { "Incumplidos|1|Con rechazos", "No_localizados|1|Correcta" },
@@ -74,7 +73,7 @@ namespace BlackListsNET.Tests
                     e.Tabla("SELECT TotalRegistros, TotalAltas, TotalBajas FROM BitacoraControlLN ORDER BY Id").Rows.Cast<DataRow>().Select(r => r[0] + "|" + r[1] + "|" + r[2]));
                 Assert.Equal(new[] { "69B|FAPL750505AB6", "69B|GGA060606GG7", "69B|JJU090909JJ1" },
                     e.Tabla("SELECT Articulo, RFC FROM ListasNegrasSAT ORDER BY RFC").Rows.Cast<DataRow>().Select(r => r[0] + "|" + r[1]));
-                Assert.Equal(2, Directory.GetFiles(e.Csv).Length);
+                Assert.Equal(new[] { Path.Combine(e.Csv, "Listado_Completo_69-B.csv") }, Directory.GetFiles(e.Csv));
             }
         }
 

@@ -12,7 +12,7 @@ namespace BlackListsNET.Tests
 {
     /// <summary>
     /// La estructura del libro electrónico (LISTAPROCESOS, SYM), la configuración del integrador y las notas
-    /// (CONFIG_LR, CONFIG_PBE) y el proceso de archivos duplicados (CONCENTRADO_PROCESO).
+    /// (CONFIG_LR, CONFIG_PBE) y el proceso de archivos duplicados del Integrador (CONCENTRADO_PROCESO).
     /// </summary>
     public class ProcesosTests
     {
@@ -76,25 +76,21 @@ namespace BlackListsNET.Tests
             }
         }
 
-        /// <summary>(6) CONCENTRADO_PROCESO deja el archivo más reciente de cada contenido y anota las copias.</summary>
+        /// <summary>(6) CONCENTRADO_PROCESO entrega el comando de archivos duplicados al Integrador (su sustituto lo anota).</summary>
         [Fact]
-        public void ConcentradoProceso_BorraLosDuplicados()
+        public void ConcentradoProceso_EntregaElComandoAlIntegrador()
         {
-            using (Entorno e = new Entorno())
+            string carpeta = Path.Combine(Path.GetTempPath(), "bl_programas_" + Process.GetCurrentProcess().Id);
+            Environment.SetEnvironmentVariable("PROGRAMAS_DIR", carpeta);
+            Environment.SetEnvironmentVariable("PATH", Path.Combine(Entorno.BuscarRaiz(), "stubs", "programas") + Path.PathSeparator + Environment.GetEnvironmentVariable("PATH"));
+            try
             {
-                e.InstalarLibros();
-                e.Configurar();
-                Directory.CreateDirectory(e.Csv);
-                Directory.CreateDirectory(e.Xml);
-                string viejo = Path.Combine(e.Csv, "Incumplidos_20261201080000000.csv"), nuevo = Path.Combine(e.Csv, "Incumplidos_20261210080000000.csv"), otro = Path.Combine(e.Csv, "Cancelados_20261201080000000.csv");
-                File.WriteAllText(viejo, "RFC\nAAA010101AAA\n");
-                File.WriteAllText(nuevo, "RFC\nAAA010101AAA\n");
-                File.WriteAllText(otro, "RFC\nDDI030303DD4\n");
-                File.SetLastWriteTime(viejo, new DateTime(2026, 12, 1, 8, 0, 0));
                 new OptionRunner("MINETRA_BLACKLISTS_NET_CONCENTRADO_PROCESO").PerformOption();
-                Assert.Equal(new[] { otro, nuevo }, Directory.GetFiles(e.Csv).OrderBy(x => x));
-                Assert.Equal(new[] { "Incumplidos|2026-12-01|Duplicado de Incumplidos_20261210080000000.csv" },
-                    e.Tabla("SELECT NombreLista, FechaDescarga, EstatusDescarga FROM BitacoraControlLN").Rows.Cast<DataRow>().Select(r => r[0] + "|" + ((DateTime)r[1]).ToString("yyyy-MM-dd") + "|" + r[2]));
+                Assert.Equal(new[] { "Integrador\tHeadquarter\tPRC_DUPLIFILE" }, File.ReadAllLines(Path.Combine(carpeta, "Integrador.log")));
+            }
+            finally
+            {
+                Directory.Delete(carpeta, true);
             }
         }
 
@@ -102,7 +98,7 @@ namespace BlackListsNET.Tests
         [Fact]
         public void OpcionesConDosParametros_ConUnoNoHacenNada()
         {
-            foreach (string clave in new[] { "GUARDAR_PDF", "GUARDARREC_PDF", "GUARDAR_XMLREC_SYM", "GUARDARREC_PDF_SYM" })
+            foreach (string clave in new[] { "GUARDAR_PDF", "GUARDARREC_PDF", "GUARDARREC_PDF_SYM" })
             {
                 OptionRunner opcion = new OptionRunner("MINETRA_BLACKLISTS_NET_" + clave);
                 opcion.ParameterList.Add("5");

@@ -31,6 +31,14 @@ namespace LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.BusinessLayer
                     "HoraInicio:FECHA", "HoraFin:FECHA", "TotalRegistros:ENTERO", "TotalAltas:ENTERO", "TotalBajas:ENTERO", "EstatusDescarga:CAMPO:255"),
                 CLS_BookStructure.Create(ensamble, CLS_DowloadBAL.BookName, "Contribuyentes de las listas 69 y 69-B", "Articulo:CAMPO:5", "Lista:CAMPO:100", "RFC:CAMPO:13", "Nombre:CAMPO:255",
                     "Situacion:CAMPO:100", "Archivo:CAMPO:255", "FechaCarga:FECHA"),
+                CLS_BookStructure.Create(ensamble, CLS_HistorialVerificacionArticulo69BAL.BookName, "Verificaciones de las listas", "Articulo:CAMPO:5", "Estilo:CAMPO:20", "Origen:CAMPO:20",
+                    "Modulo:CAMPO:5", "Fecha:FECHA", "HoraFin:FECHA", "TotalRFC:ENTERO", "Encontrados:ENTERO", "Enviado:FECHA"),
+                CLS_BookStructure.Create(ensamble, Process.CLS_VerificationLNBL.ResultBookName, "Resultados de las verificaciones", "IdHistorial:ENTERO", "Documento:CAMPO:13", "Nombre:CAMPO:255",
+                    "DesArtc:CAMPO:50", "DesEstatus:CAMPO:100", "EstatusInv:CHECK", "Investigacion:CAMPO:100", "Monto:NUMERICO"),
+                CLS_BookStructure.Create(ensamble, CLS_EstatusInvestigacionBAL.BookName, "Estatus de investigación", "Estatus:CAMPO:100"),
+                CLS_BookStructure.Create(ensamble, Process.CLS_VerificationLNBL.AcuseBookName, "Acuses de verificación", "IdResultado:ENTERO", "Documento:CAMPO:13", "DesArtc:CAMPO:50", "Folio:CAMPO:100", "Fecha:FECHA"),
+                CLS_BookStructure.Create(ensamble, Digitalizador.CLS_Digitalizador_BAL.BookName, "Documentos digitalizados de las listas", "BookId:ENTERO", "DocId:ENTERO", "RFC:CAMPO:13", "TipoArticulo:CHECK",
+                    "Descripcion:CAMPO:255", "FileName:CAMPO:255", "FileType:CAMPO:20", "FileSizeDoc:CAMPO:50", "Contenido:BINARIO", "Fecha:FECHA"),
                 CLS_IntegradorConfigBAL.GetBookStructure(ensamble),
                 CLS_BookStructure.Create(ensamble, Enums.FootnotesBook.MINETRA_LISTAS_CONFIG_PBE.ToString(), "Notas al pie de las listas", "Titulo:CAMPO:100", "Nota:MEMO")
             };
@@ -49,6 +57,10 @@ namespace LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.BusinessLayer
                 CLS_BookStructure.InsertarFilaPredeterminada(CLS_IntegradorConfigBAL.BookName, "Clave", conexion, "Clave", clave.ToString(), "Descripcion", "Listas 69 / 69-B", "Activo", 1);
             }
             CLS_BookStructure.InsertarFilaPredeterminada(Enums.FootnotesBook.MINETRA_LISTAS_CONFIG_PBE.ToString(), null, conexion, "Titulo", "Listas 69 y 69-B", "Nota", string.Empty);
+            foreach (string estatus in new[] { "En investigación", "Aclarado", "Todos" })
+            {
+                CLS_BookStructure.InsertarFilaPredeterminada(CLS_EstatusInvestigacionBAL.BookName, "Estatus", conexion, "Estatus", estatus);
+            }
             return libros;
         }
     }

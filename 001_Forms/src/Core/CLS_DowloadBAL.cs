@@ -68,8 +68,7 @@ namespace LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.BusinessLayer.Download
             {
                 Lista = Path.GetFileNameWithoutExtension(archivo),
                 Articulo = Regex.IsMatch(archivo, "69-?B", RegexOptions.IgnoreCase) ? "69B" : "69",
-                // Cada descarga queda en su propio archivo (lista_fecha); las copias iguales las quita PRC_DUPLIFILE.
-                Archivo = Path.Combine(esXml ? config.DirDescargaXML : config.DirDescargaCSV, string.Format("{0}_{1:yyyyMMddHHmmssfff}{2}", Path.GetFileNameWithoutExtension(archivo), inicio, Path.GetExtension(archivo)))
+                Archivo = Path.Combine(esXml ? config.DirDescargaXML : config.DirDescargaCSV, archivo)
             };
             try
             {
