@@ -69,7 +69,7 @@ Partial Public Class InvoiceValidationForm
                     Dim rowsaffected As Integer = vBLcP.PagaComprobante(oComprobanteInfo)
                     Dim oHistorialPagado As New CLS_HistorialEstatusPagadoBAL
                     Dim oHistorialPagadoInfo As New CLS_HistorialEstatusPagadoInfo
-                    Dim oEstatusPagadoBAL As New Facturak.ClS_EstatusPagadoBAL
+                    Dim oEstatusPagadoBAL As New Facturak.BusinessLayer.ClS_EstatusPagadoBAL
 
                     ' A history entry is inserted for every selected invoice, even when
                     ' PagaComprobante reports zero affected rows.

@@ -209,14 +209,14 @@ Partial Public Class InvoiceValidationForm
                 Buq_AnioxMes = New SearchMothXYear
                 Buq_AnioxMes.Location = New Point(10, 10)
                 PanelControl1.Controls.Add(Buq_AnioxMes)
-                AddHandler Buq_AnioxMes.Acept, AddressOf OnSearchYearMonthChanged
+                AddHandler Buq_AnioxMes.Acept, Sub() Search()
             End If
 
             If MetodoBusqueda = 1 Then
                 Buq_User_Fechas = New SearchUserXDate
                 Buq_User_Fechas.Location = New Point(10, 10)
                 PanelControl1.Controls.Add(Buq_User_Fechas)
-                AddHandler Buq_User_Fechas.Acept, AddressOf OnSearchDateRangeChanged
+                AddHandler Buq_User_Fechas.Acept, Sub() Search()
             End If
 
         Catch ex As Exception

@@ -88,7 +88,7 @@ Partial Public Class InvoiceValidationForm
 
                 ' These are the payment complements that refer to the UUIDs of the invoices just
                 ' loaded.
-                Dim dt3 = New BusinessLayer.Complementos.CLS_RecepcionPagosBAL().GetComprobantesByUUIDs(UUIDListFact)
+                Dim dt3 = New Facturak.BusinessLayer.Complementos.CLS_RecepcionPagosBAL().GetComprobantesByUUIDs(UUIDListFact)
 
                 Dim dtView As New DataView(dt)
                 dtView.Sort = "FOLIOSERIES,FOLIONUMBER"

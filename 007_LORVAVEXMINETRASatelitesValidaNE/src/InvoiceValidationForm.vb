@@ -63,7 +63,7 @@ Partial Public Class InvoiceValidationForm
                         InvoiceFunctions.RestoreDevexpressLayout(Me, Me.GridViewFacRec)
 
                         Dim businesslayer As New CLS_GeneralConfigBAL
-                        Dim con_general As CLS_GeneralConfigInfo
+                        Dim con_general As CoreFoundation.eBOOK.EntityObjects.Facturak.CLS_GeneralConfigInfo
 
                         con_general = businesslayer.LoadGeneralConfiguracion()
 

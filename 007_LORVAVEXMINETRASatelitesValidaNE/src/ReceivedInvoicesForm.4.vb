@@ -79,7 +79,7 @@ Partial Public Class ReceivedInvoicesForm
                     ' opens in that mode.
                     Dim EsCancelable As CLS_ComprobanteInfo.eEsCancelable = CLS_CancelacionCFDI.GetEnumEsCancelable(CLS_ComprobanteBAL.GetCfdiStatus(CStr(comp.EmisorRFC), comp.ReceptorRfc, Convert.ToDouble(comp.Total), comp.UUID).EsCancelable)
                     Using f As New xFEC830010
-                        f.OnlyBySustitution = (EsCancelable = CLS_ComprobanteInfo.eEsCancelable.OnlyBySustitution)
+                        f.OnlyBySustitution = (EsCancelable = CLS_ComprobanteInfo.eEsCancelable.CancelablePorSustitucion)
                         ' Closing the reason dialog without OK ends the whole cancellation.
                         ' Nothing has been changed at that point.
                         If Not f.ShowDialog() = DialogResult.OK Then
@@ -304,7 +304,7 @@ Partial Public Class ReceivedInvoicesForm
                     End If
                 End If
             Next
-            Dim RecepcionPagosBAL As New BusinessLayer.Complementos.CLS_RecepcionPagosBAL()
+            Dim RecepcionPagosBAL As New Facturak.BusinessLayer.Complementos.CLS_RecepcionPagosBAL()
             Dim dt2 As DataTable = RecepcionPagosBAL.GetComprobantesByUUIDs(uuids, CLS_ComprobanteInfo.eCFDDirection.RecibidasClassId)
 
             Dim v As New DataView(dt)

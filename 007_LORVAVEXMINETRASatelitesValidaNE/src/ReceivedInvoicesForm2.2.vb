@@ -257,7 +257,7 @@ Partial Public Class ReceivedInvoicesForm2
 
 
                     Using xFec = New Satelites.Facturak.eFacturasWinForms.Forms.xFEC830010
-                        xFec.OnlyBySustitution = (EsCancelable = CLS_ComprobanteInfo.eEsCancelable.Substitution)
+                        xFec.OnlyBySustitution = (EsCancelable = CLS_ComprobanteInfo.eEsCancelable.CancelablePorSustitucion)
 
                         ' Returning here still runs the Finally, which clears the selection and
                         ' refreshes the grid.

@@ -17,7 +17,6 @@ Imports LORVAVEX.MINETRA.Satelites.Facturak
 Partial Public Class ReceivedInvoicesForm2
     Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
-    Private Property SplashScreenManager1 As DevExpress.XtraSplashScreen.SplashScreenManager
 
     ''' <summary>
     ''' Emails each selected supplier a validation receipt built from the "ResultSupplierEmail"
@@ -26,7 +25,7 @@ Partial Public Class ReceivedInvoicesForm2
     ''' </summary>
     Private Sub btnEnvioAcuse_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnEnvioAcuse.ItemClick
         Try
-            Dim BAL As New BusinessLayer.Interfaces.CLS_ImportCFDBAL
+            Dim BAL As New Facturak.BusinessLayer.Interfaces.CLS_ImportCFDBAL
             Dim successSendEmail As Integer = 0
             Dim errorSendEmail As Integer = 0
             Dim uudi As String = ""
@@ -40,7 +39,7 @@ Partial Public Class ReceivedInvoicesForm2
                 ' Rows with a null UUID are skipped and counted neither as sent nor as errors.
                 If IsDBNull(DirectCast(TempGridCheckMarksSelection.GetSelectedRow(i), DataRowView)("UUID")) = False Then
                     uudi = TryCast(TempGridCheckMarksSelection.GetSelectedRow(i), DataRowView)("UUID").ToString
-                    Dim resultTable As DataTable = BusinessLayer.Interfaces.CLS_ImportCFDBAL.GetImportCFDXMLTableByUUID(uudi)
+                    Dim resultTable As DataTable = Facturak.BusinessLayer.Interfaces.CLS_ImportCFDBAL.GetImportCFDXMLTableByUUID(uudi)
                     ' Only a UUID with no lookup rows counts as an error. Rows skipped for a
                     ' missing RFC, template or email address are in neither count.
                     If resultTable.Rows.Count < 1 Then

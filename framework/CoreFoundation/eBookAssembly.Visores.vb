@@ -109,7 +109,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
                 Dim Tabla As String = New eBOOK.DataLayer.CLS_MAESTRA With {.ConnectionString = [GLOBAL].CONFIG.SystemConnectionString}.GetHeaderTableName(BookName)
                 If String.IsNullOrEmpty(Tabla) Then Return String.Empty
                 Dim Nombre As Object = SqlHelper.ExecuteScalar(String.Format("SELECT FileName FROM {0} WHERE BookId = @p0 AND RecordId = @p1 AND FieldName = @p2 AND FileName LIKE @p3 ORDER BY Id DESC", Tabla),
-                                                               [GLOBAL].CONFIG.SystemConnectionString, BookId, RecordId, FieldName, "%." & Extension)
+                                                               [GLOBAL].CONFIG.SystemConnectionString, BookId, RecordId, FieldName, If(Extension = "E", "%", "%." & Extension))
                 Return If(Nombre Is Nothing OrElse IsDBNull(Nombre), String.Empty, CStr(Nombre))
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_FileFieldAttachmentBAL.GetFileName: {0}", ex.Message))

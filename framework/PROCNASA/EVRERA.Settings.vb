@@ -16,6 +16,12 @@ Namespace LORVAVEX.EVRERA
                 PROCNASA.[GLOBAL].CONFIG = value
             End Set
         End Property
+        ''' <summary>El usuario de la sesión de PROCNASA.[GLOBAL].</summary>
+        Public ReadOnly Property gUsuario As PROCNASA.Classes.CLS_USUARIO
+            Get
+                Return PROCNASA.[GLOBAL].gUsuario
+            End Get
+        End Property
     End Module
 End Namespace
 

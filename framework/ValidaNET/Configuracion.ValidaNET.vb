@@ -37,7 +37,7 @@ End Namespace
 
 Namespace LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer
     ''' <summary>El satélite en uso: su nombre y versión (los que el programa anota al iniciar).</summary>
-    Public Class CLS_SatelliteBAL
+    Partial Public Class CLS_SatelliteBAL
         Public ReadOnly Property Name As String = [GLOBAL].SateliteProductName
         Public ReadOnly Property Version As String = [GLOBAL].SateliteProductVersion
     End Class

@@ -74,6 +74,15 @@ Namespace LORVAVEX.MINETRA.WinForms.Common
     Public Class EditItem
         Public Property Caption As String
         Public Property EditValue As Object
+        ''' <summary>EditValue como fecha.</summary>
+        Public Property DateTime As Date
+            Get
+                Return CDate(EditValue)
+            End Get
+            Set(value As Date)
+                EditValue = value
+            End Set
+        End Property
     End Class
 
     ''' <summary>Búsqueda por año y mes: sus dos editores y Acept, que avisa cuando el usuario acepta.</summary>
@@ -99,12 +108,18 @@ Namespace LORVAVEX.MINETRA.WinForms.Common
         Inherits UserControl
         Public ReadOnly Property FHAINIBarEditItem As New EditItem With {.Caption = "Del", .EditValue = Date.Today.AddDays(1 - Date.Today.Day)}
         Public ReadOnly Property FHAFINBarEditItem As New EditItem With {.Caption = "Al", .EditValue = Date.Today}
-        Public ReadOnly Property UsrTextEdit As New TextEdit With {.Width = 80, .Dock = DockStyle.Left}
+        ''' <summary>Usuario que importó las facturas: el primero, vacío, es cualquiera.</summary>
+        Public ReadOnly Property UsrTextEdit As New LookUpEdit With {.Width = 80, .Dock = DockStyle.Left}
         Public Event Acept As EventHandler
         Public Sub New()
             Dim Inicio As New DateTimePicker With {.Value = CDate(FHAINIBarEditItem.EditValue), .Width = 100, .Dock = DockStyle.Left, .Format = DateTimePickerFormat.Short}
             Dim Fin As New DateTimePicker With {.Value = CDate(FHAFINBarEditItem.EditValue), .Width = 100, .Dock = DockStyle.Left, .Format = DateTimePickerFormat.Short}
             Dim Aceptar As New Button With {.Text = "Buscar", .Name = "Aceptar", .Dock = DockStyle.Left}
+            Dim Usuarios As DataTable = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("SELECT '' AS Login UNION ALL SELECT usu_USULogin FROM cat_usuarios", PROCNASA.[GLOBAL].CONFIG.EstuderConnectionString)
+            UsrTextEdit.Properties.DataSource = Usuarios
+            UsrTextEdit.Properties.DisplayMember = "Login"
+            UsrTextEdit.Properties.ValueMember = "Login"
+            AddHandler Load, Sub(s, e) UsrTextEdit.EditValue = String.Empty
             AddHandler Inicio.ValueChanged, Sub(s, e) FHAINIBarEditItem.EditValue = Inicio.Value.Date
             AddHandler Fin.ValueChanged, Sub(s, e) FHAFINBarEditItem.EditValue = Fin.Value.Date
             AddHandler Aceptar.Click, Sub(s, e) RaiseEvent Acept(Me, EventArgs.Empty)

@@ -12,7 +12,7 @@ Namespace LORVAVEX.MINETRA.WinForms
     ''' de estado con el nombre de la ventana y el mensaje del programa. Cada pantalla agrega sus páginas, grupos y
     ''' controles en su diseñador.
     ''' </summary>
-    Public Class eBookGeneralRibbonForm
+    Partial Public Class eBookGeneralRibbonForm
         Inherits XtraForm
 
 #Region "Controles"
@@ -66,7 +66,7 @@ Namespace LORVAVEX.MINETRA.WinForms
         ''' <summary>
         ''' Muestra el mensaje en la barra de estado al momento, aunque el programa siga ocupado.
         ''' </summary>
-        Public Sub SetProgramMessage(ByVal Mensaje As String)
+        Public Sub SetProgramMessage(Optional ByVal Mensaje As String = "")
             Me.ProgramMessageBarStaticItem.Caption = Mensaje
             If Me.IsHandleCreated Then StatusDock.Refresh()
         End Sub
