@@ -181,7 +181,7 @@ Partial Public Class InvoiceValidationForm
             .ImportDirectionComboBoxEdit.Properties.ReadOnly = True
             .ShowDialog()
             'Inicia Busqueda de Proveedores
-            Search()
+            bEnableEvents = True : Search()
           End With
         End Using
       Catch ex As Exception

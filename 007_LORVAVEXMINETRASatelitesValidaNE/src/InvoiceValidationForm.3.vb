@@ -340,7 +340,7 @@ Partial Public Class InvoiceValidationForm
                                 vComprobantesNOEncontradosSat.ToString & " comprobantes NO encontrados en el SAT." & vbCrLf &
                                 "Los comprobantes han sido actualizados en base a la información del SAT, de la siguiente manera: " & vbCrLf &
                                 vComprobantesValidados.ToString & " comprobantes cancelados en SAT." & vbCrLf &
-                                vComprobantesValidados.ToString & " comprobantes cancelados en el Sistema." & vbCrLf,
+                                vComprobantesCanceladosSistema.ToString & " comprobantes cancelados en el Sistema." & vbCrLf,
                                 "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 

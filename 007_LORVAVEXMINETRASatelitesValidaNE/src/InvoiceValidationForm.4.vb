@@ -173,6 +173,7 @@ Partial Public Class InvoiceValidationForm
             MetodoBusqueda = Configurar_Formulario_BAL.MetodoBusquedaActual("XFEC630016")
 
             Dim CorrespondeTable As DataTable = (New CLS_RecepcionPagosBAL()).GetComprobantesByUUIDs("''''''")
+            _paymentsTable = CorrespondeTable
 
             If MetodoBusqueda = 0 Then
                 dt = clsComprobanteBAL.GetComprobantesTable3("eFact_ReceivedCFD", 0, 0)
@@ -393,9 +394,9 @@ Partial Public Class InvoiceValidationForm
                         For Each column As DevExpress.XtraGrid.Columns.GridColumn In GridViewFacRec.VisibleColumns
                             If column.FieldName <> "CheckMarkSelection" Then
                                 If column.FieldName = "IMAGE" Then
-                                    oDataRow("Pagado") = GridViewFacRec.GetRowCellValue(i, column.FieldName)
+                                    oDataRow("Pagado") = CType(TempGridCheckMarksSelection.GetSelectedRow(i), DataRowView)(column.FieldName)
                                 Else
-                                    oDataRow(column.FieldName) = GridViewFacRec.GetRowCellValue(i, column.FieldName)
+                                    oDataRow(column.FieldName) = CType(TempGridCheckMarksSelection.GetSelectedRow(i), DataRowView)(column.FieldName)
                                 End If
                             End If
                         Next

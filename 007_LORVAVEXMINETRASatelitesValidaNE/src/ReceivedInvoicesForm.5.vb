@@ -512,7 +512,7 @@ Partial Public Class ReceivedInvoicesForm
                                     ComprobantesNoEncontradosSat.ToString & " comprobantes NO encontrados en el SAT." & vbCrLf &
                                     "Los comprobantes han sido actualizados en base a la información del SAT, de la siguiente manera: " & vbCrLf &
                                     ComprobantesCanceladosSAT.ToString & " comprobantes cancelados en SAT." & vbCrLf &
-                                    ComprobantesCanceladosSAT.ToString & " comprobantes cancelados en el Sistema." & vbCrLf &
+                                    ComprobantesCanceladosSistema.ToString & " comprobantes cancelados en el Sistema." & vbCrLf &
                                     "Los PAGOS han sido actualizados en base a la información del SAT, de la siguiente manera: " & vbCrLf &
                                     PagosCanceladosSAT.ToString & " pagos cancelados en el SAT" & vbCrLf &
                                     PagosCanceladosSistema.ToString & " pagos cancelados en el Sistema" & vbCrLf &

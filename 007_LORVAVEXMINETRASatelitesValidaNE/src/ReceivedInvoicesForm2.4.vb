@@ -278,7 +278,7 @@ Partial Public Class ReceivedInvoicesForm2
 
                 ProgressPanel1.Visible = False
 
-                MessageBox.Show("El proceso de validación ha finalizado, se encontraron: " + vbNewLine + vComprobantesCancelSAT.ToString + " comprobantes cancelados en SAT." + vbCrLf + vComprobantesCancelSistema.ToString + " comprobantes cancelados en el Sistema." + vbCrLf + vComprobantesNOEncontradosSAT.ToString + " comprobantes NO encontrados en el SAT." + vbCrLf + "Los comprobantes han sido actualizados en base a la información del SAT, de la siguiente manera: " + vbNewLine + vComprobantesCancelSAT.ToString + " comprobantes cancelados en SAT." + vbCrLf + vComprobantesCancelSAT.ToString + " comprobantes cancelados en el Sistema." + vbCrLf, "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show("El proceso de validación ha finalizado, se encontraron: " + vbNewLine + vComprobantesCancelSAT.ToString + " comprobantes cancelados en SAT." + vbCrLf + vComprobantesCancelSistema.ToString + " comprobantes cancelados en el Sistema." + vbCrLf + vComprobantesNOEncontradosSAT.ToString + " comprobantes NO encontrados en el SAT." + vbCrLf + "Los comprobantes han sido actualizados en base a la información del SAT, de la siguiente manera: " + vbNewLine + vComprobantesCancelSAT.ToString + " comprobantes cancelados en SAT." + vbCrLf + vComprobantesCancelSistema.ToString + " comprobantes cancelados en el Sistema." + vbCrLf, "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Informacion ", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -89,17 +89,21 @@ Namespace LORVAVEX.MINETRA.WinForms.Common
     Public Class SearchMothXYear
         Inherits UserControl
         Public ReadOnly Property YearBarEditItem As New EditItem With {.Caption = "Año", .EditValue = Date.Today.Year}
-        Public ReadOnly Property MonthBarEditItem As New EditItem With {.Caption = "Mes", .EditValue = Date.Today.Month}
+        ''' <summary>El nombre del mes ("enero" ... "diciembre").</summary>
+        Public ReadOnly Property MonthBarEditItem As New EditItem With {.Caption = "Mes", .EditValue = Meses(Date.Today.Month - 1)}
+        Private Shared ReadOnly Meses As String() = New Globalization.CultureInfo("es-MX").DateTimeFormat.MonthNames.Take(12).ToArray
         Public Event Acept As EventHandler
         Public Sub New()
             Dim Anio As New NumericUpDown With {.Minimum = 2000, .Maximum = 2100, .Value = Date.Today.Year, .Width = 70, .Dock = DockStyle.Left}
-            Dim Mes As New NumericUpDown With {.Minimum = 1, .Maximum = 12, .Value = Date.Today.Month, .Width = 50, .Dock = DockStyle.Left}
+            Dim Mes As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Width = 90, .Dock = DockStyle.Left}
+            Mes.Items.AddRange(Meses)
+            Mes.SelectedIndex = Date.Today.Month - 1
             Dim Aceptar As New Button With {.Text = "Buscar", .Name = "Aceptar", .Dock = DockStyle.Left}
             AddHandler Anio.ValueChanged, Sub(s, e) YearBarEditItem.EditValue = CInt(Anio.Value)
-            AddHandler Mes.ValueChanged, Sub(s, e) MonthBarEditItem.EditValue = CInt(Mes.Value)
+            AddHandler Mes.SelectedIndexChanged, Sub(s, e) MonthBarEditItem.EditValue = CStr(Mes.SelectedItem)
             AddHandler Aceptar.Click, Sub(s, e) RaiseEvent Acept(Me, EventArgs.Empty)
             Controls.AddRange(New Control() {Aceptar, Mes, Anio})
-            Size = New Drawing.Size(240, 28)
+            Size = New Drawing.Size(280, 28)
         End Sub
     End Class
 

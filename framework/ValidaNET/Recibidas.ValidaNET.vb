@@ -31,7 +31,11 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
             Return CLS_BookStructure.Create(AssemblyName, ReceivedBookName, "Facturas recibidas", "UUID:CAMPO:36", "VERSION:CAMPO:5", "Serie:CAMPO:25", "Folio:CAMPO:40",
                 "InvoiceDate:FECHA", "EmisorRFC:CAMPO:13", "EmisorRazonSocial:CAMPO:255", "ReceptorRFC:CAMPO:13", "ReceptorRazonSocial:CAMPO:255", "SubTotal:NUMERICO",
                 "TotalAmount:NUMERICO", "Currency:CAMPO:3", "MetodoDePago:CAMPO:3", "FormaPago:CAMPO:3", "CondicionesPago:CAMPO:200", "TipoDeComprobante:CAMPO:1",
-                "CFDXML:MEMO", "FileName:CAMPO:255", "IsValid:CHECK", "MENSAJE:MEMO", "IsCancelled:CHECK", "FHA_ALTA:FECHA", "USUARIO:CAMPO:50")
+                "CFDXML:MEMO", "FileName:CAMPO:255", "IsValid:CHECK", "MENSAJE:MEMO", "IsCancelled:CHECK", "FHA_ALTA:FECHA", "USUARIO:CAMPO:50",
+                "ValInterna:CHECK", "Comentario:CAMPO:500", "Referencia:CAMPO:100", "EstadoPagado:ENTERO", "IsInGuardata:CHECK", "IsCancelledSAT:CHECK", "CancelledOn:FECHA",
+                "CancelledOnSAT:FECHA", "IsCancelledInGuardata:CHECK", "IsPaid:CHECK", "IsProgramado:CHECK", "PaidOn:FECHA", "EstatusSAT:CAMPO:20", "FechaActualizacionSAT:FECHA",
+                "AcuseCancelacion:MEMO", "DocSAP:CAMPO:50", "MonSAP:CAMPO:10", "ImporteSAP:NUMERICO", "Iva:NUMERICO", "IvaRetenido:NUMERICO", "IsrRetenido:NUMERICO", "TasaIVA:NUMERICO",
+                "NumeroControl:CAMPO:50", "NumeroOrden:CAMPO:50", "NumeroRemision:CAMPO:50", "SatReport:CAMPO:500", "SerieId:ENTERO", "PDFFile:CAMPO:500")
         End Function
 
         ''' <summary>

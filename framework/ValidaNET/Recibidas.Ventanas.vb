@@ -248,11 +248,12 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
         ''' </summary>
         Private Function Recibidas(ByVal Libro As String, ByVal Condicion As String, ParamArray Valores() As Object) As DataTable
             CLS_ReceivedComprobanteBAL.GetReceivedBookStructure("ValidaNet").Install(ConnectionString)
+            SqlHelper.ExecuteNonQuery(String.Format("CREATE VIEW IF NOT EXISTS eFact_SRecibidas09 AS SELECT * FROM {0}", CLS_BookStructure.GetTableName(Libro, ConnectionString)), ConnectionString)
             Dim BookId As Integer = New CLS_Book With {.ConnectionString = ConnectionString}.GetBookId(Libro)
             Dim Sql As String = String.Format("SELECT r.Id AS NUM_DOC, r.FHA_ALTA, r.USUARIO, CASE r.TipoDeComprobante WHEN 'I' THEN 'Ingreso' WHEN 'E' THEN 'Egreso' WHEN 'P' THEN 'Pago' " &
                 "WHEN 'T' THEN 'Traslado' WHEN 'N' THEN 'Nómina' ELSE r.TipoDeComprobante END AS TYPEDESCRIPTION, s.Email AS EMAIL, r.Serie AS FOLIOSERIES, r.Folio AS FOLIONUMBER, " &
                 "r.InvoiceDate AS INVOICEDATE, r.InvoiceDate AS FECHATIMBRADO, s.Id AS EMISORCLAVE, r.EmisorRFC AS EMISORRFC, r.EmisorRazonSocial AS EMISORNAME, r.SubTotal AS SUBTOTAL, " &
-                "r.SubTotal - r.TotalAmount + COALESCE(r.Iva, 0) - COALESCE(r.IvaRetenido, 0) - COALESCE(r.IsrRetenido, 0) AS DESCUENTO, COALESCE(r.Iva, 0) AS IVA, " &
+                "0.0 AS DESCUENTO, COALESCE(r.Iva, r.TotalAmount - r.SubTotal) AS IVA, " &
                 "COALESCE(r.IvaRetenido, 0) AS IVARETENIDO, COALESCE(r.IsrRetenido, 0) AS ISRRETENIDO, r.TotalAmount AS TOTAL, r.IsInGuardata AS ISSENT, r.IsCancelled AS ISCANCELLED, " &
                 "r.IsCancelledSAT AS ISCANCELLEDSAT, @p{0} AS BOOKID, r.Currency AS MONEDA, r.DocSAP AS DOCSAP, r.MonSAP AS MONSAP, r.ImporteSAP AS IMPORTESAP, r.ValInterna AS VALINTERNA, " &
                 "1 AS PARIDAD, '' AS DEPARTAMENTO, r.IsInGuardata AS ISINGUARDATA, r.IsPaid AS IMAGE, r.IsProgramado AS ISPROGRAMADO, r.IsPaid AS ISPAID, r.PaidOn AS PAIDON, " &

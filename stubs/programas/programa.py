@@ -1,6 +1,7 @@
 #!/usr/bin/env python3
 """Stand-in for the MINETRA programs that BlackListsNET hands work to and that are not part of this project
-(the Integrador, OptimizarDescarga, OptimizarDescargaComplemento): each name here is a link to this script.
+(the Integrador, OptimizarDescarga, OptimizarDescargaComplemento; for ValidaNET the digitiser,
+InterfazDigitalizador and InterfaseDigitalizacion): each name here is a link to this script.
 It does none of their work: it appends one line "name<TAB>arguments..." to <name>.log in the folder
 $PROGRAMAS_DIR (default .data/programas under the work tree) and ends with code 0.
 """
