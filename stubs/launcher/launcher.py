@@ -1,5 +1,6 @@
 #!/usr/bin/env python3
-"""Stand-in for the MINETRA launcher's named-pipe server for headless options (OPCIONCN086).
+"""Stand-in for the MINETRA launcher's named-pipe servers for headless options: CancelaNET's OPCIONCN086 (pipe
+"cancelanetProc") and ValidaNET's CHKAUTO (pipe "ConnectionServer", messages "[PROGRESS]n" and "[ERROR]:text").
 
 The launcher creates the pipe "cancelanetProc", starts CancelaNet with the option and reads the progress that
 the option writes into the pipe as ASCII text ("ProgressPercent:n", or an error text), with no separator
@@ -23,8 +24,8 @@ srv = socket.socket(socket.AF_UNIX, socket.SOCK_STREAM)
 srv.bind(path)
 srv.listen(1)
 print("listening on " + path, file=sys.stderr, flush=True)
-# A message is "ProgressPercent:n" or any other text up to the next "ProgressPercent:".
-message = re.compile(r"ProgressPercent:\d+|(?:(?!ProgressPercent:).)+", re.S)
+# A message is "ProgressPercent:n", "[PROGRESS]n" or any other text up to the next of those.
+message = re.compile(r"ProgressPercent:\d+|\[PROGRESS\]\d+|(?:(?!ProgressPercent:|\[PROGRESS\]).)+", re.S)
 try:
     while True:
         con, _ = srv.accept()
