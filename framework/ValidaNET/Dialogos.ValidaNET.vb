@@ -173,3 +173,43 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
         End Sub
     End Class
 End Namespace
+
+Namespace ImportCore.Import
+    ''' <summary>Avance de una importación a Guardata.</summary>
+    Public Class ImportMessagesDto
+        Public Property Title As String
+        Public Property Description As String
+    End Class
+End Namespace
+
+Namespace LORVAVEX.MINETRA.Satelites.Facturak.Business.Guardata
+    ''' <summary>Importación de archivos XML al archivo de comprobantes de Guardata (libro gMaestra de la conexión dada).</summary>
+    Public Class CLS_ImportationBAL
+        Private ReadOnly ConnectionString As String
+        Public Event OnProgressChange(ByVal Message As Global.ImportCore.Import.ImportMessagesDto)
+
+        Public Sub New(ByVal ConnectionString As String)
+            Me.ConnectionString = ConnectionString
+        End Sub
+
+        ''' <summary>Archiva cada XML que aún no está (por su UUID); regresa los errores, vacío cuando no hubo.</summary>
+        Public Function Start(ByVal Archivos As List(Of String)) As String
+            Dim Errores As New System.Text.StringBuilder
+            For i As Integer = 0 To Archivos.Count - 1
+                RaiseEvent OnProgressChange(New Global.ImportCore.Import.ImportMessagesDto With {.Title = String.Format("Importando {0} de {1}", i + 1, Archivos.Count), .Description = Path.GetFileName(Archivos(i))})
+                Try
+                    Dim x As XElement = XElement.Load(Archivos(i))
+                    Dim Timbre = x.Descendants.FirstOrDefault(Function(e) e.Name.LocalName = "TimbreFiscalDigital")
+                    Dim Emisor = x.Elements.FirstOrDefault(Function(e) e.Name.LocalName = "Emisor"), Receptor = x.Elements.FirstOrDefault(Function(e) e.Name.LocalName = "Receptor")
+                    If Timbre Is Nothing Then Throw New Exception("no está timbrado")
+                    CLS_BookStructure.InsertarFilaPredeterminada("gMaestra", "UUID", ConnectionString, "UUID", CStr(Timbre.@UUID).ToUpper, "XML", x.ToString, "Origen", "Proveedores",
+                        "TipoComprobante", CStr(x.@TipoDeComprobante), "RFCEmisor", CStr(Emisor?.@Rfc), "RFCReceptor", CStr(Receptor?.@Rfc), "RazonSocialEmisor", CStr(Emisor?.@Nombre),
+                        "Serie", CStr(x.@Serie), "Folio", CStr(x.@Folio), "Total", Val(CStr(x.@Total)))
+                Catch ex As Exception
+                    Errores.AppendLine(String.Format("{0}: {1}", Path.GetFileName(Archivos(i)), ex.Message))
+                End Try
+            Next
+            Return Errores.ToString
+        End Function
+    End Class
+End Namespace

@@ -295,3 +295,67 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks
         End Function
     End Class
 End Namespace
+
+Namespace LORVAVEX.MINETRA.Satelites.Facturak
+    Partial Public Class CLS_ComprobanteInfo
+        ''' <summary>Estado ante el SAT de la última consulta.</summary>
+        Public Property EstatusSAT As String
+        Public Property IsInGuardata As Boolean
+    End Class
+End Namespace
+
+Namespace LORVAVEX.MINETRA.Satelites.Facturak.eFacturasWinForms
+    ''' <summary>Formato con que se muestra primero la vista previa.</summary>
+    Public Enum PrintableFile
+        PNG = 0
+        XML = 1
+        PDF = 2
+    End Enum
+End Namespace
+
+Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
+    Partial Public Class CLS_ComprobanteBAL
+        ''' <summary>Facturas del libro del año y mes dados (la búsqueda de la primera ventana de recibidas).</summary>
+        Public Function GetComprobantesTable(ByVal Libro As String, ByVal Anio As Integer, ByVal Mes As Integer) As DataTable
+            Return GetComprobantesTable3(Libro, Anio, Mes)
+        End Function
+
+        ''' <summary>Facturas del libro del rango de fechas y del usuario dados (la búsqueda de la segunda ventana de recibidas).</summary>
+        Public Function GetComprobantesTable2(ByVal Libro As String, ByVal Inicio As String, ByVal Fin As String, ByVal Usuario As String) As DataTable
+            Return GetComprobantesTable3(Libro, Inicio, Fin, Usuario)
+        End Function
+
+        ''' <summary>Filas del libro (su tabla de encabezados) que cumplen la condición, con la llave pedida.</summary>
+        Public Function GetDBTable(ByVal Libro As String, ByVal Llave As String, ByVal Condicion As String) As DataTable
+            Return SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE {1} ORDER BY {2}", Tabla(Libro), Condicion, Llave), [GLOBAL].CONFIG.SystemConnectionString)
+        End Function
+
+        ''' <summary>Nombre del archivo anexo al campo del documento; vacío cuando no tiene.</summary>
+        Public Function GetUploadPDFFileName(ByVal BookId As Integer, ByVal Id As Integer, ByVal Campo As String, ByVal ConnectionString As String) As String
+            Return New CLS_FileFieldAttachmentBAL().GetFileName(BookId, "pdf", Id, Campo)
+        End Function
+
+        ''' <summary>Anexa el PDF al campo del documento.</summary>
+        Public Sub UploadPDFFILe(ByVal BookId As Integer, ByVal Id As Integer, ByVal Campo As String, ByVal Archivo As String, ByVal ConnectionString As String)
+            Call New CLS_FileFieldAttachmentBAL().UploadFile(BookId, "E", Id, Campo, If([GLOBAL].gUsuario Is Nothing, String.Empty, [GLOBAL].gUsuario.Iniciales), Archivo)
+        End Sub
+    End Class
+End Namespace
+
+Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Complementos
+    Partial Public Class CLS_RecepcionPagosBAL
+        ''' <summary>Los pagos de las facturas con los UUID de la lista, en el libro del sentido dado (recibidas).</summary>
+        Public Function GetComprobantesByUUIDs(ByVal UUIDs As String, ByVal Direccion As CLS_ComprobanteInfo.eCFDDirection) As DataTable
+            Return GetComprobantesByUUIDs(UUIDs)
+        End Function
+    End Class
+End Namespace
+
+Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
+    Partial Public Class CLS_ImportCFDBAL
+        ''' <summary>Envía a los proveedores el acuse de validación de las facturas de la sesión.</summary>
+        Public Sub EnviaAcuseAProveedores()
+            Call New eFacturasWinForms.CLS_ImportCFD().SendResultsToSuppliers(ImportCFDXMLTable)
+        End Sub
+    End Class
+End Namespace
