@@ -75,5 +75,3 @@ CREATE PROCEDURE IF NOT EXISTS spReporteDeImportacion()
   SELECT Id, Sesion, FileName, UUID, EmisorRFC, IsValid, Imported, ResultMessage FROM ImportCFD ORDER BY Id DESC;
 INSERT INTO Reportes (Nombre, Descripcion, Procedimiento)
   SELECT 'ReporteDeImportacion', 'Importaciones realizadas', 'spReporteDeImportacion' FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM Reportes WHERE Nombre = 'ReporteDeImportacion');
--- The received invoices of the "Recibidas" series, under the book name the first received-invoice screen reads.
-INSERT IGNORE INTO MAESTRA (Nombre, Descripcion, TablaEncabezado) VALUES ('eFact_SRecibidas09', 'Facturas recibidas (serie Recibidas)', 'eFact_ReceivedCFD');

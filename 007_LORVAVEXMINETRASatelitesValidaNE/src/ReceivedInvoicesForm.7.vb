@@ -142,7 +142,7 @@ Partial Public Class ReceivedInvoicesForm
                                         ' The Using block disposes the report once it is
                                         ' exported. This happens before the PDF is attached
                                         ' and later deleted.
-                                        Using rptDoc As ReportDocument = LORVAVEX.MINETRA.WinForms.eBook.CLS_Report.LoadRPT(ReportBAL.GetRPTFilePath(rptFolder, ReportInfo.Id), paramFields, CONFIG.SystemConnectionString)
+                                        Using rptDoc As ReportDocument = LORVAVEX.MINETRA.WinForms.eBook.CLS_Report.LoadRPT(ReportBAL.GetRPTFilePath(rptFolder, ReportInfo.Id), paramFields, SystemConnectionString)
                                             rptDoc.ExportToDisk(ExportFormatType.PortableDocFormat, rptPath)
                                         End Using
 

@@ -175,7 +175,7 @@ Partial Class ReceivedInvoicesForm
         YearLabelControl = New DevExpress.XtraEditors.LabelControl()
         SearchBarButtonItem = New DevExpress.XtraEditors.SimpleButton()
         bbtnAutoFilter = New DevExpress.XtraBars.BarButtonItem()
-        SplashScreenManager1 = New DevExpress.XtraSplashScreen.SplashScreenManager(Me, GetType(LORVAVEX.MINETRA.WinForms.WaitForm1), True, True)
+        SplashScreenManager1 = New DevExpress.XtraSplashScreen.SplashScreenManager(Me, GetType(eFacturasWinForms.WaitForm1), True, True)
         CachedRpt_Fctrk_CFDsListado1 = New CachedRpt_Fctrk_CFDsListado()
         XtraProgressControl1 = New XtraProgressControl()
         CachedRpt_Fctrk_CFDsListado2 = New CachedRpt_Fctrk_CFDsListado()

@@ -17,6 +17,7 @@ Imports LORVAVEX.MINETRA.Satelites.Facturak
 Partial Public Class ReceivedInvoicesForm2
     Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
+    Private Property SplashScreenManager1 As DevExpress.XtraSplashScreen.SplashScreenManager
 
     ''' <summary>
     ''' Emails each selected supplier a validation receipt built from the "ResultSupplierEmail"

@@ -141,7 +141,7 @@ Partial Class ReceivedInvoicesForm2
         Me.MonthBarEditItem = New DevExpress.XtraEditors.DateEdit()
         Me.UsrTextEdit = New DevExpress.XtraEditors.LookUpEdit()
         Me.bbtnAutoFilter = New DevExpress.XtraBars.BarButtonItem()
-        Me.SplashScreenManager1 = New DevExpress.XtraSplashScreen.SplashScreenManager(Me, GetType(LORVAVEX.MINETRA.WinForms.WaitForm1), True, True)
+        Me.SplashScreenManager1 = New DevExpress.XtraSplashScreen.SplashScreenManager(Me, GetType(LORVAVEX.MINETRA.Satelites.Facturak.eFacturasWinForms.WaitForm1), True, True)
         Me.CachedRpt_Fctrk_CFDsListado1 = New LORVAVEX.MINETRA.Satelites.Facturak.CachedRpt_Fctrk_CFDsListado()
         Me.XtraProgressControl1 = New LORVAVEX.MINETRA.WinForms.XtraProgressControl()
         Me.CachedRpt_Fctrk_CFDsListado2 = New LORVAVEX.MINETRA.Satelites.Facturak.CachedRpt_Fctrk_CFDsListado()

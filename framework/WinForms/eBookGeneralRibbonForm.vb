@@ -66,7 +66,7 @@ Namespace LORVAVEX.MINETRA.WinForms
         ''' <summary>
         ''' Muestra el mensaje en la barra de estado al momento, aunque el programa siga ocupado.
         ''' </summary>
-        Public Sub SetProgramMessage(Optional ByVal Mensaje As String = "")
+        Public Sub SetProgramMessage(ByVal Mensaje As String)
             Me.ProgramMessageBarStaticItem.Caption = Mensaje
             If Me.IsHandleCreated Then StatusDock.Refresh()
         End Sub

@@ -16,27 +16,3 @@ Namespace BusinessLayer
         End Class
     End Namespace
 End Namespace
-
-Namespace BusinessLayer
-    ''' <summary>Las facturas recibidas con el nombre que les dan las ventanas de ValidaNET.</summary>
-    Public Class CLS_ReceivedComprobanteBAL
-        Inherits Facturak.BusinessLayer.CLS_ReceivedComprobanteBAL
-    End Class
-
-    ''' <summary>Los permisos con el nombre que les dan las ventanas de ValidaNET.</summary>
-    Public Class CLS_PermissionBAL
-        Inherits Facturak.BusinessLayer.CLS_PermissionBAL
-    End Class
-
-    ''' <summary>Las series con el nombre que les dan las ventanas de ValidaNET.</summary>
-    Public Class CLS_SerieBAL
-        Inherits Facturak.BusinessLayer.CLS_SerieBAL
-    End Class
-
-    Namespace Interfaces
-        ''' <summary>La importación de CFD con el nombre que le dan las ventanas de ValidaNET.</summary>
-        Public Class CLS_ImportCFDBAL
-            Inherits Facturak.BusinessLayer.Interfaces.CLS_ImportCFDBAL
-        End Class
-    End Namespace
-End Namespace

@@ -114,23 +114,22 @@ Namespace My
         ''' <summary>
         ''' Abre la ventana de facturas recibidas de la versión cuyo nombre (xFEC6300 + Codigo) lleva el código: 11
         ''' ReceivedInvoicesForm, 13 ReceivedInvoicesForm2, 16 InvoiceValidationForm; un código sin versión aquí abre la
-        ''' más completa, InvoiceValidationForm.
+        ''' más completa, InvoiceValidationForm. Una versión que no está en este ensamble se avisa.
         ''' </summary>
         Private Sub PerformReceivedInvoices(ByVal sender As Object, ByVal Codigo As String)
-            Dim frm As Form
-            Select Case Codigo
-                Case "11" : frm = New ReceivedInvoicesForm
-                Case "13" : frm = New ReceivedInvoicesForm2
-                Case Else : frm = New InvoiceValidationForm
-            End Select
-            Using frm
+            Dim Nombre As String = If(Codigo = "11", "ReceivedInvoicesForm", If(Codigo = "13", "ReceivedInvoicesForm2", "InvoiceValidationForm"))
+            Dim Tipo As Type = GetType(MyApplication).Assembly.GetType(String.Format("LORVAVEX.MINETRA.Satelites.ValidaNET.{0}", Nombre))
+            If Tipo Is Nothing Then
+                MessageBox.Show(String.Format("La ventana de facturas recibidas xFEC6300{0} ({1}) no está en esta versión de ValidaNET.", Codigo, Nombre), "ValidaNET", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Return
+            End If
+            Using frm As Form = CType(Activator.CreateInstance(Tipo), Form)
                 frm.ShowDialog()
             End Using
         End Sub
 
-        ''' <summary>CEA2: la primera versión de la ventana (xFEC630011).</summary>
         Private Sub PerformReceivedInvoices2(ByVal sender As Object)
-            PerformReceivedInvoices(sender, "11")
+            PerformReceivedInvoices(sender, "13")
         End Sub
 
         Private Sub PerformReceivedInvoicesBancoBase()

@@ -2,7 +2,7 @@ Imports System.Collections.Specialized
 Imports System.Net
 Imports System.Text
 
-Namespace LORVAVEX.MINETRA.Satelites.Facturak.ConsultaCFDI
+Namespace ConsultaCFDI
     ''' <summary>Respuesta del servicio de consulta de CFDI del SAT.</summary>
     Public Class Acuse
         Public Property CodigoEstatus As String
