@@ -35,14 +35,6 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
     End Class
 End Namespace
 
-Namespace LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer
-    ''' <summary>El satélite en uso: su nombre y versión (los que el programa anota al iniciar).</summary>
-    Public Class CLS_SatelliteBAL
-        Public ReadOnly Property Name As String = [GLOBAL].SateliteProductName
-        Public ReadOnly Property Version As String = [GLOBAL].SateliteProductVersion
-    End Class
-End Namespace
-
 Namespace LORVAVEX.MINETRA.WinForms.Chk_Net.Forms
     ''' <summary>Selector de proyectos (eBook.Proyectos): ProjectInfo es el elegido al aceptar.</summary>
     Public Class xCNC120011

@@ -331,12 +331,6 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
         End Function
     End Class
 
-
-    Public Class CLS_SubsetInfo
-        Public Property Id As Integer
-        Public Property Nombre As String
-    End Class
-
     Public Class CLS_ListanegraBAL
         Public ReadOnly Property ConnectionString As String
             Get
@@ -398,11 +392,11 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Complementos
         Public Sub RepSubFacPagosRecibidos()
             Reporte("SubFacPagosRecibidos", "GetCFDIRecibido")
         End Sub
-        Public Function GetOrCreateSubsetPagosRecibidos() As CLS_SubsetInfo
+        Public Function GetOrCreateSubsetPagosRecibidos() As CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo
             CLS_BookStructure.InsertarFilaPredeterminada("RecPagosSubset", "Nombre", [GLOBAL].CONFIG.SystemConnectionString, "Nombre", "PagosRecibidos")
             Dim Id As Object = SqlHelper.ExecuteScalar(String.Format("SELECT Id FROM {0} WHERE Nombre = 'PagosRecibidos'", CLS_BookStructure.GetTableName("RecPagosSubset", [GLOBAL].CONFIG.SystemConnectionString)),
                                                        [GLOBAL].CONFIG.SystemConnectionString)
-            Return New CLS_SubsetInfo With {.Id = CInt(Id), .Nombre = "PagosRecibidos"}
+            Return New CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_SubsetInfo With {.Id = CInt(Id), .Nombre = "PagosRecibidos"}
         End Function
         Public Sub AddBotonesVisualesToSubsetPagosRecibidos(ByVal SubsetId As Integer)
             For Each Boton As String In {"VXMLRECPAG", "VRECPAG", "EXPXMLRECPAG", "EXPPDFRECPAG", "IMP2GDTRECPAG", "EXPORTLINEALRECPAG"}
