@@ -55,6 +55,6 @@ Public Class ImportacionTests
         Assert.False(File.Exists(Path.Combine(Carpeta, "A_valido.xml")))
         Assert.True(Directory.GetFiles(Path.Combine(Configuracion.RaizDelRepositorio, ".data", "smtp")).Length >= Correos + 2)
         Dim Avance As String = File.ReadAllText(Path.Combine(Configuracion.RaizDelRepositorio, ".data", "serverzero", "b9f2ea22-3cac-44ec-915d-421b6c28981c.log"))
-        Assert.Contains("RESP|", Avance)
+        Assert.Contains("HELLO|", Avance)
     End Sub
 End Class
