@@ -7,6 +7,11 @@ Imports LORVAVEX.PROCNASA
 Imports LORVAVEX.PROCNASA.DataAccess
 
 Namespace LORVAVEX.MINETRA.Satelites.Facturak.eFacturasWinForms
+    ''' <summary>La ventana de espera con el nombre que le da Facturak.</summary>
+    Public Class WaitForm1
+        Inherits WinForms.WaitForm1
+    End Class
+
     ''' <summary>Pide un texto; Valor trae el actual y regresa el capturado con OK.</summary>
     Public NotInheritable Class CLS_Prompt
         Public Shared Function Show(ByVal Titulo As String, ByVal Etiqueta As String, ByRef Valor As String) As DialogResult
