@@ -155,7 +155,7 @@ Public Class ReceivedCbbImportForm
             Dim vendorBook As String = New CLS_Book().GetBook("eSupplier").HeaderTableName
             ' Only suppliers whose num_doc is greater than 0 are offered, read from the header
             ' table of the "eSupplier" book.
-            Dim drResult As DataRow = Funciones.ayudaF4x_(SqlHelper.ExecuteDatatable(String.Format("select RFC, RazonSocial from {0} where (num_doc>0);", vendorBook), [GLOBAL].CONFIG.CONN_STRING_BOOK), "", "Ayuda Proveedores", "RFC", "RFC", "RazonSocial", "Razon Social", "", "", "", "")
+            Dim drResult As DataRow = Funciones.ayudaF4x_(SqlHelper.ExecuteDatatable(String.Format("select RFC, RazonSocial from {0} where (num_doc>0);", vendorBook), GLOBAL.CONFIG.CONN_STRING_BOOK), "", "Ayuda Proveedores", "RFC", "RFC", "RazonSocial", "Razon Social", "", "", "", "")
             ' With no row returned, RFC and Razon Social keep what they had.
             If drResult IsNot Nothing Then
                 txtRfc.Text = CStr(drResult("RFC"))

@@ -97,7 +97,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
     ''' <summary>
     ''' Archivos anexos a los campos de los documentos (libro ArchivosAdjuntos).
     ''' </summary>
-    Partial Public Class CLS_FileFieldAttachmentBAL
+    Public Class CLS_FileFieldAttachmentBAL
         Public Const BookName As String = "ArchivosAdjuntos"
 
         ''' <summary>

@@ -237,7 +237,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.eFacturasWinForms
     ''' <summary>
     ''' Funciones de Facturak sobre sus comprobantes que usa la cancelación.
     ''' </summary>
-    Partial Public Class CLS_Invoices
+    Public Class CLS_Invoices
         ''' <summary>
         ''' Comprobante recibido con el UUID; Nothing cuando no está o el proyecto no tiene el libro de recibidos.
         ''' </summary>
@@ -254,7 +254,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.eFacturasWinForms
     ''' <summary>
     ''' Enlace de Facturak con el archivo de comprobantes de Guardata (el proyecto de la configuración general).
     ''' </summary>
-    Partial Public Class CLS_Interface2Guardata
+    Public Class CLS_Interface2Guardata
         ''' <summary>
         ''' Comprobante archivado en Guardata con el UUID; Nothing cuando no está o el proyecto de Guardata no tiene archivo.
         ''' </summary>

@@ -6,7 +6,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak
     ''' <summary>
     ''' Operación de venta que se va a facturar: folio, cliente y conceptos.
     ''' </summary>
-    Partial Public Class CLS_OperacionInfo
+    Public Class CLS_OperacionInfo
         Public Property Id As Integer
         Public Property Serie As String
         Public Property Folio As String

@@ -34,7 +34,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.Entity
     ''' <summary>
     ''' El comprobante del archivo de Guardata con el nombre que le da Facturak.
     ''' </summary>
-    Partial Public Class CLS_gMaestraInfo
+    Public Class CLS_gMaestraInfo
         Inherits Guardata.Core.EntityObjects.CLS_gMaestraInfo
     End Class
 End Namespace
@@ -43,7 +43,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.Business
     ''' <summary>
     ''' Consultas de Facturak al archivo de comprobantes de Guardata.
     ''' </summary>
-    Partial Public Class CLS_gMaestraBAL
+    Public Class CLS_gMaestraBAL
         Public Const BookName As String = "gMaestra"
         Private _ConnectionString As String
 

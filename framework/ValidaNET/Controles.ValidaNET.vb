@@ -74,15 +74,6 @@ Namespace LORVAVEX.MINETRA.WinForms.Common
     Public Class EditItem
         Public Property Caption As String
         Public Property EditValue As Object
-        ''' <summary>El valor como fecha.</summary>
-        Public Property DateTime As Date
-            Get
-                Return CDate(EditValue)
-            End Get
-            Set(value As Date)
-                EditValue = value
-            End Set
-        End Property
     End Class
 
     ''' <summary>Búsqueda por año y mes: sus dos editores y Acept, que avisa cuando el usuario acepta.</summary>
@@ -108,8 +99,7 @@ Namespace LORVAVEX.MINETRA.WinForms.Common
         Inherits UserControl
         Public ReadOnly Property FHAINIBarEditItem As New EditItem With {.Caption = "Del", .EditValue = Date.Today.AddDays(1 - Date.Today.Day)}
         Public ReadOnly Property FHAFINBarEditItem As New EditItem With {.Caption = "Al", .EditValue = Date.Today}
-        ''' <summary>Usuario que importó las facturas (LOGIN, ID); al inicio el usuario firmado.</summary>
-        Public ReadOnly Property UsrTextEdit As New LookUpEdit With {.Width = 100, .Dock = DockStyle.Left}
+        Public ReadOnly Property UsrTextEdit As New TextEdit With {.Width = 80, .Dock = DockStyle.Left}
         Public Event Acept As EventHandler
         Public Sub New()
             Dim Inicio As New DateTimePicker With {.Value = CDate(FHAINIBarEditItem.EditValue), .Width = 100, .Dock = DockStyle.Left, .Format = DateTimePickerFormat.Short}
@@ -119,10 +109,6 @@ Namespace LORVAVEX.MINETRA.WinForms.Common
             AddHandler Fin.ValueChanged, Sub(s, e) FHAFINBarEditItem.EditValue = Fin.Value.Date
             AddHandler Aceptar.Click, Sub(s, e) RaiseEvent Acept(Me, EventArgs.Empty)
             Controls.AddRange(New Control() {Aceptar, Fin, Inicio, UsrTextEdit})
-            UsrTextEdit.Properties.DataSource = PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("SELECT usu_USULogin AS LOGIN, usu_USUId AS ID FROM cat_usuarios ORDER BY usu_USULogin", PROCNASA.[GLOBAL].CONFIG.EstuderConnectionString)
-            UsrTextEdit.Properties.DisplayMember = "LOGIN"
-            UsrTextEdit.Properties.ValueMember = "ID"
-            If PROCNASA.[GLOBAL].gUsuario IsNot Nothing Then UsrTextEdit.EditValue = PROCNASA.[GLOBAL].gUsuario.ID
             Size = New Drawing.Size(380, 28)
         End Sub
     End Class

@@ -60,7 +60,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
     ''' lo leído del XML, el resultado de cada validación (CFDStruct, Folios, BasicContent, ...), IsValid,
     ''' ResultMessage e Imported.
     ''' </summary>
-    Partial Public Class CLS_ImportCFDBAL
+    Public Class CLS_ImportCFDBAL
         Private Shared ReadOnly Cfdi As XNamespace = "http://www.sat.gob.mx/cfd/4"
         Private Shared ReadOnly Tfd As XNamespace = "http://www.sat.gob.mx/TimbreFiscalDigital"
         Private ReadOnly ImportedDirectory As String
@@ -278,7 +278,7 @@ End Namespace
 
 Namespace LORVAVEX.MINETRA.Satelites.Facturak.eFacturasWinForms
     ''' <summary>Avisos de la importación de CFD.</summary>
-    Partial Public Class CLS_ImportCFD
+    Public Class CLS_ImportCFD
         ''' <summary>Envía a cada proveedor (EmisorEmail) el resultado de sus facturas, con la plantilla ResultSupplierEmail.</summary>
         Public Sub SendResultsToSuppliers(ByVal Tabla As DataTable)
             For Each Grupo In Tabla.Rows.Cast(Of DataRow).Where(Function(r) Not String.IsNullOrWhiteSpace(Convert.ToString(r("EmisorEmail")))).GroupBy(Function(r) CStr(r("EmisorEmail")))

@@ -51,7 +51,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks
         End Function
     End Class
 
-    Partial Public Class CLS_Currency
+    Public Class CLS_Currency
         Public Const BookName As String = "Currency"
         Public Function GetBookStructure(ByVal AssemblyName As String) As CLS_BookStructure
             Return CLS_BookStructure.Create(AssemblyName, BookName, "Monedas", "Clave:CAMPO:3", "Descripcion:CAMPO:100", "Decimales:ENTERO")
@@ -116,7 +116,7 @@ End Namespace
 
 Namespace LORVAVEX.MINETRA.CoreFoundation.Estuder.BusinessLayer
     ''' <summary>Configuración del cliente en Estuder: clave y valor (la imagen de fondo de la ventana principal, ...).</summary>
-    Partial Public Class CLS_ClientConfiguration
+    Public Class CLS_ClientConfiguration
         ''' <summary>Guarda el archivo de la imagen de fondo cuando no hay una ya configurada.</summary>
         Public Sub InstallBackgroundImage(ByVal FileName As String)
             SqlHelper.ExecuteNonQuery("INSERT INTO ClientConfiguration (Clave, Valor) SELECT @p0, @p1 FROM DUAL WHERE NOT EXISTS (SELECT 1 FROM ClientConfiguration WHERE Clave = @p0)",
@@ -152,19 +152,6 @@ Namespace LORVAVEX.PROCNASA.BusinessLayer
 End Namespace
 
 Namespace LORVAVEX.MINETRA.Satelites.Facturak
-    ''' <summary>Estatus de pago de los comprobantes recibidos (semáforo).</summary>
-    Partial Public Class ClS_EstatusPagadoBAL
-        Public Const BookName As String = "EstatusPagado"
-        Public Function GetEstatusPagadoBookStructure(ByVal AssemblyName As String) As CoreFoundation.eBook.BusinessLayer.CLS_BookStructure
-            Return CoreFoundation.eBook.BusinessLayer.CLS_BookStructure.Create(AssemblyName, BookName, "Estatus de pago", "Nombre:CAMPO:100", "Color:CAMPO:20")
-        End Function
-        Public Sub InstallDefaultValues()
-            For Each Estatus As String In {"Estatus Programado", "Estatus Pagado", "Remover Estatus"}
-                CoreFoundation.eBook.BusinessLayer.CLS_BookStructure.InsertarFilaPredeterminada(BookName, "Nombre", [GLOBAL].CONFIG.SystemConnectionString, "Nombre", Estatus)
-            Next
-        End Sub
-    End Class
-
     Partial Public Class CLS_OperacionBAL
         ''' <summary>Amplía la clave de producto de las prefacturas (detalle de la operación) a 100 caracteres.</summary>
         Public Sub AlterFieldClaveProductoToPrefacturas()
@@ -297,15 +284,27 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
         End Sub
     End Class
 
+    ''' <summary>Estatus de pago de los comprobantes recibidos (semáforo).</summary>
+    Public Class ClS_EstatusPagadoBAL
+        Public Const BookName As String = "EstatusPagado"
+        Public Function GetEstatusPagadoBookStructure(ByVal AssemblyName As String) As CLS_BookStructure
+            Return CLS_BookStructure.Create(AssemblyName, BookName, "Estatus de pago", "Nombre:CAMPO:100", "Color:CAMPO:20")
+        End Function
+        Public Sub InstallDefaultValues()
+            For Each Estatus As String In {"Estatus Programado", "Estatus Pagado", "Remover Estatus"}
+                CLS_BookStructure.InsertarFilaPredeterminada(BookName, "Nombre", [GLOBAL].CONFIG.SystemConnectionString, "Nombre", Estatus)
+            Next
+        End Sub
+    End Class
 
-    Partial Public Class CLS_HistorialEstatusPagadoBAL
+    Public Class CLS_HistorialEstatusPagadoBAL
         Public Function GetBookStructure(ByVal AssemblyName As String) As CLS_BookStructure
             Return CLS_BookStructure.Create(AssemblyName, "HistorialEstatusPagado", "Historial de estatus de pago", "UUID:CAMPO:36", "Estatus:CAMPO:100", "Usuario:CAMPO:50", "Fecha:FECHA")
         End Function
     End Class
 
     ''' <summary>Configuración de las ventanas: el método de búsqueda y los componentes de cada una.</summary>
-    Partial Public Class CLS_Configurar_Formulario_BAL
+    Public Class CLS_Configurar_Formulario_BAL
         Public Const BookName As String = "ConfFormulario"
         Public Function GetConf_FormularioBookStructure(ByVal AssemblyName As String) As CLS_BookStructure
             Return CLS_BookStructure.Create(AssemblyName, BookName, "Configuración de ventanas", "Formulario:CAMPO:50", "Componente:CAMPO:100", "Valor:CAMPO:100", "Estatus:CHECK")
@@ -361,7 +360,7 @@ End Namespace
 
 Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Complementos
     ''' <summary>Complemento de recepción de pagos de las facturas recibidas: sus libros, reportes y subconjunto.</summary>
-    Partial Public Class CLS_RecepcionPagosBAL
+    Public Class CLS_RecepcionPagosBAL
         Public Function GetBookStructure(ByVal AssemblyName As String) As CLS_BookStructure
             Return CLS_BookStructure.Create(AssemblyName, "RecPagos", "Pagos recibidos", "UUID:CAMPO:36", "FechaPago:FECHA", "FormaPago:CAMPO:3", "Moneda:CAMPO:3", "Monto:NUMERICO")
         End Function

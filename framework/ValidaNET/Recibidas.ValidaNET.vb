@@ -31,9 +31,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
             Return CLS_BookStructure.Create(AssemblyName, ReceivedBookName, "Facturas recibidas", "UUID:CAMPO:36", "VERSION:CAMPO:5", "Serie:CAMPO:25", "Folio:CAMPO:40",
                 "InvoiceDate:FECHA", "EmisorRFC:CAMPO:13", "EmisorRazonSocial:CAMPO:255", "ReceptorRFC:CAMPO:13", "ReceptorRazonSocial:CAMPO:255", "SubTotal:NUMERICO",
                 "TotalAmount:NUMERICO", "Currency:CAMPO:3", "MetodoDePago:CAMPO:3", "FormaPago:CAMPO:3", "CondicionesPago:CAMPO:200", "TipoDeComprobante:CAMPO:1",
-                "CFDXML:MEMO", "FileName:CAMPO:255", "IsValid:CHECK", "MENSAJE:MEMO", "IsCancelled:CHECK", "FHA_ALTA:FECHA", "USUARIO:CAMPO:50",
-                "ValInterna:CHECK", "Comentario:CAMPO:500", "Referencia:CAMPO:100", "EstadoPagado:ENTERO", "PaidOn:FECHA", "IsInGuardata:CHECK", "IsCancelledInGuardata:CHECK",
-                "IsCancelledSAT:CHECK", "CancelledOn:FECHA", "CancelledOnSAT:FECHA", "DocSAP:CAMPO:50", "MonSAP:CAMPO:10", "ImporteSAP:CAMPO:30", "PDFFile:CAMPO:500")
+                "CFDXML:MEMO", "FileName:CAMPO:255", "IsValid:CHECK", "MENSAJE:MEMO", "IsCancelled:CHECK", "FHA_ALTA:FECHA", "USUARIO:CAMPO:50")
         End Function
 
         ''' <summary>
@@ -51,9 +49,10 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
                                                     CLS_BookStructure.GetTableName(ReceivedBookName, [GLOBAL].CONFIG.SystemConnectionString)), [GLOBAL].CONFIG.SystemConnectionString)
         End Sub
 
-        ''' <summary>Columnas que las ventanas de recibidas editan: validación interna, comentario, referencia, estatus de pago, SAT.</summary>
+        ''' <summary>Columnas que las ventanas de recibidas editan: validación interna, comentario, referencia, estatus de pago.</summary>
         Public Sub Addcolumns()
-            GetReceivedBookStructure("ValidaNet").Install([GLOBAL].CONFIG.SystemConnectionString)
+            CLS_BookStructure.Create("ValidaNet", ReceivedBookName, "Facturas recibidas", "ValInterna:CHECK", "Comentario:CAMPO:500", "Referencia:CAMPO:100",
+                                     "EstadoPagado:ENTERO", "IsInGuardata:CHECK").Install([GLOBAL].CONFIG.SystemConnectionString)
         End Sub
 
         ''' <summary>Series "Recibidas" (facturas recibidas) y "RECPAG" (pagos recibidos), cada una con su libro.</summary>

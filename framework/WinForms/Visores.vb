@@ -22,7 +22,7 @@ Namespace LORVAVEX.MINETRA.WinForms.eBook
     ''' <summary>
     ''' Reportes del libro de reportes.
     ''' </summary>
-    Partial Public Class CLS_Report
+    Public Class CLS_Report
         ''' <summary>
         ''' Ejecuta el procedimiento del reporte con los parámetros en orden y muestra sus filas en una ventana
         ''' modal. Destino 0 es la vista previa en pantalla, el único destino que tiene el sustituto.
@@ -219,7 +219,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.eFacturasWinForms
     ''' <summary>
     ''' Vista previa de una factura (ver la nota del sustituto al inicio del archivo).
     ''' </summary>
-    Partial Public NotInheritable Class CLS_FacturaPreview
+    Public NotInheritable Class CLS_FacturaPreview
         Private Shared ReadOnly Formatos() As String = {"Representación impresa", "XML"}
 
         ''' <summary>Vista previa con la lista de formatos para elegir; FormatoId es el que se muestra primero.</summary>

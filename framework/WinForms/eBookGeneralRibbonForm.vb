@@ -12,7 +12,7 @@ Namespace LORVAVEX.MINETRA.WinForms
     ''' de estado con el nombre de la ventana y el mensaje del programa. Cada pantalla agrega sus páginas, grupos y
     ''' controles en su diseñador.
     ''' </summary>
-    Partial Public Class eBookGeneralRibbonForm
+    Public Class eBookGeneralRibbonForm
         Inherits XtraForm
 
 #Region "Controles"

@@ -7,7 +7,7 @@ Namespace LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.DefaultBooks
     ''' <summary>
     ''' Datos de la compañía emisora.
     ''' </summary>
-    Partial Public Class CLS_CompaniaInfo
+    Public Class CLS_CompaniaInfo
         Public Property Id As Integer
         Public Property Rfc As String
         Public Property RazonSocial As String
