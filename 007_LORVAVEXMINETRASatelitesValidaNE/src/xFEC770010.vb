@@ -92,8 +92,8 @@ Public Class xFEC770010
             .ISAUTO = False,
             .SERVER0 = False,
             .FORM = False,
-            .SERVER0IP = "localhost",
-            .SERVER0PORT = 3578
+            .SERVER0IP = PROCNASA.GLOBAL.CONFIG.SERVER0IP,
+            .SERVER0PORT = PROCNASA.GLOBAL.CONFIG.SERVER0PORT
         }
 
         Return ObjProcess

@@ -10,6 +10,8 @@ Namespace LORVAVEX.PROCNASA.BusinessLayer
         Public Property LicenseCode As String = String.Empty
         ''' <summary>Equipo de Server Zero (SERVER0IP en Config99.xml).</summary>
         Public Property SERVER0IP As String = String.Empty
+        ''' <summary>Puerto de Server Zero (SERVER0PORT en Config99.xml; 3578 cuando no está).</summary>
+        Public Property SERVER0PORT As Integer = 3578
         ''' <summary>Dirección base del servicio de las listas 69 y 69-B del SAT (ServicioListasSAT en Config99.xml).</summary>
         Public Property UrlServicioListas As String = String.Empty
     End Class

@@ -65,6 +65,7 @@ Namespace LORVAVEX.PROCNASA.BusinessLayer
                 UrlServicioLicencias = If(x.Element("ServicioLicencias")?.Value, String.Empty)
                 ProjectCode = If(x.Element("Proyecto")?.Value, String.Empty)
                 SERVER0IP = If(x.Element("SERVER0IP")?.Value, String.Empty)
+                SERVER0PORT = CInt(If(x.Element("SERVER0PORT")?.Value, "3578"))
                 UrlServicioListas = If(x.Element("ServicioListasSAT")?.Value, String.Empty)
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_Config99.Read: {0}", ex.Message))

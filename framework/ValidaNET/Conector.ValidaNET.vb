@@ -8,13 +8,22 @@ Imports LORVAVEX.PROCNASA
 Imports LORVAVEX.PROCNASA.DataAccess
 
 Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
-    ''' <summary>Layout de las facturas recibidas para el sistema contable (DORVOVIK).</summary>
+    ''' <summary>Layout de las facturas recibidas para el sistema contable (DORVOVIK): las columnas de la rejilla del conector.</summary>
     Public Class CLS_DorvovikBAL
-        ''' <summary>Facturas recibidas válidas con fecha en el periodo (la final incluida).</summary>
+        ''' <summary>
+        ''' Facturas recibidas válidas con fecha en el periodo (la final incluida), una por renglón; las cuentas, la
+        ''' operación y los impuestos del asiento van en blanco, para capturarse (la ida y vuelta por Excel).
+        ''' </summary>
         Public Function GetLayoutFromReceived(ByVal FechaInicial As DateTime, ByVal FechaFinal As DateTime) As DataTable
-            Return SqlHelper.ExecuteDatatable(String.Format("SELECT EmisorRFC AS RFC, EmisorRazonSocial AS RazonSocial, UUID, Serie, Folio, InvoiceDate AS Fecha, SubTotal, TotalAmount AS Total, Currency AS Moneda, " &
-                                                            "MetodoDePago, FormaPago FROM {0} WHERE IsValid = 1 AND InvoiceDate >= @p0 AND InvoiceDate < @p1 ORDER BY InvoiceDate",
-                                                            SqlHelper.GetHeaderTableName(CLS_ReceivedComprobanteBAL.ReceivedBookName)), [GLOBAL].CONFIG.SystemConnectionString, FechaInicial.Date, FechaFinal.Date.AddDays(1))
+            Dim Cuentas As String = String.Join(", ", {"CuentaBancaria", "CuentaMayor1", "CuentaAuxiliar1", "Importe1", "CuentaMayor2", "CuentaAuxiliar2", "Importe2", "CuentaMayor3", "Importe3", "Operacion",
+                                                       "Naturaleza1", "Base1", "Tipo1", "Cuota1", "Naturaleza2", "Base2", "Tipo2", "Cuota2", "Naturaleza3", "Base3", "Tipo3", "Cuota3"}.Select(Function(c) "'' AS " & c))
+            Return SqlHelper.ExecuteDatatable(String.Format("SELECT MONTH(r.InvoiceDate) AS Mes, YEAR(r.InvoiceDate) AS Anio, '' AS Carpeta, '' AS Area, p.Id AS NoProveedor, r.EmisorRazonSocial AS RazonSocial, " &
+                                                            "r.EmisorRFC AS RFC, r.Referencia, '' AS TipoCompra, '' AS LiquidacionFactura, r.Currency AS Divisa, r.InvoiceDate AS FechaEmision, " &
+                                                            "r.FHA_ALTA AS FechaRecepcion, '' AS Concepto, r.UUID AS ReferenciaFiscal, r.TotalAmount AS Importe, r.MetodoDePago AS MetodoPago, " &
+                                                            "r.InvoiceDate AS FechaVencimiento, {2} FROM {0} r LEFT JOIN {1} p ON p.Rfc = r.EmisorRFC " &
+                                                            "WHERE r.IsValid = 1 AND r.InvoiceDate >= @p0 AND r.InvoiceDate < @p1 ORDER BY r.InvoiceDate",
+                                                            SqlHelper.GetHeaderTableName(CLS_ReceivedComprobanteBAL.ReceivedBookName), SqlHelper.GetHeaderTableName(CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_SupplierBAL.BookName), Cuentas),
+                                              [GLOBAL].CONFIG.SystemConnectionString, FechaInicial.Date, FechaFinal.Date.AddDays(1))
         End Function
     End Class
 
