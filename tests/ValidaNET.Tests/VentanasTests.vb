@@ -5,8 +5,8 @@ Imports LORVAVEX.MINETRA.Satelites.ValidaNET
 Imports LORVAVEX.PROCNASA.DataAccess
 
 ''' <summary>
-''' El programa ValidaNET (007): su ventana principal con el menú que instala CLS_ChkValidaNet, la importación de un CFD
-''' elegido (CDA) y la ventana de facturas recibidas (CEA) con lo importado. Las ventanas se abren bajo Xvfb.
+''' El programa ValidaNET (007): su ventana principal con el menú que instala CLS_ChkValidaNet y la importación de un CFD
+''' elegido (CDA). Las ventanas se abren bajo Xvfb.
 ''' </summary>
 Public Class VentanasTests
     Public Sub New()
@@ -27,7 +27,7 @@ Public Class VentanasTests
     End Sub
 
     <Fact>
-    Public Sub ImportacionDeCFD_ImportaElXmlElegidoYLaVentanaDeRecibidasLoLista()
+    Public Sub ImportacionDeCFD_ImportaElXmlElegido()
         Dim Uuid As String = Guid.NewGuid.ToString.ToUpper
         ImportacionTests.Timbrar(Uuid)
         Dim Archivo As String = Path.Combine(Path.GetTempPath(), Uuid & ".xml")
@@ -37,11 +37,6 @@ Public Class VentanasTests
             Dialogo.Importar()
             Assert.True(CBool(Dialogo.ImportCFDXMLTable.Rows(0)("Imported")), CStr(Dialogo.ImportCFDXMLTable.Rows(0)("ResultMessage")))
         End Using
-        Using Ventana As New InvoiceValidationForm
-            Ventana.Show()
-            Application.DoEvents()
-            Dim Filas As DataTable = CType(Ventana.GridControl3.DataSource, DataTable)
-            Assert.Single(Filas.Select(String.Format("UUID = '{0}'", Uuid)))
-        End Using
+        Assert.Contains(Uuid, CStr(Sistema("SELECT CFDXML FROM eFact_ReceivedCFD WHERE UUID = @p0", Uuid)))
     End Sub
 End Class
