@@ -16,10 +16,10 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
         ''' </summary>
         Public Function GetLayoutFromReceived(ByVal FechaInicial As DateTime, ByVal FechaFinal As DateTime) As DataTable
             Dim Cuentas As String = String.Join(", ", {"CuentaBancaria", "CuentaMayor1", "CuentaAuxiliar1", "Importe1", "CuentaMayor2", "CuentaAuxiliar2", "Importe2", "CuentaMayor3", "Importe3", "Operacion",
-                                                       "Naturaleza1", "Base1", "Tipo1", "Cuota1", "Naturaleza2", "Base2", "Tipo2", "Cuota2", "Naturaleza3", "Base3", "Tipo3", "Cuota3"}.Select(Function(c) "'' AS " & c))
-            Return SqlHelper.ExecuteDatatable(String.Format("SELECT MONTH(r.InvoiceDate) AS Mes, YEAR(r.InvoiceDate) AS Anio, '' AS Carpeta, '' AS Area, p.Id AS NoProveedor, r.EmisorRazonSocial AS RazonSocial, " &
-                                                            "r.EmisorRFC AS RFC, r.Referencia, '' AS TipoCompra, '' AS LiquidacionFactura, r.Currency AS Divisa, r.InvoiceDate AS FechaEmision, " &
-                                                            "r.FHA_ALTA AS FechaRecepcion, '' AS Concepto, r.UUID AS ReferenciaFiscal, r.TotalAmount AS Importe, r.MetodoDePago AS MetodoPago, " &
+                                                       "Naturaleza1", "Base1", "Tipo1", "Cuota1", "Naturaleza2", "Base2", "Tipo2", "Cuota2", "Naturaleza3", "Base3", "Tipo3", "Cuota3"}.Select(Function(c) "CAST(NULL AS CHAR(50)) AS " & c))
+            Return SqlHelper.ExecuteDatatable(String.Format("SELECT MONTH(r.InvoiceDate) AS Mes, YEAR(r.InvoiceDate) AS Anio, CAST(NULL AS CHAR(50)) AS Carpeta, CAST(NULL AS CHAR(50)) AS Area, CAST(p.Id AS CHAR(10)) AS NoProveedor, r.EmisorRazonSocial AS RazonSocial, " &
+                                                            "r.EmisorRFC AS RFC, r.Referencia, CAST(NULL AS CHAR(50)) AS TipoCompra, CAST(NULL AS CHAR(50)) AS LiquidacionFactura, r.Currency AS Divisa, r.InvoiceDate AS FechaEmision, " &
+                                                            "r.FHA_ALTA AS FechaRecepcion, CAST(NULL AS CHAR(50)) AS Concepto, r.UUID AS ReferenciaFiscal, r.TotalAmount AS Importe, r.MetodoDePago AS MetodoPago, " &
                                                             "r.InvoiceDate AS FechaVencimiento, {2} FROM {0} r LEFT JOIN {1} p ON p.Rfc = r.EmisorRFC " &
                                                             "WHERE r.IsValid = 1 AND r.InvoiceDate >= @p0 AND r.InvoiceDate < @p1 ORDER BY r.InvoiceDate",
                                                             SqlHelper.GetHeaderTableName(CLS_ReceivedComprobanteBAL.ReceivedBookName), SqlHelper.GetHeaderTableName(CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_SupplierBAL.BookName), Cuentas),
