@@ -153,10 +153,12 @@ Partial Class MyApplication
                         PerformFormatosDeImpresion(Nothing)
                         End
                     Case "63"
-                        PerformReceivedInvoices(Nothing, "10")
+                        Dim xForma = New xFEC630010
+                        xForma.ShowDialog()
                         End
                     Case "63.12"
-                        PerformReceivedInvoices(Nothing, "12")
+                        Dim xForma = New xFEC630012
+                        xForma.ShowDialog()
                         End
                     Case "82"
                         Dim xForma = New xFEC820010()
@@ -226,7 +228,8 @@ Partial Class MyApplication
                         PerformParamValidaNET(AppParams.Trim.ToUpper)
                         End
                     Case "63.14"
-                        PerformReceivedInvoices(Nothing, "14")
+                        Dim xForma = New xFEC630014()
+                        xForma.ShowDialog()
                         End
                     Case "PCAN"
                         If IO.File.Exists("CancelaNet.exe") Then
