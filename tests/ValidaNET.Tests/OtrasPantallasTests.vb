@@ -31,7 +31,9 @@ Public Class OtrasPantallasTests
         Try
             Environment.CurrentDirectory = Carpeta
             Thread.CurrentThread.CurrentCulture = New CultureInfo("es-MX")
-            Using frm As New ValidaNetConnectorForm With {.SourceDataFrom = ValidaNetConnectorForm.TypeSource.ValidaNET}
+            Dim Rfc As String = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_CompaniaBAL().GetCompaniaInfo().Rfc.Trim
+            Dim Archivo As String = Path.Combine(Carpeta, "VaNT_" & Rfc & "_.txt"), Propuesto As New List(Of String)
+            Using frm As New ValidaNetConnectorForm With {.SourceDataFrom = ValidaNetConnectorForm.TypeSource.ValidaNET}, Reloj = Responder(frm, Function(f) Guardar(f, Archivo, Propuesto) OrElse Cerrar(f))
                 frm.Show()
                 frm.dtpFechaInicio.EditValue = #3/1/2003#
                 frm.dtpFechaFinal.EditValue = #3/31/2003#
@@ -40,21 +42,14 @@ Public Class OtrasPantallasTests
                 Assert.Equal(1160.0, CDbl(Fila("Importe")))
                 Assert.Equal("PRO010101AB1", Fila("RFC"))
 
-                Using Responder(frm, Function(f) Cerrar(f))
-                    frm.btnExportaXlsEdit.PerformClick()
-                End Using
+                frm.btnExportaXlsEdit.PerformClick()
                 Dim Libro As String = Directory.GetFiles(Path.Combine(Carpeta, "TEMP"), "DetailGrid*.xls").Single
                 Capturar(Libro, Uuid, "CuentaMayor1", "6010")
                 Assert.True(frm.ImportDetailDataFromTempExcel(Libro))
                 Assert.Equal("6010", Renglon(frm, Uuid)("CuentaMayor1"))
                 Assert.Equal(#3/10/2003 10:00:00 AM#, CDate(Renglon(frm, Uuid)("FechaEmision")))
 
-                Dim Rfc As String = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_CompaniaBAL().GetCompaniaInfo().Rfc.Trim
-                Dim Archivo As String = Path.Combine(Carpeta, "VaNT_" & Rfc & "_.txt")
-                Dim Propuesto As New List(Of String)
-                Using Responder(frm, Function(f) Guardar(f, Archivo, Propuesto) OrElse Cerrar(f))
-                    frm.bbtnGenerarArchivo.PerformClick()
-                End Using
+                frm.bbtnGenerarArchivo.PerformClick()
                 Assert.Equal("VaNT_" & Rfc & "_", Propuesto.Single)
                 Assert.Contains(String.Join("|", "3", "2003"), File.ReadAllLines(Archivo).Single(Function(l) l.Contains(Uuid)))
                 Assert.Contains("|6010|", File.ReadAllText(Archivo))
@@ -70,17 +65,13 @@ Public Class OtrasPantallasTests
         Dim General As New CLS_GeneralConfigBAL, Interfase As New CLS_InterfaseBetaConfigBAL
         Dim AntesGeneral = General.LoadGeneralConfiguracion(), AntesInterfase = Interfase.LoadConfiguration()
         Try
-            Using frm As New xVNC100010
+            Using frm As New xVNC100010, Reloj = Responder(frm, Function(f) Elegir(f, "2 - ") OrElse Cerrar(f))
                 frm.Show()
                 Assert.Equal(AntesGeneral.ImportInputDirectory, frm.ImportInputDirectoryButtonEdit.Text)
                 frm.OldDaysAllowedForImportSpinEdit.Value = 45
                 frm.AutoStartCheckEdit.Checked = Not AntesInterfase.AutoStart
-                Using Responder(frm, Function(f) Elegir(f, "2 - "))
-                    frm.GuardataButtonEdit.PerformClick(frm.GuardataButtonEdit.Properties.Buttons(0))
-                End Using
-                Using Responder(frm, Function(f) Cerrar(f))
-                    frm.SaveConfigButton.PerformClick()
-                End Using
+                frm.GuardataButtonEdit.PerformClick(frm.GuardataButtonEdit.Properties.Buttons(0))
+                frm.SaveConfigButton.PerformClick()
                 Assert.Equal(DialogResult.OK, frm.DialogResult)
             End Using
             Dim G = General.LoadGeneralConfiguracion(), I = Interfase.LoadConfiguration()
@@ -99,24 +90,22 @@ Public Class OtrasPantallasTests
         Dim Dentro As String = Recibida(#1/5/2001#, 100), Fin As String = Recibida(#1/31/2001 11:00:00 PM#, 200), Fuera As String = Recibida(#2/1/2001#, 300)
         Dim Bitacora As String = Path.Combine(Configuracion.RaizDelRepositorio, ".data", "serverzero", "2e7c2574-e1e2-4d39-be02-dc11788e9020.log")
         Dim Lineas As Integer = If(File.Exists(Bitacora), File.ReadAllLines(Bitacora).Length, 0)
-        Dim Mensajes As New List(Of String)
-        Using frm As New xFEC770010
+        Dim Mensajes As New List(Of String), Nuevas As New List(Of String)
+        Using frm As New xFEC770010, Reloj = Responder(frm, Function(f) Leer(f, Mensajes) AndAlso Cerrar(f))
             frm.Show()
             frm.dtFechaIni.EditValue = #1/1/2001#
             frm.dtFechaFin.EditValue = #1/31/2001#
-            Using Responder(frm, Function(f) Leer(f, Mensajes) AndAlso Cerrar(f))
-                frm.BarButtonItem1.PerformClick()
-                Dim Limite As Date = Date.Now.AddSeconds(20)
-                Do Until Mensajes.Contains("Proceso finalizado.") OrElse Date.Now > Limite
-                    Application.DoEvents()
-                    Thread.Sleep(50)
-                Loop
-            End Using
+            frm.BarButtonItem1.PerformClick()
+            Dim Limite As Date = Date.Now.AddSeconds(20)
+            Do Until Nuevas.Any(Function(l) l.EndsWith(" BYE")) OrElse Date.Now > Limite
+                Application.DoEvents()
+                Thread.Sleep(50)
+                If File.Exists(Bitacora) Then Nuevas = File.ReadAllLines(Bitacora).Skip(Lineas).ToList
+            Loop
         End Using
-        Assert.Contains("Se eliminaron 2 registro(s) del 2001/01/01 al 2001/01/31.", Mensajes)
+        Assert.Equal({"Se eliminaron 2 registro(s) del 2001/01/01 al 2001/01/31.", "Proceso finalizado."}, Mensajes.ToArray)
         Assert.Equal(0L, CLng(Sistema(String.Format("SELECT COUNT(*) FROM {0} WHERE UUID IN (@p0, @p1)", Tabla), Dentro, Fin)))
         Assert.Equal(1L, CLng(Sistema(String.Format("SELECT COUNT(*) FROM {0} WHERE UUID = @p0", Tabla), Fuera)))
-        Dim Nuevas = File.ReadAllLines(Bitacora).Skip(Lineas).ToList
         Assert.Contains(Nuevas, Function(l) l.Contains("HELLO|2e7c2574-e1e2-4d39-be02-dc11788e9020|Eliminar Registros de ValidaNET"))
         Assert.Contains(Nuevas, Function(l) l.EndsWith(" BYE"))
     End Sub
