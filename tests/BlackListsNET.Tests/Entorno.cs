@@ -75,6 +75,42 @@ namespace BlackListsNET.Tests
             Sql(Script("70_blacklists.sql"));
         }
 
+        /// <summary>
+        /// Instala los libros de la verificación (db/71_verificacion.sql) y copia los comprobantes emitidos y recibidos de
+        /// la base del sistema (db/50_satelites.sql) con sus anexos, y da de alta dos contribuyentes en las listas:
+        /// CLI010101AA1 (69, el receptor de los emitidos) y PRO010101AB1 (69-B, el emisor de los recibidos).
+        /// </summary>
+        public void InstalarVerificacion()
+        {
+            InstalarLibros();
+            Configurar();
+            Sql(Script("71_verificacion.sql"));
+            foreach (string tabla in new[] { "Comprobantes", "ComprobantesRecibidos", "ArchivosAdjuntos" })
+            {
+                Sql(string.Format("CREATE TABLE {0} LIKE eBook.{0}; INSERT INTO {0} SELECT * FROM eBook.{0}; INSERT INTO MAESTRA (Id, Nombre, Descripcion, TablaEncabezado) SELECT Id, Nombre, Descripcion, TablaEncabezado FROM eBook.MAESTRA WHERE TablaEncabezado = '{0}'", tabla));
+            }
+            Sql("INSERT INTO ListasNegrasSAT (Articulo, Lista, RFC, Nombre, Situacion) VALUES ('69', 'Incumplidos', 'CLI010101AA1', 'Cliente Uno', 'Incumplido'), ('69B', 'Listado_Completo_69-B', 'PRO010101AB1', 'Proveedor Uno', 'Definitivo')");
+        }
+
+        /// <summary>El último correo que recibió el sustituto de SMTP (stubs/smtp), como "de|para|asunto".</summary>
+        public string UltimoCorreo()
+        {
+            System.Xml.Linq.XElement m = System.Xml.Linq.XElement.Load(new DirectoryInfo(Path.Combine(Raiz, ".data", "smtp")).GetFiles("*.xml").OrderBy(f => f.LastWriteTimeUtc).ThenBy(f => f.Name.Length).ThenBy(f => f.Name).Last().FullName);
+            return m.Element("De").Value + "|" + string.Join(",", m.Element("Para").Elements().Select(x => x.Value)) + "|" + m.Element("Asunto").Value;
+        }
+
+        /// <summary>En la ventana de archivo (abrir o guardar) escribe la ruta y la acepta.</summary>
+        public static void Archivo(Form dialogo, string ruta)
+        {
+            Controles(dialogo).OfType<ComboBox>().First(c => c.DropDownStyle == ComboBoxStyle.DropDown).Text = ruta;
+            Controles(dialogo).OfType<Button>().First(b => b.Text == "Save" || b.Text == "Open").PerformClick();
+        }
+
+        public static IEnumerable<Control> Controles(Control padre)
+        {
+            return padre.Controls.Cast<Control>().SelectMany(c => new[] { c }.Concat(Controles(c)));
+        }
+
         /// <summary>Guarda la configuración con las carpetas temporales.</summary>
         public void Configurar()
         {
