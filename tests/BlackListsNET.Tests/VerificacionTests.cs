@@ -73,6 +73,34 @@ namespace BlackListsNET.Tests
             }
         }
 
+        /// <summary>(1) En la pestaña 69B se verifican los RFC escritos contra las listas 69-B; "Exportar" exporta esa rejilla.</summary>
+        [Fact]
+        public void Verificacion69B_ConLosRfcEscritos()
+        {
+            using (Entorno e = new Entorno())
+            {
+                e.InstalarVerificacion();
+                List<string> resultado = null;
+                string excel = null;
+                OptionRunner opcion = new OptionRunner("MINETRA_BLACKLISTS_NET_PROCESOASSEMBLY");
+                opcion.ParameterList.AddRange(new[] { "OFF", "OFF" });
+                Entorno.Mensajes(opcion.PerformOption, f => f.BeginInvoke(new Action(() =>
+                {
+                    DevExpress.XtraTab.XtraTabControl pestanas = Entorno.Campo<DevExpress.XtraTab.XtraTabControl>(f, "ArticlesTabControl");
+                    pestanas.SelectedTabPage = Entorno.Campo<DevExpress.XtraTab.XtraTabPage>(f, "Article69BTabPage");
+                    Entorno.Campo<TextBox>(f, "RfcTextBox").Text = "PRO010101AB1 CLI010101AA1";
+                    Entorno.Campo<BarButtonItem>(f, "StartVerificationBarButtonItem").PerformClick();
+                    resultado = ((DataTable)Entorno.Campo<GridControl>(f, "Article69BGridControl").DataSource).Rows.Cast<DataRow>().Select(r => r["Documento"] + "|" + r["DesArtc"] + "|" + r["MontoClaveCancelacion"]).ToList();
+                    Entorno.Campo<BarButtonItem>(f, "ExportBarButtonItem").PerformClick();
+                    excel = Directory.GetFiles(Path.GetTempPath(), "*.xlsx").OrderBy(File.GetLastWriteTime).Last();
+                    f.Close();
+                })));
+                Assert.Equal(new[] { "PRO010101AB1|ARTICULO 69-B|0" }, resultado);
+                Assert.Equal("69B|Individual|Empresa|2|1", string.Join("|", e.Tabla("SELECT Articulo, Estilo, Origen, TotalRFC, Encontrados FROM HistorialVerificacionLN").Rows[0].ItemArray));
+                Assert.StartsWith("Article69BGridControl_", Path.GetFileName(excel));
+            }
+        }
+
         /// <summary>(1) El reporte del artículo 69 va por correo al administrador con la cuenta dada, y el acuse sale en el visor.</summary>
         [Fact]
         public void Verificacion_EnviaElReporteYGeneraElAcuse()
