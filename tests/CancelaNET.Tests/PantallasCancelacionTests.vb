@@ -9,6 +9,7 @@ Imports LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
 Imports LORVAVEX.MINETRA.Satelites.Facturak.EntityObjects
 Imports LORVAVEX.PROCNASA
 Imports LORVAVEX.PROCNASA.BusinessLayer
+Imports LORVAVEX.PROCNASA.DataAccess
 
 ''' <summary>
 ''' Las pantallas de cancelación de CancelaNet (002_My) manejadas por sus propios botones, contra la base, el SAT
@@ -18,11 +19,52 @@ Public Class PantallasCancelacionTests
     Private Const Proveedor As String = "PRV010101AB2"
     Private ReadOnly Compania As String
     Private ReadOnly Textos As New List(Of String)
+    ''' <summary>Dirección que se escribe en el diálogo de destinatario de correo.</summary>
+    Private Correo As String
 
     Public Sub New()
         Configuracion.Cargar()
         [GLOBAL].CONFIG.ProjectCode = "1"
         Compania = New CLS_CompaniaBAL().GetCompaniaInfo.Rfc
+    End Sub
+
+    ''' <summary>
+    ''' (1) CancellationForm en modo automático (OPCIONCN089 1 MANUAL), en un libro propio cuya compañía tiene una solicitud nueva
+    ''' en el SAT: la da de alta, avisa por correo (la lista que arma lee columnas por claves ocultas: README) y se cierra sola.
+    ''' </summary>
+    <Fact>
+    Public Sub CancelacionAutomatica_ConsultaAvisaYSeCierra()
+        Dim anterior As LORVAVEX.PROCNASA.BusinessLayer.CLS_Config99 = [GLOBAL].CONFIG
+        Dim base As String = "c2_auto_" & Process.GetCurrentProcess().Id
+        Dim rfc As String = "AUT" & Guid.NewGuid.ToString("N").Substring(0, 9).ToUpper
+        Dim cs As String = New MySqlConnector.MySqlConnectionStringBuilder(anterior.SystemConnectionString) With {.Database = base}.ConnectionString
+        SqlHelper.ExecuteNonQuery(String.Format("DROP DATABASE IF EXISTS {0}; CREATE DATABASE {0}", base), anterior.SystemConnectionString)
+        Try
+            For Each script As String In {"10_ebook.sql", "30_cancelanet.sql", "60_cancelaciones.sql"}
+                Dim texto As String = File.ReadAllText(Path.Combine(Raiz, "db", script)).Split({"USE Estuder;"}, StringSplitOptions.None)(0)
+                SqlHelper.ExecuteNonQuery(Text.RegularExpressions.Regex.Replace(texto, "^USE .*$", "", Text.RegularExpressions.RegexOptions.Multiline), cs)
+            Next
+            ' Otra compañía, sin proyecto registrado, con una solicitud ya respondida y verificada.
+            SqlHelper.ExecuteNonQuery("UPDATE Compania SET Rfc = @p0, RazonSocial = @p0; DELETE FROM Proyectos; INSERT INTO FacturasCancelacion (UUID, Tipo, EstatusCancelacion, FechaVerificacion) VALUES ('R', 1, 4, NOW())", cs, rfc)
+            [GLOBAL].CONFIG = New LORVAVEX.PROCNASA.BusinessLayer.CLS_Config99("Pruebas") With {.SystemConnectionString = cs, .EstuderConnectionString = anterior.EstuderConnectionString, .ProjectCode = "0", .UrlServicioSAT = anterior.UrlServicioSAT}
+            Dim uuid As String = Guid.NewGuid.ToString.ToUpper
+            Using w As New WebClient
+                w.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & "cfdi", New NameValueCollection From {{"uuid", uuid}, {"emisor", Proveedor}, {"receptor", rfc}, {"total", "19"}})
+            End Using
+            Call New CLS_CancelacionCFDI().CancelarCFDI(uuid, Proveedor, rfc, 19, "02")
+            Using frm As New CancellationForm, r As Timer = Responder()
+                frm.SetCancelType(CLS_FacturasCancelacion_Info.eTipoCancelacion.Enviados)
+                frm.SetAutoMode(True)
+                frm.Show()
+                Esperar(Function() frm.IsDisposed)
+            End Using
+            Assert.Empty(Textos)
+            Assert.Equal(CInt(CLS_ComprobanteInfo.eEstatusCancelacion.EnProceso), New CLS_FacturasCancelacion_BAL().GetCancelacionInfo(uuid).EstatusCancelacion)
+            Assert.Contains(Correos(rfc), Function(m) m.<Para>.<Direccion>.Value = "admin@lorvavex.local")
+        Finally
+            [GLOBAL].CONFIG = anterior
+            SqlHelper.ExecuteNonQuery(String.Format("DROP DATABASE IF EXISTS {0}", base), anterior.SystemConnectionString)
+        End Try
     End Sub
 
     ''' <summary>(2) CancellationRequestForm acepta las solicitudes que recibe, con avance por renglón y aviso al proveedor.</summary>
@@ -139,6 +181,23 @@ Public Class PantallasCancelacionTests
         Assert.Empty(Textos)
     End Sub
 
+    ''' <summary>(3) CancelacionDetailForm (OPCIONCN088 1) acepta la solicitud elegida con el destinatario y el motivo del diálogo de correo.</summary>
+    <Fact>
+    Public Sub DetalleDeSolicitudes_AceptaLaElegidaYAvisaAlDestinatario()
+        Dim s = Solicitud()
+        Correo = "det" & Guid.NewGuid.ToString("N").Substring(0, 10) & "@pruebas.local"
+        Using frm As New CancelacionDetailForm With {.TipoCancelacion = CLS_FacturasCancelacion_Info.eTipoCancelacion.EnviadaAProveedor}, r As Timer = Responder()
+            frm.Show()
+            frm.MainGridView.FocusedRowHandle = Renglon(frm.MainGridView, "UUID", s.UUID)
+            frm.RespuestaAceptar.PerformClick()
+            Assert.Contains("La respuesta de cancelación se ha enviado correctamente.", Textos)
+        End Using
+        Assert.Equal("Cancelado con aceptación", New CLS_CancelacionCFDI().ConsultarEstatus(s.UUID, Proveedor, Compania, s.Total).EstatusCancelacion)
+        Dim aviso As XElement = Correos(Correo).Single
+        Assert.Contains(s.UUID, aviso.<Cuerpo>.Value)
+        Assert.Contains("Motivo del diálogo", aviso.<Cuerpo>.Value)
+    End Sub
+
 #Region "Auxiliares"
     ''' <summary>
     ''' Una solicitud del proveedor a la compañía, pendiente en el SAT de pruebas y dada de alta en el libro.
@@ -156,11 +215,17 @@ Public Class PantallasCancelacionTests
         Return info
     End Function
 
-    ''' <summary>Contesta "Sí" a cada mensaje que se abra y anota su texto en Textos.</summary>
+    ''' <summary>Contesta "Sí" a cada mensaje que se abra y anota su texto en Textos; llena y acepta el diálogo de destinatario.</summary>
     Private Function Responder() As Timer
         Dim Reloj As New Timer With {.Interval = 100}
         AddHandler Reloj.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                       Dim dialogo = TryCast(f, EmailRecipientDialog)
+                                       If dialogo IsNot Nothing AndAlso dialogo.Visible AndAlso dialogo.DialogResult = DialogResult.None Then
+                                           dialogo.EmailEdit.Text = Correo
+                                           dialogo.MessageEdit.Text = "Motivo del diálogo"
+                                           dialogo.SaveButtonItem.PerformClick()
+                                       End If
                                        If f.GetType().Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
                                        Textos.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                                        f.DialogResult = DialogResult.Yes
@@ -184,12 +249,17 @@ Public Class PantallasCancelacionTests
         Return Enumerable.Range(0, Vista.RowCount).First(Function(i) Convert.ToString(Vista.GetRowCellValue(i, Columna)) = Valor)
     End Function
 
-    Private Shared Function Correos(ByVal Texto As String) As List(Of XElement)
+    ''' <summary>Carpeta de la copia de trabajo.</summary>
+    Private Shared Function Raiz() As String
         Dim Carpeta As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         Do Until File.Exists(Path.Combine(Carpeta.FullName, "LORVAVEX.slnx"))
             Carpeta = Carpeta.Parent
         Loop
-        Return Directory.GetFiles(Path.Combine(Carpeta.FullName, ".data", "smtp"), "*.xml").Select(Function(f) XElement.Load(f)).Where(Function(m) m.ToString.Contains(Texto)).ToList
+        Return Carpeta.FullName
+    End Function
+
+    Private Shared Function Correos(ByVal Texto As String) As List(Of XElement)
+        Return Directory.GetFiles(Path.Combine(Raiz, ".data", "smtp"), "*.xml").Select(Function(f) XElement.Load(f)).Where(Function(m) m.ToString.Contains(Texto)).ToList
     End Function
 #End Region
 End Class
