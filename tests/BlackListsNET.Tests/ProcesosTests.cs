@@ -35,12 +35,17 @@ namespace BlackListsNET.Tests
         public void Sym_InformaElAvancePorLaTuberia()
         {
             string raiz = Entorno.BuscarRaiz();
-            string bitacora = Path.GetTempFileName();
-            using (Process lanzador = Process.Start(new ProcessStartInfo("python3", string.Format("\"{0}\" \"{1}\" consolftoplicjr --once", Path.Combine(raiz, "stubs", "launcher", "launcher.py"), bitacora)) { UseShellExecute = false, RedirectStandardError = true }))
+            // La tubería es un socket en la carpeta temporal (TMPDIR) del lanzador y del programa: la de esta corrida.
+            string temporal = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "blacklists_sym_" + Guid.NewGuid().ToString("N"))).FullName;
+            string bitacora = Path.Combine(temporal, "avance.log");
+            ProcessStartInfo escucha = new ProcessStartInfo("python3", string.Format("\"{0}\" \"{1}\" consolftoplicjr --once", Path.Combine(raiz, "stubs", "launcher", "launcher.py"), bitacora)) { UseShellExecute = false, RedirectStandardError = true };
+            escucha.EnvironmentVariables["TMPDIR"] = temporal;
+            using (Process lanzador = Process.Start(escucha))
             {
                 lanzador.StandardError.ReadLine();
                 ProcessStartInfo inicio = new ProcessStartInfo("mono", "BlackListsNET.exe MINETRA_BLACKLISTS_NET_SYM") { UseShellExecute = false, WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory };
                 inicio.EnvironmentVariables["MONO_IOMAP"] = "all";
+                inicio.EnvironmentVariables["TMPDIR"] = temporal;
                 using (Process programa = Process.Start(inicio))
                 {
                     Assert.True(programa.WaitForExit(60000));
@@ -49,7 +54,7 @@ namespace BlackListsNET.Tests
                 Assert.True(lanzador.WaitForExit(10000));
             }
             string[] avance = File.ReadAllLines(bitacora);
-            File.Delete(bitacora);
+            Directory.Delete(temporal, true);
             Assert.Equal("ProgressPercent:0", avance.First());
             Assert.Equal("ProgressPercent:100", avance.Last());
             Assert.DoesNotContain(avance, l => !l.StartsWith("ProgressPercent:"));
