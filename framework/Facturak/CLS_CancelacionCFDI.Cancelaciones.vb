@@ -103,7 +103,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
         ''' <summary>
         ''' Guarda en la solicitud el estado que da el SAT; un cambio se anota en LastConsultedUUIDs y en Mensajes.
         ''' </summary>
-        Private Sub Actualizar(ByVal BAL As CLS_FacturasCancelacion_BAL, ByVal Info As CLS_FacturasCancelacion_Info, ByVal Estado As CLS_EstatusCFDI_Info, ByVal Recibida As Boolean, ByVal Mensajes As List(Of String))
+        Private Sub Actualizar(ByVal BAL As CLS_FacturasCancelacion_BAL, ByVal Info As CLS_FacturasCancelacion_Info, ByVal Estado As CLS_CfdiStatusInfo, ByVal Recibida As Boolean, ByVal Mensajes As List(Of String))
             Dim Nuevo As CLS_ComprobanteInfo.eEstatusCancelacion
             Select Case If(Estado.EstatusCancelacion, String.Empty).ToLowerInvariant
                 Case "solicitud rechazada" : Nuevo = If(Recibida, CLS_ComprobanteInfo.eEstatusCancelacion.RechazoCancelacion, CLS_ComprobanteInfo.eEstatusCancelacion.SolicitudRechazada)

@@ -75,13 +75,12 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
         End Function
 
         ''' <summary>
-        ''' Consulta al SAT el estado del CFDI identificado por UUID, RFC emisor, RFC receptor y total.
+        ''' Consulta al SAT el estado del CFDI identificado por UUID, RFC emisor, RFC receptor y total
+        ''' (CLS_ComprobanteBAL.GetCfdiStatus).
         ''' </summary>
-        Public Function ConsultarEstatus(ByVal UUID As String, ByVal RFCEmisor As String, ByVal RFCReceptor As String, ByVal Total As Double) As CLS_EstatusCFDI_Info
+        Public Function ConsultarEstatus(ByVal UUID As String, ByVal RFCEmisor As String, ByVal RFCReceptor As String, ByVal Total As Double) As CLS_CfdiStatusInfo
             Try
-                Dim x As XElement = LlamarSAT("consulta", New NameValueCollection From {{"uuid", UUID}, {"emisor", RFCEmisor}, {"receptor", RFCReceptor},
-                                                                                       {"total", Total.ToString(Globalization.CultureInfo.InvariantCulture)}})
-                Return New CLS_EstatusCFDI_Info With {.Estado = x.<Estado>.Value, .EsCancelable = x.<EsCancelable>.Value, .EstatusCancelacion = x.<EstatusCancelacion>.Value}
+                Return CLS_ComprobanteBAL.GetCfdiStatus(RFCEmisor, RFCReceptor, Total, UUID)
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_CancelacionCFDI.ConsultarEstatus: {0}", ex.Message))
             End Try
@@ -92,7 +91,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
         ''' Envía los valores al servicio del SAT y regresa su respuesta XML; un error del servicio
         ''' llega como excepción con el texto que el servicio devolvió.
         ''' </summary>
-        Private Function LlamarSAT(ByVal Servicio As String, ByVal Valores As NameValueCollection) As XElement
+        Friend Shared Function LlamarSAT(ByVal Servicio As String, ByVal Valores As NameValueCollection) As XElement
             Try
                 Using Cliente As New WebClient
                     Return XElement.Parse(Encoding.UTF8.GetString(Cliente.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & Servicio, Valores)))

@@ -3,8 +3,6 @@
 ' ReceptorNombre, Total, Xml, AcuseCancelacion, OperationType, OperationId, OperationBookId); el estado de un CFDI
 ' lo da el servicio del SAT (dirección en Config99.xml, ServicioSAT).
 Imports System.Collections.Specialized
-Imports System.Net
-Imports System.Text
 Imports LORVAVEX.MINETRA.CoreFoundation.Common.DataLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer
 Imports LORVAVEX.MINETRA.Satelites.Facturak.EntityObjects
@@ -105,12 +103,10 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
         ''' </summary>
         Public Shared Function GetCfdiStatus(ByVal RfcEmisor As String, ByVal RfcReceptor As String, ByVal Total As Double, ByVal UUID As String) As CLS_CfdiStatusInfo
             Try
-                Using Cliente As New WebClient
-                    Dim x As XElement = XElement.Parse(Encoding.UTF8.GetString(Cliente.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & "consulta",
-                        New NameValueCollection From {{"uuid", UUID}, {"emisor", RfcEmisor}, {"receptor", RfcReceptor}, {"total", Total.ToString(Globalization.CultureInfo.InvariantCulture)}})))
-                    Return New CLS_CfdiStatusInfo With {.RfcEmisor = RfcEmisor, .RfcReceptor = RfcReceptor, .Total = Total, .UUID = UUID, .CodigoEstatus = x.<CodigoEstatus>.Value,
-                                                        .Estado = x.<Estado>.Value, .EsCancelable = x.<EsCancelable>.Value, .EstatusCancelacion = x.<EstatusCancelacion>.Value}
-                End Using
+                Dim x As XElement = CLS_CancelacionCFDI.LlamarSAT("consulta", New NameValueCollection From {{"uuid", UUID}, {"emisor", RfcEmisor}, {"receptor", RfcReceptor},
+                                                                                                          {"total", Total.ToString(Globalization.CultureInfo.InvariantCulture)}})
+                Return New CLS_CfdiStatusInfo With {.RfcEmisor = RfcEmisor, .RfcReceptor = RfcReceptor, .Total = Total, .UUID = UUID, .CodigoEstatus = x.<CodigoEstatus>.Value,
+                                                    .Estado = x.<Estado>.Value, .EsCancelable = x.<EsCancelable>.Value, .EstatusCancelacion = x.<EstatusCancelacion>.Value}
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_ComprobanteBAL.GetCfdiStatus: {0}", ex.Message))
             End Try

@@ -51,16 +51,6 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.EntityObjects
         Public Property Tipo As eTipoCancelacion
         Public Property Estatus As String
     End Class
-
-    ''' <summary>
-    ''' Estado de un CFDI según el SAT.
-    ''' </summary>
-    Public Class CLS_EstatusCFDI_Info
-        ''' <summary>Vigente, Cancelado o No Encontrado.</summary>
-        Public Property Estado As String
-        Public Property EsCancelable As String
-        Public Property EstatusCancelacion As String
-    End Class
 End Namespace
 
 Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer

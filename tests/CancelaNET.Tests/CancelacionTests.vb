@@ -160,7 +160,7 @@ Public Class CancelacionTests
                            i.EstatusCancelacion, i.EmailEmisor, i.EmailReceptor, Motivo, String.Empty)
     End Function
 
-    Private Shared Function Estatus(ByVal i As CLS_FacturasCancelacion_Info) As CLS_EstatusCFDI_Info
+    Private Shared Function Estatus(ByVal i As CLS_FacturasCancelacion_Info) As CLS_CfdiStatusInfo
         Return New CLS_CancelacionCFDI().ConsultarEstatus(i.UUID, i.RFCEmisor, i.RFCReceptor, i.Total)
     End Function
 
