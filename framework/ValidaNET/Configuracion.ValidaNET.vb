@@ -51,8 +51,8 @@ Namespace LORVAVEX.MINETRA.WinForms.Chk_Net.Forms
             Controls.Add(Lista)
             Controls.Add(Aceptar)
             Me.AcceptButton = Aceptar
-            For Each r As DataRow In SqlHelper.ExecuteDatatable("SELECT Id, ConfigurationName FROM Proyectos ORDER BY Id", [GLOBAL].CONFIG.SystemConnectionString).Rows
-                Lista.Items.Add(String.Format("{0} - {1}", r(0), r(1)))
+            For Each p As CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo In New CoreFoundation.Chk_Net.BusinessLayer.CLS_Project().DeserializeProjects
+                Lista.Items.Add(String.Format("{0} - {1}", p.Id, p.ConfigurationName))
             Next
             AddHandler Me.FormClosing, Sub(s, e)
                                           If DialogResult = DialogResult.OK AndAlso Lista.SelectedItem IsNot Nothing Then

@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.Data;
 using System.IO;
 using LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects;
+using LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer;
 using LORVAVEX.PROCNASA.DataAccess;
 
 namespace LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.BusinessLayer.Funciones
@@ -19,12 +20,7 @@ namespace LORVAVEX.MINETRA.Satelites.BlackListsNET.Core.BusinessLayer.Funciones
         {
             try
             {
-                List<CLS_ProjectInfo> proyectos = new List<CLS_ProjectInfo>();
-                foreach (DataRow r in SqlHelper.ExecuteDatatable("SELECT Id, ConfigurationName FROM Proyectos ORDER BY Id", LORVAVEX.PROCNASA.GLOBAL.CONFIG.SystemConnectionString).Rows)
-                {
-                    proyectos.Add(new CLS_ProjectInfo { Id = Convert.ToInt32(r["Id"]), ConfigurationName = Convert.ToString(r["ConfigurationName"]) });
-                }
-                return proyectos;
+                return new CLS_Project().DeserializeProjects();
             }
             catch (Exception ex)
             {
