@@ -163,14 +163,5 @@ Public Class CancelacionTests
     Private Shared Function Estatus(ByVal i As CLS_FacturasCancelacion_Info) As CLS_CfdiStatusInfo
         Return New CLS_CancelacionCFDI().ConsultarEstatus(i.UUID, i.RFCEmisor, i.RFCReceptor, i.Total)
     End Function
-
-    ''' <summary>Correos del buzón de pruebas (.data/smtp de la copia de trabajo) que mencionan el texto.</summary>
-    Private Shared Function Correos(ByVal Texto As String) As List(Of XElement)
-        Dim Carpeta As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Carpeta.FullName, "LORVAVEX.slnx"))
-            Carpeta = Carpeta.Parent
-        Loop
-        Return Directory.GetFiles(Path.Combine(Carpeta.FullName, ".data", "smtp"), "*.xml").Select(Function(f) XElement.Load(f)).Where(Function(m) m.ToString.Contains(Texto)).ToList
-    End Function
 #End Region
 End Class

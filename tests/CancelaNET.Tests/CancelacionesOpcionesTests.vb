@@ -73,12 +73,7 @@ Public Class CancelacionesOpcionesTests
         info.FechaCancelacion = info.FechaEmision
         Assert.True(New CLS_CancelacionCFDI().NotificarRespuestaAProveedor(info, False, StringTable.GetString(-1043519599)))
 
-        Dim Carpeta As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Carpeta.FullName, "LORVAVEX.slnx"))
-            Carpeta = Carpeta.Parent
-        Loop
-        Dim aviso As XElement = Directory.GetFiles(Path.Combine(Carpeta.FullName, ".data", "smtp"), "*.xml").Select(Function(f) XElement.Load(f)) _
-            .Single(Function(m) m.<Para>.<Direccion>.Any(Function(d) d.Value = correo))
+        Dim aviso As XElement = Correos(correo).Single(Function(m) m.<Para>.<Direccion>.Any(Function(d) d.Value = correo))
         Assert.Equal("Cancelación aceptada por -1043519611", aviso.<Asunto>.Value)
         Assert.Contains("-1043519918", aviso.<Cuerpo>.Value)
         Assert.Contains("-1043519599", aviso.<Cuerpo>.Value)

@@ -248,18 +248,5 @@ Public Class PantallasCancelacionTests
     Private Shared Function Renglon(ByVal Vista As DevExpress.XtraGrid.Views.Grid.GridView, ByVal Columna As String, ByVal Valor As String) As Integer
         Return Enumerable.Range(0, Vista.RowCount).First(Function(i) Convert.ToString(Vista.GetRowCellValue(i, Columna)) = Valor)
     End Function
-
-    ''' <summary>Carpeta de la copia de trabajo.</summary>
-    Private Shared Function Raiz() As String
-        Dim Carpeta As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Carpeta.FullName, "LORVAVEX.slnx"))
-            Carpeta = Carpeta.Parent
-        Loop
-        Return Carpeta.FullName
-    End Function
-
-    Private Shared Function Correos(ByVal Texto As String) As List(Of XElement)
-        Return Directory.GetFiles(Path.Combine(Raiz, ".data", "smtp"), "*.xml").Select(Function(f) XElement.Load(f)).Where(Function(m) m.ToString.Contains(Texto)).ToList
-    End Function
 #End Region
 End Class

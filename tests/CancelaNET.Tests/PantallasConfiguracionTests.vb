@@ -197,13 +197,5 @@ Public Class PantallasConfiguracionTests
     Private Shared Function Unico(ByVal Prefijo As String) As String
         Return Prefijo & Guid.NewGuid.ToString("N").Substring(0, 12)
     End Function
-
-    Private Shared Function Correos(ByVal Texto As String) As List(Of XElement)
-        Dim Carpeta As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Carpeta.FullName, "LORVAVEX.slnx"))
-            Carpeta = Carpeta.Parent
-        Loop
-        Return Directory.GetFiles(Path.Combine(Carpeta.FullName, ".data", "smtp"), "*.xml").Select(Function(f) XElement.Load(f)).Where(Function(m) m.ToString.Contains(Texto)).ToList
-    End Function
 #End Region
 End Class
