@@ -95,17 +95,7 @@ Namespace LORVAVEX.MINETRA.Satelites.AuditaNET.Core.DataLayer
     ''' Lectura del libro de comprobantes del SAT de AuditaNET.
     ''' </summary>
     Public Class CLS_gMaestraSAT_DAL
-        Private _ConnectionString As String
-
-        ''' <summary>Base del proyecto; si no se asigna, la del sistema en uso.</summary>
-        Public Property ConnectionString As String
-            Get
-                Return If(_ConnectionString, [GLOBAL].CONFIG.SystemConnectionString)
-            End Get
-            Set(value As String)
-                _ConnectionString = value
-            End Set
-        End Property
+        Inherits CoreFoundation.CLS_BaseDataObject
 
         ''' <summary>Regresa el comprobante cuyo campo llave vale UUID, o Nothing.</summary>
         Public Function GetEntityObjectByUUID(ByVal UUID As String, ByVal Campos As EntityObjects.CLS_gMaestraSATFieldNames) As CLS_gMaestraInfo
