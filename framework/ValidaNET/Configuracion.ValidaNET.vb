@@ -35,14 +35,6 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
     End Class
 End Namespace
 
-Namespace LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer
-    ''' <summary>El satélite en uso: su nombre y versión (los que el programa anota al iniciar).</summary>
-    Partial Public Class CLS_SatelliteBAL
-        Public ReadOnly Property Name As String = [GLOBAL].SateliteProductName
-        Public ReadOnly Property Version As String = [GLOBAL].SateliteProductVersion
-    End Class
-End Namespace
-
 Namespace LORVAVEX.MINETRA.WinForms.Chk_Net.Forms
     ''' <summary>Selector de proyectos (eBook.Proyectos): ProjectInfo es el elegido al aceptar.</summary>
     Public Class xCNC120011
@@ -59,8 +51,8 @@ Namespace LORVAVEX.MINETRA.WinForms.Chk_Net.Forms
             Controls.Add(Lista)
             Controls.Add(Aceptar)
             Me.AcceptButton = Aceptar
-            For Each r As DataRow In SqlHelper.ExecuteDatatable("SELECT Id, ConfigurationName FROM Proyectos ORDER BY Id", [GLOBAL].CONFIG.SystemConnectionString).Rows
-                Lista.Items.Add(String.Format("{0} - {1}", r(0), r(1)))
+            For Each p As CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo In New CoreFoundation.Chk_Net.BusinessLayer.CLS_Project().DeserializeProjects
+                Lista.Items.Add(String.Format("{0} - {1}", p.Id, p.ConfigurationName))
             Next
             AddHandler Me.FormClosing, Sub(s, e)
                                           If DialogResult = DialogResult.OK AndAlso Lista.SelectedItem IsNot Nothing Then

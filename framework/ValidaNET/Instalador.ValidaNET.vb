@@ -331,7 +331,6 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
         End Function
     End Class
 
-
     Public Class CLS_ListanegraBAL
         Public ReadOnly Property ConnectionString As String
             Get
