@@ -174,7 +174,7 @@ Partial Public Class InvoiceValidationForm
       Cursor = Cursors.WaitCursor
       Try
         Using oForm As New xFEC610014
-          oForm.CFDDirection = CLS_ComprobanteInfo.eCFDDirection.Recibidas
+          oForm.CFDDirection = CLS_ComprobanteInfo.eCFDDirection.eIn
           With oForm
             ' The direction is preset to Recibidas and locked so imports from this screen land in
             ' received invoices.
@@ -302,7 +302,7 @@ Partial Public Class InvoiceValidationForm
       Cursor = Cursors.WaitCursor
       Try
         SetProgramMessage("Intentando exportar el pdf de las facturas seleccionadas...")
-        InvoiceFunctions.ExportPDF(TempGridCheckMarksSelection, CLS_ComprobanteInfo.eCFDDirection.Recibidas)
+        InvoiceFunctions.ExportPDF(TempGridCheckMarksSelection, CLS_ComprobanteInfo.eCFDDirection.eIn)
       Catch ex As Exception
         MessageBox.Show(String.Format("BarLargeButtonItemExportarPDF_ItemClick: {0}", ex.Message))
       Finally

@@ -207,7 +207,7 @@ Partial Public Class ReceivedInvoicesForm
             Try
 
                 Using routine As New xFEC610014()
-                    routine.CFDDirection = CLS_ComprobanteInfo.eCFDDirection.RecibidasClassId
+                    routine.CFDDirection = CLS_ComprobanteInfo.eCFDDirection.eIn
                     With routine
                         ' The dialog is locked to received invoices. The grid is reloaded after it
                         ' closes, whatever the dialog result.
@@ -305,7 +305,7 @@ Partial Public Class ReceivedInvoicesForm
                 End If
             Next
             Dim RecepcionPagosBAL As New Facturak.BusinessLayer.Complementos.CLS_RecepcionPagosBAL()
-            Dim dt2 As DataTable = RecepcionPagosBAL.GetComprobantesByUUIDs(uuids, CLS_ComprobanteInfo.eCFDDirection.RecibidasClassId)
+            Dim dt2 As DataTable = RecepcionPagosBAL.GetComprobantesByUUIDs(uuids, CLS_ComprobanteInfo.eCFDDirection.eIn)
 
             Dim v As New DataView(dt)
             v.Sort = "FolioSeries,FolioNumber"
@@ -405,7 +405,7 @@ Partial Public Class ReceivedInvoicesForm
             Dim rfce As String = TryCast(GridView1.GetFocusedRow, DataRowView)("EmisorRFC").ToString
             Dim numdoc As String = TryCast(GridView1.GetFocusedRow, DataRowView)("FolioNumber").ToString
             Dim RFCTable As String = "FactRecibidas"
-            Dim Clave As String = TryCast(GridView1.GetFocusedRow, DataRowView)("CVE_BLOQ").ToString
+            Dim Clave As String = TryCast(GridView1.GetFocusedRow, DataRowView)("BookId").ToString
             Dim Account As String = TryCast(GridView1.GetFocusedRow, DataRowView)("NUM_DOC").ToString
 
             SetProgramMessage("Espere un momento por favor...")
@@ -461,7 +461,7 @@ Partial Public Class ReceivedInvoicesForm
             Cursor = Cursors.WaitCursor
             Try
                 SetProgramMessage("Intentando exportar el pdf de las facturas seleccionadas...")
-                InvoiceFunctions.ExportPDF(TempGridCheckMarksSelection, CLS_ComprobanteInfo.eCFDDirection.RecibidasClassId)
+                InvoiceFunctions.ExportPDF(TempGridCheckMarksSelection, CLS_ComprobanteInfo.eCFDDirection.eIn)
             Catch ex As Exception
                 MessageBox.Show(String.Format("BarLargeButtonItemExportarPDF_ItemClick: {0}", ex.Message))
             Finally

@@ -617,7 +617,7 @@ Partial Class ReceivedInvoicesForm
         ' GridColumnBookId
         ' 
         GridColumnBookId.Caption = "BookId"
-        GridColumnBookId.FieldName = "CVE_BLOQ"
+        GridColumnBookId.FieldName = "BookId"
         GridColumnBookId.MinWidth = 30
         GridColumnBookId.Name = "GridColumnBookId"
         GridColumnBookId.OptionsColumn.AllowEdit = False

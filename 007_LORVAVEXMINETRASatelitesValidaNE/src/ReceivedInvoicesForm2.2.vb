@@ -376,7 +376,7 @@ Partial Public Class ReceivedInvoicesForm2
                           = New Satelites.Facturak.eFacturasWinForms.xFEC610014
                     ' The direction is fixed to received invoices, and the combo is locked so it
                     ' cannot be switched to issued ones from this screen.
-                    ImportCFDI.CFDDirection = CLS_ComprobanteInfo.eCFDDirection.Recibidas
+                    ImportCFDI.CFDDirection = CLS_ComprobanteInfo.eCFDDirection.eIn
                     With ImportCFDI
                         .ImportDirectionComboBoxEdit.Properties.ReadOnly = True
                         .ShowDialog()

@@ -83,7 +83,7 @@ Partial Public Class ReceivedInvoicesForm2
                 Next
             End If
 
-            Dim ComplementosTable As DataTable = (New Facturak.BusinessLayer.Complementos.CLS_RecepcionPagosBAL).GetComprobantesByUUIDs(strFiltroIn, eCFDDirection.Inbound)
+            Dim ComplementosTable As DataTable = (New Facturak.BusinessLayer.Complementos.CLS_RecepcionPagosBAL).GetComprobantesByUUIDs(strFiltroIn, eCFDDirection.eIn)
 
             If CFDTable IsNot Nothing AndAlso CFDTable.Rows.Count > 0 Then
                 Dim dv As New DataView(CFDTable)
@@ -250,7 +250,7 @@ Partial Public Class ReceivedInvoicesForm2
                     Dim FolioNumber As String = (TryCast(GridView1.GetFocusedRow, DataRowView))("FolioNumber").ToString()
                     Dim TipoDocumento As String = "FactRecibidas" 'Factura recibida 
 
-                    Dim CVE_BLOQ As String = (TryCast(GridView1.GetFocusedRow, DataRowView))("CVE_BLOQ").ToString()
+                    Dim CVE_BLOQ As String = (TryCast(GridView1.GetFocusedRow, DataRowView))("BookId").ToString()
                     Dim NUM_DOC As String = (TryCast(GridView1.GetFocusedRow, DataRowView))("NUM_DOC").ToString()
 
                     SetProgramMessage("Espere un momento por favor...")

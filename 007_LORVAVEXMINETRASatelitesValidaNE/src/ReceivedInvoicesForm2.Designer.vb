@@ -804,7 +804,7 @@ Partial Class ReceivedInvoicesForm2
         'GridColumnBookId
         '
         Me.GridColumnBookId.Caption = "BookId"
-        Me.GridColumnBookId.FieldName = "CVE_BLOQ"
+        Me.GridColumnBookId.FieldName = "BookId"
         Me.GridColumnBookId.MinWidth = 30
         Me.GridColumnBookId.Name = "GridColumnBookId"
         Me.GridColumnBookId.OptionsColumn.AllowEdit = False

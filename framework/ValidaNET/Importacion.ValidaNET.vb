@@ -10,13 +10,10 @@ Imports LORVAVEX.PROCNASA.DataAccess
 
 Namespace LORVAVEX.MINETRA.Satelites.Facturak
     Partial Public Class CLS_ComprobanteInfo
-        ''' <summary>Sentido del comprobante: emitido o recibido (los nombres que usan las ventanas son el mismo valor).</summary>
+        ''' <summary>Sentido del comprobante: emitido o recibido.</summary>
         Public Enum eCFDDirection
             eOut = 0
             eIn = 1
-            Recibidas = 1
-            RecibidasClassId = 1
-            Inbound = 1
         End Enum
     End Class
 
