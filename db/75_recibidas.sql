@@ -2,6 +2,7 @@
 -- nombre que usa la captura de CBB (eSupplier: num_doc, RFC, RazonSocial), el reporte del acuse de validación que
 -- se envía a los proveedores (GetImportResultCFD) y las marcas de validez y cancelación del archivo de Guardata.
 USE eBook;
+ALTER TABLE Supplier ADD COLUMN IF NOT EXISTS RazonSocial VARCHAR(255) NULL;
 CREATE OR REPLACE VIEW eSupplier AS SELECT Id AS num_doc, Rfc AS RFC, RazonSocial FROM Supplier;
 INSERT INTO MAESTRA (Nombre, Descripcion, TablaEncabezado) SELECT 'eSupplier', 'Proveedores (ayuda)', 'eSupplier' FROM DUAL
   WHERE NOT EXISTS (SELECT 1 FROM MAESTRA WHERE Nombre = 'eSupplier');

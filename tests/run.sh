@@ -5,7 +5,7 @@
 set -uo pipefail
 ROOT="$(cd "$(dirname "$0")/.." && pwd)"
 cd "$ROOT"
-bash db/start.sh >/dev/null
+bash db/start.sh >/dev/null || exit 1
 bash stubs/start.sh >/dev/null || exit 1
 dotnet build LORVAVEX.slnx -c Release -nologo -v q || exit 1
 RUNNER="$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48)/xunit.console.exe"
