@@ -42,11 +42,11 @@ Namespace LORVAVEX.PROCNASA.Classes
         End Function
 
         ''' <summary>
-        ''' Todos los usuarios para las ayudas: Usuario_ (iniciales) y Nombre_.
+        ''' Todos los usuarios para las ayudas: Usuario_ (iniciales), Nombre_, LOGIN e ID.
         ''' </summary>
         Public Shared Function GetAllUsuario_() As DataTable
             Try
-                Return SqlHelper.ExecuteDatatable("SELECT usu_USUIniciales AS Usuario_, usu_USUNombre AS Nombre_ FROM cat_usuarios ORDER BY usu_USUNombre",
+                Return SqlHelper.ExecuteDatatable("SELECT usu_USUIniciales AS Usuario_, usu_USUNombre AS Nombre_, usu_USULogin AS LOGIN, usu_USUId AS ID FROM cat_usuarios ORDER BY usu_USUNombre",
                                                   [GLOBAL].CONFIG.EstuderConnectionString)
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_USUARIO.GetAllUsuario_: {0}", ex.Message))
