@@ -296,7 +296,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
             Try
                 Dim Ini As Date = If(String.IsNullOrEmpty(FechaInicial), Date.MinValue, Date.Parse(FechaInicial))
                 Dim Fin As Date = If(String.IsNullOrEmpty(FechaFinal), Date.MaxValue, Date.Parse(FechaFinal))
-                Return Recibidas(Libro, "r.InvoiceDate >= @p0 AND r.InvoiceDate < @p1 AND (@p2 = '' OR r.USUARIO = @p2)", Ini, Fin, Convert.ToString(Usuario))
+                Return Recibidas(Libro, "r.InvoiceDate >= @p0 AND r.InvoiceDate < @p1 AND (@p2 IN ('', 'Todos') OR r.USUARIO = @p2)", Ini, Fin, Convert.ToString(Usuario))
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_ComprobanteBAL.GetComprobantesTable2: {0}", ex.Message))
             End Try
