@@ -61,7 +61,11 @@ namespace DevExpress.XtraGrid
                 dv.GridControl = this;
                 split.Panel2.Controls.Add(dv.Host);
                 split.Panel2Collapsed = false;
-                dv.Bind(new BindingSource(main.Source, node.RelationName));
+                // The child rows of the focused row (Mono's BindingSource over a relation does not follow the position).
+                var child = new BindingSource(); var relation = table.ChildRelations[node.RelationName];
+                EventHandler follow = (s, e) => child.DataSource = (main.Source.Current as DataRowView)?.CreateChildView(relation) ?? new DataView(relation.ChildTable, "1=0", null, DataViewRowState.CurrentRows);
+                main.Source.CurrentChanged += follow; follow(null, null);
+                dv.Bind(child);
                 detail = dv;
                 break;
             }
