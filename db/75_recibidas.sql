@@ -3,7 +3,8 @@
 -- se envía a los proveedores (GetImportResultCFD) y las marcas de validez y cancelación del archivo de Guardata.
 USE eBook;
 ALTER TABLE Supplier ADD COLUMN IF NOT EXISTS RazonSocial VARCHAR(255) NULL;
-CREATE OR REPLACE VIEW eSupplier AS SELECT Id AS num_doc, Rfc AS RFC, RazonSocial FROM Supplier;
+CREATE OR REPLACE VIEW eSupplier AS SELECT Id, Id AS num_doc, Rfc AS RFC, RazonSocial FROM Supplier;
+UPDATE Supplier SET RazonSocial = 'Proveedor Uno S.A. de C.V.' WHERE Rfc = 'PRO010101AB1' AND RazonSocial IS NULL;
 INSERT INTO MAESTRA (Nombre, Descripcion, TablaEncabezado) SELECT 'eSupplier', 'Proveedores (ayuda)', 'eSupplier' FROM DUAL
   WHERE NOT EXISTS (SELECT 1 FROM MAESTRA WHERE Nombre = 'eSupplier');
 CREATE OR REPLACE PROCEDURE GetImportResultCFD(pRfcEmisor VARCHAR(13), pUUID VARCHAR(36))

@@ -204,7 +204,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
             Dim Correo = New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_EmailTemplate().GetEmailTemplate(Plantilla)
             If Smtp Is Nothing Then Throw New Exception("No hay configuración de correo (dbCONFIG99).")
             Dim Asunto As String = If(Correo?.Subject, "Resultado de la importación de facturas recibidas")
-            Dim Cuerpo As String = If(Correo?.Body, "{0}").Replace("{0}", TablaResultados(Renglones))
+            Dim Cuerpo As String = If(Correo?.Body, "{@ResultTable}").Replace("{@ResultTable}", TablaResultados(Renglones))
             PROCNASA.BusinessLayer.CLS_Email.SendEmailMessage(Smtp.SmtpServer, Smtp.SmtpPort, Smtp.SmtpLogin, Smtp.SmtpPass, Correo?.EmailSender, If(Correo?.DisplayName, "ValidaNET"),
                                                      Destinatarios.ToList, Asunto, Cuerpo, False, True, Nothing, Smtp.SmtpSSL)
         End Sub

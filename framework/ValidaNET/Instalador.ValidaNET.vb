@@ -193,7 +193,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
         ''' <summary>Agrega la plantilla del resultado de la importación para proveedores cuando falta.</summary>
         Public Shared Sub VerifyDefaultTemplatesCfg()
             CLS_BookStructure.InsertarFilaPredeterminada("EmailTemplate", "Name", [GLOBAL].CONFIG.SystemConnectionString, "Name", "ResultSupplierEmail",
-                "Subject", "Resultado de la validación de sus facturas", "Body", "<p>Resultado de la validación de las facturas recibidas:</p>{0}", "DisplayName", "ValidaNET")
+                "Subject", "Resultado de la validación de sus facturas", "Body", "<p>Resultado de la validación de las facturas recibidas:</p>{@ResultTable}", "DisplayName", "ValidaNET")
         End Sub
     End Class
 

@@ -75,7 +75,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
         ''' <summary>Plantilla del correo con el resultado de la importación para el administrador.</summary>
         Public Shared Sub VerifyMailTemplate()
             CLS_BookStructure.InsertarFilaPredeterminada("EmailTemplate", "Name", [GLOBAL].CONFIG.SystemConnectionString, "Name", "ResultAdminEmail",
-                "Subject", "Resultado de la importación de facturas recibidas", "Body", "<p>Facturas procesadas:</p>{0}", "DisplayName", "ValidaNET")
+                "Subject", "Resultado de la importación de facturas recibidas", "Body", "<p>Facturas procesadas:</p>{@ResultTable}", "DisplayName", "ValidaNET")
         End Sub
     End Class
 End Namespace
