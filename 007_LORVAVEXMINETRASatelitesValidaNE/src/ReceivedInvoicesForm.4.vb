@@ -374,7 +374,7 @@ Partial Public Class ReceivedInvoicesForm
             ds.Relations.Add(dRelation)
 
             GridView1.BestFitColumns()
-            GridControl1.DataSource = ds.Tables("Compr")
+            GridControl1.DataSource = v
             If Not IsNothing(GridControl1.DataSource) Then
                 EnviaAcuseBarButtonItem.Enabled = True
             Else

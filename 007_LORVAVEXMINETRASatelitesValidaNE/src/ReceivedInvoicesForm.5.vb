@@ -596,7 +596,7 @@ Partial Public Class ReceivedInvoicesForm
     End Sub
 
     ''' <summary>
-    ''' Adds a read-only "Docs." column bound to the "Adjuntos" field. A Warning image marks rows
+    ''' Adds a read-only "Docs." column bound to the "HASATTACHMENT" field. A Warning image marks rows
     ''' where the field is true.
     ''' </summary>
     Private Sub CreateAttachedDocumentsColumn()
@@ -608,7 +608,7 @@ Partial Public Class ReceivedInvoicesForm
                 New DevExpress.XtraGrid.Columns.GridColumn With {
                     .Name = "GridColumnDigital",
                     .Caption = "Docs.",
-                    .FieldName = "Adjuntos"
+                    .FieldName = "HASATTACHMENT"
                 }
         _GridColumnDigital.OptionsColumn.AllowEdit = False
         _GridColumnDigital.OptionsColumn.ReadOnly = True
@@ -619,11 +619,11 @@ Partial Public Class ReceivedInvoicesForm
         pictureEdit1.PictureChecked = My.Resources.Resources.Warning
         pictureEdit1.CheckStyle = DevExpress.XtraEditors.Controls.CheckStyles.UserDefined
 
-        ' Assign this repository to the "Adjuntos" column  
-        Me.GridView1.Columns("Adjuntos").ColumnEdit = pictureEdit1
+        ' Assign this repository to the "HASATTACHMENT" column  
+        Me.GridView1.Columns("HASATTACHMENT").ColumnEdit = pictureEdit1
 
         ' Change the column caption to make it more intuitive  
-        Me.GridView1.Columns("Adjuntos").Caption = Me.GridView1.Columns("Adjuntos").Caption & String.Empty
+        Me.GridView1.Columns("HASATTACHMENT").Caption = Me.GridView1.Columns("HASATTACHMENT").Caption & String.Empty
 
     End Sub
 

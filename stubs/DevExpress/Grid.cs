@@ -27,6 +27,8 @@ namespace DevExpress.XtraGrid
         object dataSource;
         BaseView mainView;
         ColumnView detail;
+        BindingSource master;
+        EventHandler follow;
         ToolTipController toolTip;
         int init;
         public GridControl() { Controls.Add(split); Size = new Size(400, 200); }
@@ -50,6 +52,7 @@ namespace DevExpress.XtraGrid
             split.Panel1.Controls.Clear(); split.Panel2.Controls.Clear();
             split.Panel2Collapsed = true;
             detail = null;
+            if (master != null) master.CurrentChanged -= follow;
             if (!(mainView is ColumnView main)) return;
             split.Panel1.Controls.Add(main.Host);
             main.Bind(dataSource);
@@ -62,6 +65,10 @@ namespace DevExpress.XtraGrid
                 split.Panel2.Controls.Add(dv.Host);
                 split.Panel2Collapsed = false;
                 dv.Bind(new BindingSource(main.Source, node.RelationName));
+                // The child rows follow the focused row (Mono's BindingSource keeps the first row's).
+                master = main.Source; string relation = node.RelationName;
+                follow = (s, e) => dv.Bind(new BindingSource(master, relation));
+                master.CurrentChanged += follow;
                 detail = dv;
                 break;
             }
@@ -329,7 +336,10 @@ namespace DevExpress.XtraGrid.Views.Base
         {
             unbound.Clear();
             if (dataSource == null) { Source = null; Grid.DataSource = null; return; }
+            var filter = (dataSource as DataView)?.RowFilter;
             Source = dataSource as BindingSource ?? new BindingSource { DataSource = dataSource };
+            // A DataView keeps its filter (Mono's BindingSource resets it).
+            if (!string.IsNullOrEmpty(filter)) Source.Filter = filter;
             if (Columns.Count == 0)
             {
                 init++;

@@ -12,12 +12,12 @@ Imports LORVAVEX.PROCNASA
 ''' RECEIVECFD: una PUE, una PPD y el pago de la PPD, de marzo de 2025. Los mensajes se contestan "Sí" y se anotan.
 ''' </summary>
 Public Class RecibidasTests
-    Private ReadOnly Textos As New List(Of String)
+    Friend ReadOnly Textos As New List(Of String)
     ''' <summary>Lo que se escribe en el diálogo de texto (CLS_Prompt) y el archivo que se elige en los de archivo.</summary>
-    Private Texto As String, Archivo As String
+    Friend Texto As String, Archivo As String
     ''' <summary>Títulos y textos de las ventanas de vista previa y XML que se abrieron (y se cerraron).</summary>
-    Private ReadOnly Vistas As New List(Of String)
-    Private ReadOnly Pue As String = Guid.NewGuid.ToString.ToUpper, Ppd As String = Guid.NewGuid.ToString.ToUpper, Pago As String = Guid.NewGuid.ToString.ToUpper
+    Friend ReadOnly Vistas As New List(Of String)
+    Friend ReadOnly Pue As String = Guid.NewGuid.ToString.ToUpper, Ppd As String = Guid.NewGuid.ToString.ToUpper, Pago As String = Guid.NewGuid.ToString.ToUpper
 
     Public Sub New()
         Configuracion.Cargar()
@@ -32,14 +32,14 @@ Public Class RecibidasTests
         Bal.PerformReceiveCFDS(New List(Of String) From {"0", Carpeta})
     End Sub
 
-    Private Shared Function Cfdi(ByVal Uuid As String, ByVal Folio As String, ByVal Total As Double, ByVal Metodo As String, ByVal Tipo As String, ByVal Complemento As String) As String
+    Friend Shared Function Cfdi(ByVal Uuid As String, ByVal Folio As String, ByVal Total As Double, ByVal Metodo As String, ByVal Tipo As String, ByVal Complemento As String) As String
         Return String.Format(Globalization.CultureInfo.InvariantCulture, "<cfdi:Comprobante xmlns:cfdi=""http://www.sat.gob.mx/cfd/4"" Version=""4.0"" Serie=""R"" Folio=""{1}"" Fecha=""2025-03-05T10:00:00"" " &
             "SubTotal=""{2:0.00}"" Total=""{2:0.00}"" Moneda=""MXN"" TipoDeComprobante=""{4}"" MetodoPago=""{3}"" FormaPago=""03"" NoCertificado=""30001000000400002434"" Sello=""abc"">" &
             "<cfdi:Emisor Rfc=""PRO010101AB1"" Nombre=""Proveedor Uno S.A. de C.V.""/><cfdi:Receptor Rfc=""LOR010101AB1"" Nombre=""Lorvavex Pruebas S.A. de C.V.""/>" &
             "<cfdi:Complemento>{5}<tfd:TimbreFiscalDigital xmlns:tfd=""http://www.sat.gob.mx/TimbreFiscalDigital"" Version=""1.1"" UUID=""{0}""/></cfdi:Complemento></cfdi:Comprobante>", Uuid, Folio, Total, Metodo, Tipo, Complemento)
     End Function
 
-    Private Shared Sub Timbrar(ByVal Uuid As String, ByVal Total As String, ByVal Cancelable As String)
+    Friend Shared Sub Timbrar(ByVal Uuid As String, ByVal Total As String, ByVal Cancelable As String)
         Using c As New WebClient
             c.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & "cfdi", New NameValueCollection From {{"uuid", Uuid}, {"emisor", "PRO010101AB1"}, {"receptor", "LOR010101AB1"}, {"total", Total}, {"cancelable", Cancelable}})
         End Using
@@ -236,7 +236,7 @@ Public Class RecibidasTests
 
 #Region "Ayudantes"
     ''' <summary>Abre la ventana como la abre su código, espera su preparación y busca marzo de 2025.</summary>
-    Private Function Abrir(Of T As {Form, New})() As T
+    Friend Function Abrir(Of T As {Form, New})() As T
         Dim frm As New T
         Dim Reloj As Timer = Responder()
         AddHandler frm.Disposed, Sub() Reloj.Dispose()
@@ -249,7 +249,12 @@ Public Class RecibidasTests
     End Function
 
     ''' <summary>Busca marzo de 2025 con el control de búsqueda de la ventana.</summary>
-    Private Shared Sub Buscar(ByVal frm As Form)
+    Friend Shared Sub Buscar(ByVal frm As Form)
+        If TypeOf frm Is ReceivedInvoicesForm Then
+            Dim Rif As ReceivedInvoicesForm = CType(frm, ReceivedInvoicesForm)
+            Rif.YearBarEditItem.EditValue = 2025 : Rif.MonthBarEditItem.EditValue = "Marzo" : Rif.SearchBarButtonItem.PerformClick()
+            Return
+        End If
         Dim Busqueda As SearchMothXYear = frm.Controls.Find("PanelControl1", True).Single.Controls.OfType(Of SearchMothXYear).Single
         Busqueda.YearBarEditItem.EditValue = 2025
         Busqueda.MonthBarEditItem.EditValue = "marzo"
@@ -258,7 +263,7 @@ Public Class RecibidasTests
     End Sub
 
     ''' <summary>Marca en la lista los renglones de los UUIDs.</summary>
-    Private Shared Sub Marcar(ByVal Rejilla As DevExpress.XtraGrid.GridControl, ParamArray Uuids() As String)
+    Friend Shared Sub Marcar(ByVal Rejilla As DevExpress.XtraGrid.GridControl, ParamArray Uuids() As String)
         Dim Descendientes As Func(Of Control, IEnumerable(Of Control)) = Nothing
         Descendientes = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(h) {h}.Concat(Descendientes(h)))
         Dim Marcados As Func(Of DataGridView, List(Of DataGridViewRow)) = Function(g) g.Rows.Cast(Of DataGridViewRow).Where(Function(r) TypeOf r.DataBoundItem Is DataRowView AndAlso
@@ -286,7 +291,7 @@ Public Class RecibidasTests
                                            Case "xFEC830010"
                                                CType(f.Controls("Motivo"), ComboBox).SelectedIndex = 1
                                                CType(f.Controls("Aceptar"), Button).PerformClick()
-                                           Case "FacturaPreview", "xFEC750010"
+                                           Case "FacturaPreview", "xFEC750010", "ReceivedCbbImportForm"
                                                Vistas.Add(f.Name & " " & f.Text & " " & String.Join(" ", f.Controls.OfType(Of TextBox).Select(Function(t) t.Text)))
                                                f.Close()
                                            Case "xFEC610014"
@@ -300,6 +305,9 @@ Public Class RecibidasTests
                                                    f.DialogResult = DialogResult.Yes
                                                ElseIf f.GetType().DeclaringType Is GetType(CommonDialog) Then
                                                    ElegirArchivo(f)
+                                               ElseIf f.Text = "Vista previa" Then
+                                                   Vistas.Add(f.Text & " " & f.Controls(0).Text)
+                                                   f.Close()
                                                End If
                                        End Select
                                    Next
@@ -321,17 +329,17 @@ Public Class RecibidasTests
     End Sub
 
     ''' <summary>Columna de la factura recibida con el UUID.</summary>
-    Private Shared Function Dato(ByVal Columna As String, ByVal Uuid As String) As Object
+    Friend Shared Function Dato(ByVal Columna As String, ByVal Uuid As String) As Object
         Return Configuracion.Sistema(String.Format("SELECT {0} FROM eFact_ReceivedCFD WHERE UUID = @p0", Columna), Uuid)
     End Function
 
-    Private Shared Function SqlHelperGuardata(ByVal Sql As String, ParamArray Valores() As Object) As Object
+    Friend Shared Function SqlHelperGuardata(ByVal Sql As String, ParamArray Valores() As Object) As Object
         Dim Proyecto = New LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer.CLS_Project().GetProjectFromSys(2)
         Return LORVAVEX.PROCNASA.DataAccess.SqlHelper.ExecuteScalar(Sql, LORVAVEX.PROCNASA.DataAccess.SqlHelper.BuildSQLConnectionString(Proyecto.EbookServer, Proyecto.EbookUser, Proyecto.EbookPassword, Proyecto.EbookDatabase), Valores)
     End Function
 
     ''' <summary>Hace la acción con Guardata configurado (el proyecto 2 del seed) y, con Automatico, el envío automático.</summary>
-    Private Shared Sub Guardata(ByVal Accion As Action, ByVal Automatico As Boolean)
+    Friend Shared Sub Guardata(ByVal Accion As Action, ByVal Automatico As Boolean)
         Dim Antes As DataTable = LORVAVEX.PROCNASA.DataAccess.SqlHelper.ExecuteDatatable("SELECT IdGuardataProject, IsAutomaticSending2Guardata FROM GeneralConfig", [GLOBAL].CONFIG.SystemConnectionString)
         Configuracion.Sistema("UPDATE GeneralConfig SET IdGuardataProject = 2, IsAutomaticSending2Guardata = @p0", Automatico)
         Try
@@ -342,7 +350,7 @@ Public Class RecibidasTests
     End Sub
 
     ''' <summary>Atiende la ventana hasta que se cumple la condición (a lo más 60 s).</summary>
-    Private Sub Esperar(ByVal Condicion As Func(Of Boolean))
+    Friend Sub Esperar(ByVal Condicion As Func(Of Boolean))
         Dim Limite As Date = Now.AddSeconds(60)
         Do Until Condicion()
             If Now > Limite Then Throw New TimeoutException("La ventana no terminó: " & String.Join(" | ", Textos))
