@@ -255,6 +255,12 @@ Public Class RecibidasTests
             Rif.YearBarEditItem.EditValue = 2025 : Rif.MonthBarEditItem.EditValue = "Marzo" : Rif.SearchBarButtonItem.PerformClick()
             Return
         End If
+        If TypeOf frm Is ReceivedInvoicesForm2 Then
+            Dim Rif2 As ReceivedInvoicesForm2 = CType(frm, ReceivedInvoicesForm2)
+            Rif2.UsrTextEdit.EditValue = 0 : Rif2.YearBarEditItem.DateTime = New Date(2025, 3, 1) : Rif2.MonthBarEditItem.DateTime = New Date(2025, 3, 31)
+            Rif2.SearchBarButtonItem.PerformClick()
+            Return
+        End If
         Dim Busqueda As SearchMothXYear = frm.Controls.Find("PanelControl1", True).Single.Controls.OfType(Of SearchMothXYear).Single
         Busqueda.YearBarEditItem.EditValue = 2025
         Busqueda.MonthBarEditItem.EditValue = "marzo"
