@@ -44,7 +44,7 @@ Public Class RecibidasCea2Tests
         End Using
     End Sub
 
-    ''' <summary>(3) Valida ante el SAT: la PPD cancelada allá queda cancelada aquí, con su pago revisado; el resumen lo cuenta.</summary>
+    ''' <summary>(3) Valida ante el SAT: la PPD cancelada allá queda cancelada aquí y su pago queda revisado (VIGENTE); el resumen lo cuenta.</summary>
     <Fact>
     Public Sub ValidarSat_MarcaLasCanceladasYResume()
         RecibidasTests.Timbrar(R.Ppd, "2320", "Cancelable sin aceptación")
