@@ -230,6 +230,8 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.eFacturasWinForms
         ''' <summary>Vista previa del PDF anexo a la operación del comprobante; con Imprimir, también lo imprime.</summary>
         Public Shared Sub ShowPreviewPDF(ByVal Comprobante As CLS_ComprobanteInfo, ByVal Imprimir As Boolean)
             Dim Pdf As String = New CLS_FileFieldAttachmentBAL().GetFileName(Comprobante.OperationBookId, "pdf", Comprobante.OperationId, "SAR")
+            ' ValidaNET anexa el PDF de la recibida en el campo PDFFile.
+            If String.IsNullOrEmpty(Pdf) Then Pdf = New CLS_FileFieldAttachmentBAL().GetFileName(Comprobante.OperationBookId, "pdf", Comprobante.OperationId, "PDFFile")
             Mostrar(Comprobante, Pdf, 0, String.Format("Archivo: {0}", Pdf), Imprimir)
         End Sub
 

@@ -117,7 +117,7 @@ Public Class RecibidasCea2Tests
         Assert.Contains(R.Vistas, Function(v) v.StartsWith("Vista previa") AndAlso v.Contains("ppd.xml"))
     End Sub
 
-    ''' <summary>(8) Anexa un PDF a la factura y la lista lo muestra en su columna de documentos.</summary>
+    ''' <summary>(8) Anexa un PDF a la factura: la lista lo muestra en su columna de documentos y la vista previa es la del PDF.</summary>
     <Fact>
     Public Sub AdjuntarPdf_LoAnexaYLoLista()
         R.Archivo = Path.Combine(Path.GetTempPath(), "factura_" & R.Pue & ".pdf")
@@ -129,7 +129,10 @@ Public Class RecibidasCea2Tests
             RecibidasTests.Buscar(frm)
             Dim Docs As String = frm.GridView1.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Single(Function(c) c.Caption = "Docs.").FieldName
             Assert.True(CBool(frm.GridView1.GetRowCellValue(Renglones(frm).ToList.IndexOf(R.Pue), Docs)))
+            RecibidasTests.Marcar(frm.GridControl1, R.Pue)
+            frm.PreviewBarButtonItem.PerformClick()
         End Using
+        Assert.Contains(R.Vistas, Function(v) v.StartsWith("FacturaPreview") AndAlso v.Contains("Archivo: factura_" & R.Pue & ".pdf"))
     End Sub
 
     ''' <summary>(9) Envía al proveedor el acuse con el PDF del reporte GetImportResultCFD; llega al buzón SMTP.</summary>
