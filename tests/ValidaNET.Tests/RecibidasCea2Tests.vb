@@ -117,7 +117,7 @@ Public Class RecibidasCea2Tests
         Assert.Contains(R.Vistas, Function(v) v.StartsWith("Vista previa") AndAlso v.Contains("ppd.xml"))
     End Sub
 
-    ''' <summary>(8) Anexa un PDF a la factura: la lista lo muestra en su columna de documentos y la vista previa es la del PDF.</summary>
+    ''' <summary>(8) Anexa un PDF a la factura: la lista lo muestra en su columna de documentos, la vista previa es la del PDF y se exporta.</summary>
     <Fact>
     Public Sub AdjuntarPdf_LoAnexaYLoLista()
         R.Archivo = Path.Combine(Path.GetTempPath(), "factura_" & R.Pue & ".pdf")
@@ -131,7 +131,11 @@ Public Class RecibidasCea2Tests
             Assert.True(CBool(frm.GridView1.GetRowCellValue(Renglones(frm).ToList.IndexOf(R.Pue), Docs)))
             RecibidasTests.Marcar(frm.GridControl1, R.Pue)
             frm.PreviewBarButtonItem.PerformClick()
+            R.Archivo = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "pdf_" & Guid.NewGuid.ToString("N"))).FullName
+            RecibidasTests.Marcar(frm.GridControl1, R.Pue)
+            frm.ExportPdfBarButtonItem.PerformClick()
         End Using
+        Assert.Equal("%PDF-1.4 factura", File.ReadAllText(Path.Combine(R.Archivo, R.Pue & ".pdf")))
         Assert.Contains(R.Vistas, Function(v) v.StartsWith("FacturaPreview") AndAlso v.Contains("Archivo: factura_" & R.Pue & ".pdf"))
     End Sub
 
