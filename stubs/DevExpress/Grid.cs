@@ -66,8 +66,8 @@ namespace DevExpress.XtraGrid
                 split.Panel2Collapsed = false;
                 dv.Bind(new BindingSource(main.Source, node.RelationName));
                 // The child rows follow the focused row (Mono's BindingSource keeps the first row's).
-                master = main.Source; string relation = node.RelationName;
-                follow = (s, e) => dv.Bind(new BindingSource(master, relation));
+                var source = master = main.Source; string relation = node.RelationName;
+                follow = (s, e) => dv.Bind(new BindingSource(source, relation));
                 master.CurrentChanged += follow;
                 detail = dv;
                 break;
