@@ -44,7 +44,7 @@ Public Class RecibidasCea2Tests
         End Using
     End Sub
 
-    ''' <summary>(3) Valida ante el SAT: la PPD cancelada allá queda cancelada aquí, con su pago revisado; el resumen lo cuenta.</summary>
+    ''' <summary>(3) Valida ante el SAT: la PPD cancelada allá queda cancelada aquí y su pago queda revisado (VIGENTE); el resumen lo cuenta.</summary>
     <Fact>
     Public Sub ValidarSat_MarcaLasCanceladasYResume()
         RecibidasTests.Timbrar(R.Ppd, "2320", "Cancelable sin aceptación")
@@ -117,7 +117,7 @@ Public Class RecibidasCea2Tests
         Assert.Contains(R.Vistas, Function(v) v.StartsWith("Vista previa") AndAlso v.Contains("ppd.xml"))
     End Sub
 
-    ''' <summary>(8) Anexa un PDF a la factura y la lista lo muestra en su columna de documentos.</summary>
+    ''' <summary>(8) Anexa un PDF a la factura: la lista lo muestra en su columna de documentos, la vista previa es la del PDF y se exporta.</summary>
     <Fact>
     Public Sub AdjuntarPdf_LoAnexaYLoLista()
         R.Archivo = Path.Combine(Path.GetTempPath(), "factura_" & R.Pue & ".pdf")
@@ -129,7 +129,14 @@ Public Class RecibidasCea2Tests
             RecibidasTests.Buscar(frm)
             Dim Docs As String = frm.GridView1.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Single(Function(c) c.Caption = "Docs.").FieldName
             Assert.True(CBool(frm.GridView1.GetRowCellValue(Renglones(frm).ToList.IndexOf(R.Pue), Docs)))
+            RecibidasTests.Marcar(frm.GridControl1, R.Pue)
+            frm.PreviewBarButtonItem.PerformClick()
+            R.Archivo = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "pdf_" & Guid.NewGuid.ToString("N"))).FullName
+            RecibidasTests.Marcar(frm.GridControl1, R.Pue)
+            frm.ExportPdfBarButtonItem.PerformClick()
         End Using
+        Assert.Equal("%PDF-1.4 factura", File.ReadAllText(Path.Combine(R.Archivo, R.Pue & ".pdf")))
+        Assert.Contains(R.Vistas, Function(v) v.StartsWith("FacturaPreview") AndAlso v.Contains("Archivo: factura_" & R.Pue & ".pdf"))
     End Sub
 
     ''' <summary>(9) Envía al proveedor el acuse con el PDF del reporte GetImportResultCFD; llega al buzón SMTP.</summary>
