@@ -140,10 +140,12 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
             End Set
         End Property
 
-        ''' <summary>Regresa el comprobante recibido con el UUID, o Nothing.</summary>
+        ''' <summary>Regresa el comprobante recibido con el UUID, o Nothing; si no está en RecibidasConPago, lo busca en el libro eFact_ReceivedCFD donde ValidaNET importa.</summary>
         Public Function GetComprobante(ByVal UUID As String) As CLS_ComprobanteInfo
             Try
-                Return CLS_ComprobanteBAL.LeerComprobante(BookName, UUID, ConnectionString)
+                Dim c As CLS_ComprobanteInfo = CLS_ComprobanteBAL.LeerComprobante(BookName, UUID, ConnectionString)
+                If c Is Nothing AndAlso New CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA With {.ConnectionString = ConnectionString}.GetHeaderTableName(ReceivedBookName) <> "" Then c = CLS_ComprobanteBAL.LeerComprobante(ReceivedBookName, UUID, ConnectionString)
+                Return c
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_ReceivedComprobanteBAL.GetComprobante: {0}", ex.Message))
             End Try

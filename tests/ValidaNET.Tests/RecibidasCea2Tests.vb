@@ -44,20 +44,21 @@ Public Class RecibidasCea2Tests
         End Using
     End Sub
 
-    ''' <summary>(3) Valida ante el SAT: la PPD cancelada allá queda cancelada aquí y su pago queda revisado (VIGENTE); el resumen lo cuenta.</summary>
+    ''' <summary>(3) Valida ante el SAT: la PPD cancelada allá queda cancelada aquí y su pago cancelado allá también; el resumen cuenta ambos.</summary>
     <Fact>
     Public Sub ValidarSat_MarcaLasCanceladasYResume()
-        RecibidasTests.Timbrar(R.Ppd, "2320", "Cancelable sin aceptación")
+        RecibidasTests.Timbrar(R.Ppd, "2320", "Cancelable sin aceptación") : RecibidasTests.Timbrar(R.Pago, "0", "Cancelable sin aceptación")
         Using c As New WebClient
             c.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & "cancelar", New NameValueCollection From {{"uuid", R.Ppd}, {"emisor", "PRO010101AB1"}, {"motivo", "02"}})
+            c.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & "cancelar", New NameValueCollection From {{"uuid", R.Pago}, {"emisor", "PRO010101AB1"}, {"motivo", "02"}})
         End Using
         Using frm As ReceivedInvoicesForm = Abrir()
             RecibidasTests.Marcar(frm.GridControl1, R.Pue, R.Ppd)
             frm.btnValidarContraSAT.PerformClick()
         End Using
         Assert.Equal({True, True, False}, {CBool(RecibidasTests.Dato("IsCancelled", R.Ppd)), CBool(RecibidasTests.Dato("IsCancelledSAT", R.Ppd)), CBool(RecibidasTests.Dato("IsCancelled", R.Pue))})
-        Assert.Equal("VIGENTE", CStr(RecibidasTests.Dato("EstatusSAT", R.Pago)))
-        Assert.Contains(R.Textos, Function(t) t.StartsWith("El proceso de validación ha finalizado, se encontraron: " & vbCrLf & "1 comprobantes cancelados en SAT." & vbCrLf & "0 comprobantes cancelados en el Sistema." & vbCrLf & "0 comprobantes NO"))
+        Assert.Equal("CANCELADO", CStr(RecibidasTests.Dato("EstatusSAT", R.Pago)))
+        Assert.Contains(R.Textos, Function(t) t.StartsWith("El proceso de validación ha finalizado, se encontraron: " & vbCrLf & "1 comprobantes cancelados en SAT." & vbCrLf & "0 comprobantes cancelados en el Sistema." & vbCrLf & "0 comprobantes NO") AndAlso t.Contains("1 pagos cancelados en el SAT"))
     End Sub
 
     ''' <summary>(4) Cancela la marcada con el motivo del diálogo (xFEC830010); con el envío automático, su archivo en Guardata queda cancelado.</summary>
