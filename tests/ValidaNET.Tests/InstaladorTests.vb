@@ -11,17 +11,6 @@ Public Class InstaladorTests
         Configuracion.Cargar()
     End Sub
 
-    ''' <summary>Carpeta con los instaladores de OpenSSL que el paso pide (programas que no hacen nada).</summary>
-    Private Shared Function CarpetaConInstaladores() As String
-        Dim Carpeta As String = Path.Combine(Path.GetTempPath(), "validanet_chk")
-        Directory.CreateDirectory(Carpeta)
-        For Each Nombre As String In {"vcredist_x86.exe", "Win32OpenSSL_Light-0_9_8i.exe"}
-            File.WriteAllText(Path.Combine(Carpeta, Nombre), "#!/bin/sh" & vbLf & "exit 0" & vbLf)
-            Process.Start("chmod", "+x """ & Path.Combine(Carpeta, Nombre) & """").WaitForExit()
-        Next
-        Return Carpeta
-    End Function
-
     <Fact>
     Public Sub ExecuteAssemblyBookStructure_InstalaYLaSegundaVezActualiza()
         Try
