@@ -61,12 +61,13 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
         Private Shared ReadOnly Cfdi As XNamespace = "http://www.sat.gob.mx/cfd/4"
         Private Shared ReadOnly Tfd As XNamespace = "http://www.sat.gob.mx/TimbreFiscalDigital"
         Private ReadOnly ImportedDirectory As String
+        Private ReadOnly Direction As CLS_ComprobanteInfo.eCFDDirection
         Public Property ActivarFTP As Boolean
         Public Property ValidarSoloEnSAT As Boolean
         Public ReadOnly Property ImportCFDXMLTable As New DataTable("ImportCFDXML")
 
         Public Sub New(ByVal Direction As CLS_ComprobanteInfo.eCFDDirection, ByVal ImportedDirectory As String, ByVal Status As eImportStatusCFD)
-            Me.ImportedDirectory = ImportedDirectory
+            Me.ImportedDirectory = ImportedDirectory : Me.Direction = Direction
             For Each c As String In {"CFDFileName", "FileName", "ResultMessage", "Version", "EmisorRFC", "EmisorRazonSocial", "EmisorEmail", "ReceptorRFC", "ReceptorRazonSocial",
                                      "Serie", "Folio", "UUID", "Currency", "CFDXMLString", "Complemento", "MetodoPago", "FormaPago", "TipoDeComprobante"}
                 ImportCFDXMLTable.Columns.Add(c, GetType(String))
@@ -91,7 +92,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
         Public Sub LoadFiles(ByVal Rutas As IEnumerable(Of String))
             For Each Archivo As String In Rutas
                 Dim r As DataRow = ImportCFDXMLTable.NewRow
-                r("CFDFileName") = Archivo : r("FileName") = Path.GetFileName(Archivo) : r("CreationDate") = Now : r("CFDDirection") = CLS_ComprobanteInfo.eCFDDirection.eIn
+                r("CFDFileName") = Archivo : r("FileName") = Path.GetFileName(Archivo) : r("CreationDate") = Now : r("CFDDirection") = Direction
                 r("IsActive") = True : r("Imported") = False : r("IsResultSent") = False
                 For Each c As String In {"CFDStruct", "OriginalString", "Certificate", "Folios", "DigitalSeal", "BasicContent", "IsValid"}
                     r(c) = False
@@ -131,12 +132,13 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
         End Function
 
         ''' <summary>
-        ''' Valida cada renglón: estructura CFDI 4.0 timbrada, receptor igual a la empresa, UUID no importado antes
-        ''' ni repetido en la sesión, y estado "Vigente" ante el SAT. Con ValidarSoloEnSAT sólo pregunta al SAT.
+        ''' Valida cada renglón: estructura CFDI 4.0 timbrada, receptor (emisor, en los emitidos) igual a la empresa, UUID no
+        ''' importado antes ni repetido en la sesión, y estado "Vigente" ante el SAT. Con ValidarSoloEnSAT sólo pregunta al SAT.
         ''' </summary>
         Public Sub ValidateSATRequirements()
             Dim Empresa = New CoreFoundation.eBook.BusinessLayer.DefaultBooks.CLS_CompaniaBAL().GetCompaniaInfo()
-            Dim Vistos As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+            Dim Vistos As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase), Emitidos As Boolean = Direction = CLS_ComprobanteInfo.eCFDDirection.eOut
+            Dim Parte As String = If(Emitidos, "EmisorRFC", "ReceptorRFC")
             For Each r As DataRow In ImportCFDXMLTable.Rows
                 r("IsValid") = False
                 If Not CBool(r("CFDStruct")) Then
@@ -148,10 +150,10 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
                     If Convert.ToString(r("Version")) <> "4.0" Then r("ResultMessage") = String.Format("La versión {0} del CFDI no es 4.0.", r("Version")) : Continue For
                     r("Folios") = Not String.IsNullOrEmpty(Uuid)
                     If Not CBool(r("Folios")) Then r("ResultMessage") = "El CFDI no está timbrado (no trae TimbreFiscalDigital)." : Continue For
-                    r("BasicContent") = Empresa Is Nothing OrElse String.Equals(Convert.ToString(r("ReceptorRFC")), Empresa.Rfc, StringComparison.OrdinalIgnoreCase)
-                    If Not CBool(r("BasicContent")) Then r("ResultMessage") = String.Format("El receptor {0} no es la empresa {1}.", r("ReceptorRFC"), Empresa.Rfc) : Continue For
+                    r("BasicContent") = Empresa Is Nothing OrElse String.Equals(Convert.ToString(r(Parte)), Empresa.Rfc, StringComparison.OrdinalIgnoreCase)
+                    If Not CBool(r("BasicContent")) Then r("ResultMessage") = String.Format("El {0} {1} no es la empresa {2}.", If(Emitidos, "emisor", "receptor"), r(Parte), Empresa.Rfc) : Continue For
                 End If
-                If Not Vistos.Add(Uuid) OrElse New CLS_ReceivedComprobanteBAL().ExisteRecibido(Uuid) Then r("ResultMessage") = String.Format("El UUID {0} ya fue importado.", Uuid) : Continue For
+                If Not Vistos.Add(Uuid) OrElse If(Emitidos, New CLS_ComprobanteBAL().GetComprobanteByUUID(Uuid) IsNot Nothing, New CLS_ReceivedComprobanteBAL().ExisteRecibido(Uuid)) Then r("ResultMessage") = String.Format("El UUID {0} ya fue importado.", Uuid) : Continue For
                 Try
                     Dim Estado = CLS_ComprobanteBAL.GetCfdiStatus(Convert.ToString(r("EmisorRFC")), Convert.ToString(r("ReceptorRFC")), CDbl(r("TotalAmount")), Uuid)
                     r("IsValid") = String.Equals(Estado.Estado, "Vigente", StringComparison.OrdinalIgnoreCase)
@@ -163,24 +165,33 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer.Interfaces
         End Sub
 
         ''' <summary>
-        ''' Guarda cada renglón válido en eFact_ReceivedCFD con su XML y pasa su archivo a la carpeta de importados.
+        ''' Guarda cada renglón válido en eFact_ReceivedCFD (los emitidos, en Comprobantes) con su XML y pasa su archivo a la carpeta de importados.
         ''' </summary>
         Public Sub ImportCFDs()
             Dim Libro As CLS_BookStructure = CLS_ReceivedComprobanteBAL.GetReceivedBookStructure("ValidaNet")
             Libro.Install([GLOBAL].CONFIG.SystemConnectionString)
+            Dim Emitidos As Boolean = Direction = CLS_ComprobanteInfo.eCFDDirection.eOut
             For Each r As DataRow In ImportCFDXMLTable.Rows
                 If Not CBool(r("IsValid")) Then Continue For
                 Dim Campos As New List(Of CLS_FieldValues)
-                For Each Par As String() In {({"UUID", "UUID"}), ({"VERSION", "Version"}), ({"Serie", "Serie"}), ({"Folio", "Folio"}), ({"InvoiceDate", "InvoiceDate"}),
+                For Each Par As String() In If(Emitidos, {({"UUID", "UUID"}), ({"Version", "Version"}), ({"Serie", "Serie"}), ({"Folio", "Folio"}), ({"Fecha", "InvoiceDate"}), ({"EmisorRFC", "EmisorRFC"}),
+                                             ({"EmisorNombre", "EmisorRazonSocial"}), ({"ReceptorRfc", "ReceptorRFC"}), ({"ReceptorNombre", "ReceptorRazonSocial"}), ({"Moneda", "Currency"}),
+                                             ({"Total", "TotalAmount"}), ({"Xml", "CFDXMLString"})}, {({"UUID", "UUID"}), ({"VERSION", "Version"}), ({"Serie", "Serie"}), ({"Folio", "Folio"}), ({"InvoiceDate", "InvoiceDate"}),
                                              ({"EmisorRFC", "EmisorRFC"}), ({"EmisorRazonSocial", "EmisorRazonSocial"}), ({"ReceptorRFC", "ReceptorRFC"}),
                                              ({"ReceptorRazonSocial", "ReceptorRazonSocial"}), ({"SubTotal", "SubTotal"}), ({"TotalAmount", "TotalAmount"}), ({"Currency", "Currency"}),
                                              ({"MetodoDePago", "MetodoPago"}), ({"FormaPago", "FormaPago"}), ({"TipoDeComprobante", "TipoDeComprobante"}),
-                                             ({"CFDXML", "CFDXMLString"}), ({"FileName", "FileName"}), ({"IsValid", "IsValid"}), ({"MENSAJE", "ResultMessage"})}
+                                             ({"CFDXML", "CFDXMLString"}), ({"FileName", "FileName"}), ({"IsValid", "IsValid"}), ({"MENSAJE", "ResultMessage"})})
                     Campos.Add(New CLS_FieldValues(Par(0), If(IsDBNull(r(Par(1))), Nothing, r(Par(1))), CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.StringField))
                 Next
-                Campos.Add(New CLS_FieldValues("FHA_ALTA", Now, CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.DateField))
-                Campos.Add(New CLS_FieldValues("USUARIO", If([GLOBAL].gUsuario Is Nothing, String.Empty, [GLOBAL].gUsuario.Login), CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.StringField))
-                r("num_doc") = Functions.InsertinBook(CLS_ReceivedComprobanteBAL.ReceivedBookName, Campos, Nothing, [GLOBAL].CONFIG.SystemConnectionString)
+                If Emitidos Then
+                    Campos.Add(New CLS_FieldValues("OperationType", SqlHelper.ExecuteScalar(String.Format("SELECT Id FROM {0} WHERE Clave = @p0", CLS_BookStructure.GetTableName(CLS_TipoComprobanteBAL.BookName, [GLOBAL].CONFIG.SystemConnectionString)),
+                                                                                  [GLOBAL].CONFIG.SystemConnectionString, r("TipoDeComprobante")), CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.StringField))
+                    r("num_doc") = Functions.InsertinBook(CLS_ComprobanteBAL.BookName, Campos, Nothing, [GLOBAL].CONFIG.SystemConnectionString)
+                Else
+                    Campos.Add(New CLS_FieldValues("FHA_ALTA", Now, CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.DateField))
+                    Campos.Add(New CLS_FieldValues("USUARIO", If([GLOBAL].gUsuario Is Nothing, String.Empty, [GLOBAL].gUsuario.Login), CoreFoundation.eBOOK.DataLayer.ModEnums.FieldType.StringField))
+                    r("num_doc") = Functions.InsertinBook(CLS_ReceivedComprobanteBAL.ReceivedBookName, Campos, Nothing, [GLOBAL].CONFIG.SystemConnectionString)
+                End If
                 r("Imported") = True
                 If Not String.IsNullOrEmpty(ImportedDirectory) Then
                     Directory.CreateDirectory(ImportedDirectory)

@@ -39,6 +39,24 @@ Public Class VentanasTests
         End Using
         Assert.Contains(Uuid, CStr(Sistema("SELECT CFDXML FROM eFact_ReceivedCFD WHERE UUID = @p0", Uuid)))
     End Sub
+
+    ''' <summary>Con "Emitidos" la empresa es el emisor y el CFDI válido queda en el libro de emitidos (Comprobantes), no en el de recibidas.</summary>
+    <Fact>
+    Public Sub ImportacionDeCFD_LosEmitidosVanAlLibroDeEmitidos()
+        Dim Uuid As String = Guid.NewGuid.ToString.ToUpper
+        Using c As New Net.WebClient
+            c.UploadValues(LORVAVEX.PROCNASA.GLOBAL.CONFIG.UrlServicioSAT & "cfdi", New Specialized.NameValueCollection From {{"uuid", Uuid}, {"emisor", "LOR010101AB1"}, {"receptor", "CLI010101AA1"}, {"total", "1160"}})
+        End Using
+        Dim Archivo As String = Path.Combine(Path.GetTempPath(), Uuid & ".xml")
+        File.WriteAllText(Archivo, ImportacionTests.Cfdi(Uuid, "78", "CLI010101AA1").Replace("Rfc=""PRO010101AB1""", "Rfc=""LOR010101AB1"""))
+        Using Dialogo As New LORVAVEX.MINETRA.Satelites.Facturak.eFacturasWinForms.xFEC610014 With {.CFDDirection = CLS_ComprobanteInfo.eCFDDirection.eOut}
+            Dialogo.AgregarArchivos({Archivo})
+            Dialogo.Importar()
+            Assert.True(CBool(Dialogo.ImportCFDXMLTable.Rows(0)("Imported")), CStr(Dialogo.ImportCFDXMLTable.Rows(0)("ResultMessage")))
+        End Using
+        Assert.Equal("CLI010101AA1", Sistema("SELECT ReceptorRfc FROM Comprobantes WHERE UUID = @p0", Uuid))
+        Assert.Equal(0L, CLng(Sistema("SELECT COUNT(*) FROM eFact_ReceivedCFD WHERE UUID = @p0", Uuid)))
+    End Sub
 End Class
 
 ''' <summary>
@@ -76,5 +94,48 @@ Public Class ChkAutoTests
         Assert.Contains("[PROGRESS]100", Avance)
         Assert.StartsWith("[ERROR]:CLS_ChkValidaNet.ExecuteAssemblyBookStructure:", Avance.Last)
         Assert.Contains("No fue posible encontrar el instalador del open SSL vcredist_x86.exe", Avance.Last)
+    End Sub
+End Class
+
+''' <summary>
+''' Procesos de ValidaNET.exe sobre las facturas recibidas: RECIBIDASVALIDASAT pasa de largo un documento sin UUID (CBB) y
+''' marca la cancelada en el SAT que sigue; EXPPDFRECPAG escribe cada pago con la moneda de su CFDI.
+''' </summary>
+Public Class ProcesosTests
+    Public Sub New()
+        Configuracion.Cargar()
+    End Sub
+
+    Private Shared Sub Ejecutar(ByVal Argumentos As String)
+        Dim Carpeta As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim Inicio As New ProcessStartInfo("mono", String.Format("""{0}"" ADMIN ADMIN {1}", Path.Combine(Carpeta, "ValidaNET.exe"), Argumentos)) With {.UseShellExecute = False, .WorkingDirectory = Carpeta}
+        Inicio.EnvironmentVariables("MONO_IOMAP") = "all"
+        Using Programa As Process = Process.Start(Inicio)
+            Dim Termino As Boolean = Programa.WaitForExit(60000)
+            If Not Termino Then Programa.Kill()
+            Assert.True(Termino)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ValidaContraSat_PasaLosCbbYMarcaLasCanceladas()
+        Dim Uuid As String = Guid.NewGuid.ToString.ToUpper
+        RecibidasTests.Timbrar(Uuid, "116", "Cancelable sin aceptación")
+        Using c As New Net.WebClient
+            c.UploadValues(LORVAVEX.PROCNASA.GLOBAL.CONFIG.UrlServicioSAT & "cancelar", New Specialized.NameValueCollection From {{"uuid", Uuid}, {"emisor", "PRO010101AB1"}, {"motivo", "02"}})
+        End Using
+        Sistema("INSERT INTO eFact_ReceivedCFD (VERSION, Serie, Folio, EmisorRFC, ReceptorRFC, TotalAmount, IsCancelled) VALUES ('CBB', 'CBB', @p0, 'PRO010101AB1', 'LOR010101AB1', 116, 0)", Uuid.Substring(0, 8))
+        Sistema("INSERT INTO eFact_ReceivedCFD (UUID, VERSION, Serie, Folio, EmisorRFC, ReceptorRFC, TotalAmount, IsCancelled) VALUES (@p0, '4.0', 'U', '71', 'PRO010101AB1', 'LOR010101AB1', 116, 0)", Uuid)
+        Ejecutar("RECIBIDASVALIDASAT")
+        Assert.True(CBool(Sistema("SELECT IsCancelled FROM eFact_ReceivedCFD WHERE UUID = @p0", Uuid)))
+    End Sub
+
+    <Fact>
+    Public Sub ExportarPagos_EscribeCadaPagoConSuMoneda()
+        Dim Uuid As String = Guid.NewGuid.ToString.ToUpper, Carpeta As String = Path.Combine(Path.GetTempPath(), "pagos_" & Uuid)
+        Sistema("INSERT INTO eFact_ReceivedCFD (UUID, VERSION, Serie, Folio, InvoiceDate, EmisorRFC, ReceptorRFC, TotalAmount, Currency, TipoDeComprobante, IsCancelled, CFDXML) " &
+                "VALUES (@p0, '4.0', 'UP', '72', @p1, 'PRO010101AB1', 'LOR010101AB1', 0, 'XXX', 'P', 0, @p2)", Uuid, Date.Today, RecibidasTests.Cfdi(Uuid, "72", 0, "PUE", "P", "").Replace("MXN", "XXX"))
+        Ejecutar("EXPPDFRECPAG " & Carpeta)
+        Assert.Contains("Total: 0.00 XXX", File.ReadAllText(Path.Combine(Carpeta, Uuid & ".txt")))
     End Sub
 End Class

@@ -181,7 +181,7 @@ Namespace My
             If c Is Nothing Then Return Nothing
             Dim Fila As DataRow = Recibidas("UUID = @p0", UUID).Rows(0)
             c.Total = CDbl(Fila("TotalAmount")) : c.EmisorNombre = Convert.ToString(Fila("EmisorRazonSocial")) : c.ReceptorNombre = Convert.ToString(Fila("ReceptorRazonSocial"))
-            c.FolioSeries = c.Serie : c.FolioNumber = c.Folio : c.Fecha = c.InvoiceDate
+            c.FolioSeries = c.Serie : c.FolioNumber = c.Folio : c.Fecha = c.InvoiceDate : c.Moneda = Convert.ToString(Fila("Currency"))
             Return c
         End Function
 
@@ -245,7 +245,7 @@ Namespace My
         Private Sub PerformValidaContraSATClick(ByVal e As ApplicationServices.StartupEventArgs)
             Dim Vigentes As Integer, Canceladas As Integer, Otras As Integer
             Dim Tabla As String = SqlHelper.GetHeaderTableName(CLS_ReceivedComprobanteBAL.ReceivedBookName)
-            For Each r As DataRow In Recibidas("IsCancelled = 0").Rows
+            For Each r As DataRow In Recibidas("IsCancelled = 0 AND UUID IS NOT NULL").Rows
                 Dim Estado = CLS_ComprobanteBAL.GetCfdiStatus(CStr(r("EmisorRFC")), CStr(r("ReceptorRFC")), CDbl(r("TotalAmount")), CStr(r("UUID")))
                 Select Case Estado.Estado
                     Case "Vigente" : Vigentes += 1
