@@ -503,7 +503,7 @@ Public NotInheritable Class CancelacionDetailForm
                 New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.Facturak.CLS_GeneralConfigBAL().LoadGeneralConfiguracion()
 
             Dim lXml As String = SatelliteLauncher.GetSatelliteXml(New Dictionary(Of SatelliteLauncher.Satellite, Integer) From {{SatelliteLauncher.Satellite.Guardata, lGeneralConfig.IdGuardataProject}},
-                                                                   lUUID, lInvoiceNumber,
+                                                                   lUUID, 0,
                                                                    If(TipoCancelacion = CLS_FacturasCancelacion_Info.eTipoCancelacion.PorCancelar,
                                                                       SatelliteLauncher.Satellite.Clientes,
                                                                       SatelliteLauncher.Satellite.Proveedores),
@@ -575,7 +575,7 @@ Public NotInheritable Class CancelacionDetailForm
                 New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.Facturak.CLS_GeneralConfigBAL().LoadGeneralConfiguracion()
 
             Dim lXml As String = SatelliteLauncher.GetSatelliteCancelAck(New Dictionary(Of SatelliteLauncher.Satellite, Integer) From {{SatelliteLauncher.Satellite.Guardata, lGeneralConfig.IdGuardataProject}},
-                                                                         lUUID, lInvoiceNumber,
+                                                                         lUUID, 0,
                                                                          If(TipoCancelacion = CLS_FacturasCancelacion_Info.eTipoCancelacion.PorCancelar,
                                                                             SatelliteLauncher.Satellite.Clientes,
                                                                             SatelliteLauncher.Satellite.Proveedores),

@@ -3,6 +3,7 @@ Imports System.Net
 Imports System.Windows.Forms
 Imports LORVAVEX.MINETRA.Satelites.Facturak
 Imports LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
+Imports LORVAVEX.MINETRA.Satelites.Facturak.EntityObjects
 Imports LORVAVEX.PROCNASA
 Imports LORVAVEX.PROCNASA.BusinessLayer
 
@@ -46,6 +47,20 @@ Public Class VisoresTests
         Assert.Contains("Folio=""3301""", Xml)
         Assert.Contains("<Respuesta>Aceptacion</Respuesta>", Acuse)
         Assert.Throws(Of Exception)(Function() SatelliteLauncher.GetSatelliteXml(Proyectos, "7A11B2C3-0002-4F00-9000-000000000201", 0, SatelliteLauncher.Satellite.Guardata, False))
+    End Sub
+
+    ''' <summary>CancelacionDetailForm (OPCIONCN088 0): XML and acknowledgement of the issued invoice of a request whose folio (2) is also a book's id.</summary>
+    <Fact>
+    Public Sub DetalleDeCancelaciones_VisorXmlYAcuseDeLaEmitida()
+        Dim UUID As String = "5E0C4A10-0001-4F00-9000-000000000102"
+        Call New CLS_FacturasCancelacion_BAL().Save(New CLS_FacturasCancelacion_Info With {.UUID = UUID, .RFCEmisor = "LOR010101AB1", .RFCReceptor = "CLI010101AA1", .FolioNumber = "2",
+            .FechaEmision = Today, .FechaSolicitud = Now, .EstatusCancelacion = CLS_ComprobanteInfo.eEstatusCancelacion.EnProceso, .Tipo = CLS_FacturasCancelacion_Info.eTipoCancelacion.PorCancelar})
+        Using frm As New CancelacionDetailForm With {.TipoCancelacion = CLS_FacturasCancelacion_Info.eTipoCancelacion.PorCancelar}
+            frm.Show()
+            frm.MainGridView.FocusedRowHandle = Enumerable.Range(0, frm.MainGridView.RowCount).First(Function(i) Convert.ToString(frm.MainGridView.GetRowCellValue(i, "UUID")) = UUID)
+            Assert.Contains("Folio=""102""", AlAbrirse(Sub() frm.VerXmlBarButtonItem.PerformClick(), Function(f) Buscar(Of TextBox)(f).Text))
+            Assert.Contains("<EstatusUUID>201</EstatusUUID>", AlAbrirse(Sub() frm.VerAcuseBarButtonItem.PerformClick(), Function(f) Buscar(Of TextBox)(f).Text))
+        End Using
     End Sub
 
     <Fact>
