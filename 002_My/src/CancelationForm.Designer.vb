@@ -323,7 +323,7 @@ Partial Class CancelationForm
         'ReceiverColumn
         '
         Me.ReceiverColumn.Caption = "Receptor"
-        Me.ReceiverColumn.FieldName = "Receptor"
+        Me.ReceiverColumn.FieldName = "ReceptorRazonSocial"
         Me.ReceiverColumn.Name = "ReceiverColumn"
         Me.ReceiverColumn.OptionsColumn.AllowEdit = False
         Me.ReceiverColumn.OptionsColumn.ReadOnly = True
@@ -378,7 +378,7 @@ Partial Class CancelationForm
         'DateColumn
         '
         Me.DateColumn.Caption = "Fecha"
-        Me.DateColumn.FieldName = "Fecha"
+        Me.DateColumn.FieldName = "FechaEmision"
         Me.DateColumn.Name = "DateColumn"
         Me.DateColumn.OptionsColumn.AllowEdit = False
         Me.DateColumn.OptionsColumn.ReadOnly = True
@@ -433,7 +433,7 @@ Partial Class CancelationForm
         'StatusColumn
         '
         Me.StatusColumn.Caption = "Estatus"
-        Me.StatusColumn.FieldName = "EstatusProceso"
+        Me.StatusColumn.FieldName = "Estatus"
         Me.StatusColumn.Name = "StatusColumn"
         Me.StatusColumn.OptionsColumn.AllowEdit = False
         Me.StatusColumn.OptionsColumn.ReadOnly = True

@@ -27,6 +27,13 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.EntityObjects
         Public Property OperacionBookId As Integer
         ''' <summary>Última vez que se consultó al SAT el estado de la solicitud.</summary>
         Public Property FechaVerificacion As Date
+
+        ''' <summary>RFC de la compañía, el emisor: CancelationForm (modo 1) agrupa por él y con él busca el proyecto. Solo lectura, no es columna del libro.</summary>
+        Public ReadOnly Property RFC As String
+            Get
+                Return RFCEmisor
+            End Get
+        End Property
 #End Region
     End Class
 End Namespace

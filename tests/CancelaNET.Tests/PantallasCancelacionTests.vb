@@ -181,6 +181,31 @@ Public Class PantallasCancelacionTests
         Assert.Empty(Textos)
     End Sub
 
+    ''' <summary>(8) CancelationForm en modo 1 (nómina) muestra estado, fecha y receptor, y "Ver XML" halla el proyecto por el RFC del renglón.</summary>
+    <Fact>
+    Public Sub LiberarUuidNomina_MuestraColumnasYAbreElXml()
+        Dim uuid As String = Guid.NewGuid.ToString.ToUpper
+        SqlHelper.ExecuteNonQuery("INSERT INTO Comprobantes (UUID, Xml) VALUES (@p0, @p1)", [GLOBAL].CONFIG.SystemConnectionString, uuid, "<Nomina Folio=""31""/>")
+        Call New CLS_FacturasCancelacion_BAL().Save(New CLS_FacturasCancelacion_Info With {.UUID = uuid, .RFCEmisor = Compania, .RFCReceptor = Proveedor, .ReceptorRazonSocial = "Empleado Uno",
+            .FechaEmision = Today, .TipoComprobante = "N", .Estatus = "VIGENTE", .Tipo = CLS_FacturasCancelacion_Info.eTipoCancelacion.Emitidas})
+        Dim cfg As New LORVAVEX.MINETRA.Satelites.CancelaNET.EntityObjects.CLS_CancelacionConfig_Info
+        cfg.GeneralConfig.DataSource = "FACTURAK"
+        cfg.SaveToFile("CancelaNET_1.xpacet")
+        Try
+            Using frm As New CancelationForm With {.Mode = 1}, r As Timer = Responder()
+                frm.Show()
+                frm.RefreshButton.PerformClick()
+                Dim i As Integer = Renglon(frm.DataView, "UUID", uuid)
+                Assert.Equal({"VIGENTE", Today, "Empleado Uno"}, {frm.DataView.GetRowCellValue(i, frm.StatusColumn), frm.DataView.GetRowCellValue(i, frm.DateColumn), frm.DataView.GetRowCellValue(i, frm.ReceiverColumn)})
+                frm.DataView.FocusedRowHandle = i
+                frm.ViewXmlButton.PerformClick()
+            End Using
+            Assert.Equal({"<Nomina Folio=""31"" />"}, Textos)
+        Finally
+            Call New LORVAVEX.MINETRA.Satelites.CancelaNET.EntityObjects.CLS_CancelacionConfig_Info().SaveToFile("CancelaNET_1.xpacet")
+        End Try
+    End Sub
+
     ''' <summary>(3) CancelacionDetailForm (OPCIONCN088 1) acepta la solicitud elegida con el destinatario y el motivo del diálogo de correo.</summary>
     <Fact>
     Public Sub DetalleDeSolicitudes_AceptaLaElegidaYAvisaAlDestinatario()
@@ -215,7 +240,7 @@ Public Class PantallasCancelacionTests
         Return info
     End Function
 
-    ''' <summary>Contesta "Sí" a cada mensaje que se abra y anota su texto en Textos; llena y acepta el diálogo de destinatario.</summary>
+    ''' <summary>Contesta "Sí" a cada mensaje que se abra y anota su texto en Textos (también el del visor de XML, que cierra); llena y acepta el diálogo de destinatario.</summary>
     Private Function Responder() As Timer
         Dim Reloj As New Timer With {.Interval = 100}
         AddHandler Reloj.Tick, Sub()
@@ -226,6 +251,7 @@ Public Class PantallasCancelacionTests
                                            dialogo.MessageEdit.Text = "Motivo del diálogo"
                                            dialogo.SaveButtonItem.PerformClick()
                                        End If
+                                       If TypeOf f Is eFacturasWinForms.xFEC750010 AndAlso f.Visible Then Textos.Add(f.Controls(0).Text) : f.Close()
                                        If f.GetType().Name <> "MessageBoxForm" OrElse Not f.Visible Then Continue For
                                        Textos.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                                        f.DialogResult = DialogResult.Yes
