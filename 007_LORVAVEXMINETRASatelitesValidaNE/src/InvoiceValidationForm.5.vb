@@ -32,7 +32,7 @@ Partial Public Class InvoiceValidationForm
 
 #Region "Metodos"
 
-    Private Sub BarButtonItemReferencias_ItemClick(sender As Object, e As ItemClickEventArgs)
+    Private Sub BarButtonItemReferencias_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItemReferencias.ItemClick
         Try
             ' InputBox returns an empty string when cancelled, so Cancel and blank input both skip
             ' everything.

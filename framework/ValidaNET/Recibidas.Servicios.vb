@@ -456,7 +456,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.eFacturasWinForms
 
     Partial Public Class CLS_Interface2Guardata
         ''' <summary>
-        ''' Archiva en la base de Guardata (ConnectionString) la factura recibida con el UUID y suma uno a Contador;
+        ''' Archiva en la base de Guardata (ConnectionString) la factura recibida con el UUID, la marca enviada en el libro y suma uno a Contador;
         ''' regresa los errores por UUID (vacío si entró).
         ''' </summary>
         Public Function StartImportation(ByVal UUID As String, ByVal ConnectionString As String, ByVal Espera As DevExpress.XtraSplashScreen.SplashScreenManager, ByVal Origen As String, ByRef Contador As Integer) As Hashtable
@@ -467,6 +467,8 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.eFacturasWinForms
                 Dim Info = New Business.CLS_IoXMLBAL.CLS_Interface2GuardataCore().Archivar(Comp.CFDXML, ConnectionString, Origen)
                 Business.CLS_BitacoraBAL.PushBitacora("Envío a Guardata", String.Format("{0}{1}.xml", Info.Serie, Info.Folio), "", Contador + 1, "Importado", Origen, UUID)
                 Contador += 1
+                Comp.IsInGuardata = True
+                Call New BusinessLayer.CLS_ComprobanteBAL().SetEstatusDeComprobanteRespectoAGuardata(Comp)
             Catch ex As Exception
                 Errores.Add(UUID, ex.Message)
             End Try

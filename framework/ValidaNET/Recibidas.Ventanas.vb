@@ -95,12 +95,14 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
             Return c
         End Function
 
-        ''' <summary>Escribe en el renglón del comprobante las columnas dadas (todas las que tienen propiedad, sin Columnas).</summary>
+        ''' <summary>Escribe en el renglón del comprobante las columnas dadas (sin Columnas: las que tienen propiedad y cambiaron respecto del renglón).</summary>
         Private Function Escribir(ByVal Libro As String, ByVal Info As CLS_ComprobanteInfo, ParamArray Columnas() As String) As Integer
             Dim Tabla As String = CLS_BookStructure.GetTableName(Libro, ConnectionString)
             If Columnas.Length = 0 Then
+                Dim Guardado As CLS_ComprobanteInfo = Leer(Libro, "Id", Info.Id)
                 Columnas = SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM {0} WHERE 1 = 0", Tabla), ConnectionString).Columns.Cast(Of DataColumn).
-                    Select(Function(c) c.ColumnName).Where(Function(n) Not n.Equals("Id", StringComparison.OrdinalIgnoreCase) AndAlso Propiedad(n) IsNot Nothing).ToArray
+                    Select(Function(c) c.ColumnName).Where(Function(n) Not n.Equals("Id", StringComparison.OrdinalIgnoreCase) AndAlso Propiedad(n) IsNot Nothing AndAlso Not Equals(Propiedad(n).GetValue(Info), Propiedad(n).GetValue(Guardado))).ToArray
+                If Columnas.Length = 0 Then Return 0
             End If
             Dim Valores As Object() = Columnas.Select(Function(n) As Object
                                                           Dim v As Object = Propiedad(n).GetValue(Info)
@@ -128,7 +130,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
             End Try
         End Function
 
-        ''' <summary>Guarda en el libro todas las columnas del comprobante.</summary>
+        ''' <summary>Guarda en el libro las columnas del comprobante que cambiaron; las demás quedan como estaban.</summary>
         Public Function Save(ByVal Info As CLS_ComprobanteInfo, ByVal Libro As String) As Integer
             Try
                 Return Escribir(Libro, Info)
@@ -243,8 +245,9 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
 #Region "Lista de recibidas"
         ''' <summary>
         ''' Renglones del libro de recibidas que cumplen Condicion (con los valores @p0, @p1, ...), con las columnas que
-        ''' muestran las ventanas: los datos del CFDI, su estado ante el SAT y en Guardata, su estatus de pago, el
-        ''' correo y la clave del proveedor, si tiene anexos y si trae complementos.
+        ''' muestran las ventanas: los datos del CFDI, su estado ante el SAT y en Guardata, su estatus de pago (IMAGE,
+        ''' como lo marca InvoiceValidationForm: True programado, False pagado, nulo sin estatus), el correo y la clave
+        ''' del proveedor, si tiene anexos y si trae complementos.
         ''' </summary>
         Private Function Recibidas(ByVal Libro As String, ByVal Condicion As String, ParamArray Valores() As Object) As DataTable
             CLS_ReceivedComprobanteBAL.GetReceivedBookStructure("ValidaNet").Install(ConnectionString)
@@ -256,7 +259,7 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
                 "0.0 AS DESCUENTO, COALESCE(r.Iva, r.TotalAmount - r.SubTotal) AS IVA, " &
                 "COALESCE(r.IvaRetenido, 0) AS IVARETENIDO, COALESCE(r.IsrRetenido, 0) AS ISRRETENIDO, r.TotalAmount AS TOTAL, r.IsInGuardata AS ISSENT, r.IsCancelled AS ISCANCELLED, " &
                 "r.IsCancelledSAT AS ISCANCELLEDSAT, @p{0} AS BOOKID, r.Currency AS MONEDA, r.DocSAP AS DOCSAP, r.MonSAP AS MONSAP, r.ImporteSAP AS IMPORTESAP, r.ValInterna AS VALINTERNA, " &
-                "1 AS PARIDAD, '' AS DEPARTAMENTO, r.IsInGuardata AS ISINGUARDATA, r.IsPaid AS IMAGE, r.IsProgramado AS ISPROGRAMADO, r.IsPaid AS ISPAID, r.PaidOn AS PAIDON, " &
+                "1 AS PARIDAD, '' AS DEPARTAMENTO, r.IsInGuardata AS ISINGUARDATA, CASE WHEN r.IsPaid = 1 THEN 0 WHEN r.IsProgramado = 1 THEN 1 END AS IMAGE, r.IsProgramado AS ISPROGRAMADO, r.IsPaid AS ISPAID, r.PaidOn AS PAIDON, " &
                 "r.IsCancelledInGuardata AS ISCANCELLEDINGUARDATA, e.Nombre AS NOMBRE, '' AS SUCURSAL, CASE WHEN r.Currency = 'MXN' THEN 0 ELSE r.SubTotal END AS SUBTOTAL_MONEXT, " &
                 "CASE WHEN r.Currency = 'MXN' THEN 0 ELSE COALESCE(r.Iva, 0) END AS IVA_MONEXT, CASE WHEN r.Currency = 'MXN' THEN 0 ELSE r.TotalAmount END AS TOTAL_MONEXT, " &
                 "r.USUARIO AS ULTIMOUSUARIO, r.Referencia AS REFERENCIA, r.EstatusSAT AS ESTATUSSAT, r.FechaActualizacionSAT AS FECHAACTUALIZACIONSAT, 0 AS LISTANEGRA, " &
@@ -268,10 +271,10 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
                 CLS_BookStructure.GetTableName(CoreFoundation.eBook.BusinessLayer.CLS_FileFieldAttachmentBAL.BookName, ConnectionString), CLS_BookStructure.GetTableName(Libro, ConnectionString),
                 CLS_BookStructure.GetTableName("Supplier", ConnectionString), CLS_BookStructure.GetTableName(ClS_EstatusPagadoBAL.BookName, ConnectionString), Condicion)
             Dim dt As DataTable = SqlHelper.ExecuteDatatable(Sql, ConnectionString, Valores.Concat({CObj(BookId)}).ToArray)
-            For Each c As String In {"HASATTACHMENT", "COMPLEMENTOS", "LISTANEGRA", "ISSENT"}
+            For Each c As String In {"HASATTACHMENT", "COMPLEMENTOS", "LISTANEGRA", "ISSENT", "IMAGE"}
                 Dim Marca As DataColumn = dt.Columns.Add(c & "_", GetType(Boolean))
                 For Each r As DataRow In dt.Rows
-                    r(Marca) = Convert.ToInt64(r(c)) <> 0
+                    r(Marca) = If(IsDBNull(r(c)), DBNull.Value, CObj(Convert.ToInt64(r(c)) <> 0))
                 Next
                 dt.Columns.Remove(c)
                 Marca.ColumnName = c

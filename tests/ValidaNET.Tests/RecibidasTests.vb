@@ -100,15 +100,20 @@ Public Class RecibidasTests
         Assert.True(CBool(SqlHelperGuardata("SELECT Cancelado FROM gMaestra WHERE UUID = @p0", Ppd)))
     End Sub
 
-    ''' <summary>(5) El menú de estatus se arma del catálogo: "Estatus Pagado" marca la pagada y anota su historial.</summary>
+    ''' <summary>(5) El menú de estatus se arma del catálogo: "Estatus Pagado" marca la pagada y anota su historial; "Remover Estatus" la deja sin estatus.</summary>
     <Fact>
     Public Sub EstatusDePago_PagaYAnotaElHistorial()
         Using frm As InvoiceValidationForm = Abrir(Of InvoiceValidationForm)()
+            Dim Estatus As Func(Of String, DevExpress.XtraBars.BarItem) = Function(c) frm.sbiPagado.LinksPersistInfo.Cast(Of DevExpress.XtraBars.LinkPersistInfo).Select(Function(l) l.Item).First(Function(i) i.Caption = c)
             Marcar(frm.GridControl3, Pue)
-            frm.sbiPagado.LinksPersistInfo.Cast(Of DevExpress.XtraBars.LinkPersistInfo).Select(Function(l) l.Item).First(Function(i) i.Caption = "Estatus Pagado").PerformClick()
+            Estatus("Estatus Pagado").PerformClick()
+            Assert.Equal({True, 2}, {CBool(Dato("IsPaid", Pue)), CInt(Dato("EstadoPagado", Pue))})
+            Assert.Equal("Estatus Pagado", CStr(Configuracion.Sistema("SELECT Estatus FROM HistorialEstatusPagado WHERE UUID = @p0", Pue)))
+            Buscar(frm) : Marcar(frm.GridControl3, Pue)
+            Estatus("Remover Estatus").PerformClick()
+            Assert.Equal({False, 0}, {CBool(Dato("IsPaid", Pue)), CInt(Dato("EstadoPagado", Pue))})
+            Assert.IsType(Of DBNull)(CType(frm.GridControl3.DataSource, DataTable).Select(String.Format("UUID = '{0}'", Pue))(0)("IMAGE"))
         End Using
-        Assert.Equal({True, 2}, {CBool(Dato("IsPaid", Pue)), CInt(Dato("EstadoPagado", Pue))})
-        Assert.Equal("Estatus Pagado", CStr(Configuracion.Sistema("SELECT Estatus FROM HistorialEstatusPagado WHERE UUID = @p0", Pue)))
     End Sub
 
     ''' <summary>(6) Vista previa, visor de XML y acuse de la factura.</summary>
@@ -146,7 +151,7 @@ Public Class RecibidasTests
         Assert.Contains(Ppd, File.ReadAllText(Path.Combine(Carpeta, Ppd & ".xml")))
     End Sub
 
-    ''' <summary>(8) Anexa un PDF a la factura y la lista lo muestra como anexo.</summary>
+    ''' <summary>(8) Anexa un PDF a la factura y la lista lo muestra como anexo; las demás columnas quedan (el IVA sigue vacío).</summary>
     <Fact>
     Public Sub AdjuntarPdf_LoAnexaYLoLista()
         Archivo = Path.Combine(Path.GetTempPath(), "factura_" & Pue & ".pdf")
@@ -158,6 +163,7 @@ Public Class RecibidasTests
             Buscar(frm)
             Assert.True(CBool(CType(frm.GridControl3.DataSource, DataTable).Select(String.Format("UUID = '{0}'", Pue))(0)("HASATTACHMENT")))
         End Using
+        Assert.IsType(Of DBNull)(Dato("Iva", Pue))
         Assert.Equal("factura_" & Pue & ".pdf", New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_FileFieldAttachmentBAL().GetFileName(
             New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBookId("eFact_ReceivedCFD"), "pdf", CInt(Dato("Id", Pue)), "PDFFile"))
     End Sub
@@ -177,7 +183,7 @@ Public Class RecibidasTests
         Assert.Contains("To: " & CStr(Configuracion.Sistema("SELECT Email FROM Supplier WHERE Rfc = 'PRO010101AB1'")).Replace(";", ", "), Correo)
     End Sub
 
-    ''' <summary>(10) Envía las marcadas al archivo de Guardata (proyecto 2 del seed) y quedan marcadas como enviadas.</summary>
+    ''' <summary>(10) Envía las marcadas al archivo de Guardata (proyecto 2 del seed) y la siguiente búsqueda las muestra enviadas.</summary>
     <Fact>
     Public Sub EnviarAGuardata_LasArchivaYLasMarca()
         Dim Enviada As Object = Nothing
@@ -185,6 +191,7 @@ Public Class RecibidasTests
                      Using frm As InvoiceValidationForm = Abrir(Of InvoiceValidationForm)()
                          Marcar(frm.GridControl3, Pue, Ppd)
                          frm.Sent2GuardataBarButtonItem.PerformClick()
+                         Buscar(frm)
                          Enviada = CType(frm.GridControl3.DataSource, DataTable).Select(String.Format("UUID = '{0}'", Pue))(0)("IsInGuardata")
                      End Using
                  End Sub, False)
@@ -211,7 +218,7 @@ Public Class RecibidasTests
                                          CStr(New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().GetBookId("eFact_ReceivedCFD")), CStr(Dato("Id", Pue))}), File.ReadAllLines(Bitacora).Last)
     End Sub
 
-    ''' <summary>(12) Validación interna, comentario, referencia y la liga con SAP desde un Excel.</summary>
+    ''' <summary>(12) Validación interna, comentario, referencia, la liga con SAP desde un Excel y la referencia a la selección.</summary>
     <Fact>
     Public Sub EdicionesPorRenglon_SeGuardan()
         Archivo = Path.Combine(Path.GetTempPath(), "sap_" & Guid.NewGuid.ToString("N") & ".xlsx")
@@ -229,8 +236,12 @@ Public Class RecibidasTests
             Texto = "OC-77"
             frm.btnReferencia.PerformClick()
             frm.btnRelSap.PerformClick()
+            Marcar(frm.GridControl3, Pue)
+            Texto = "OC-88"
+            frm.BarButtonItemReferencias.PerformClick()
         End Using
         Assert.Equal({"True", "Revisada por compras", "OC-77", "5100001", "2320"}, {"ValInterna", "Comentario", "Referencia", "DocSAP", "ImporteSAP"}.Select(Function(c) Convert.ToString(Dato(c, Ppd))))
+        Assert.Equal("OC-88", Convert.ToString(Dato("Referencia", Pue)))
     End Sub
 #End Region
 
@@ -282,8 +293,8 @@ Public Class RecibidasTests
     End Sub
 
     ''' <summary>
-    ''' Contesta "Sí" a cada mensaje y anota su texto; escribe Texto en el diálogo de texto, elige el motivo 02 de
-    ''' cancelación y, en un diálogo de archivo, Archivo.
+    ''' Contesta "Sí" a cada mensaje y anota su texto; escribe Texto en los diálogos de texto (CLS_Prompt e InputBox),
+    ''' elige el motivo 02 de cancelación y, en un diálogo de archivo, Archivo.
     ''' </summary>
     Private Function Responder() As Timer
         Dim Reloj As New Timer With {.Interval = 100}
@@ -311,6 +322,9 @@ Public Class RecibidasTests
                                                    f.DialogResult = DialogResult.Yes
                                                ElseIf f.GetType().DeclaringType Is GetType(CommonDialog) Then
                                                    ElegirArchivo(f)
+                                               ElseIf f.Text = "Referencia" Then
+                                                   f.Controls.OfType(Of TextBox).Single.Text = Texto
+                                                   f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
                                                ElseIf f.Text = "Vista previa" Then
                                                    Vistas.Add(f.Text & " " & f.Controls(0).Text)
                                                    f.Close()
