@@ -185,7 +185,8 @@ Public Class PantallasCancelacionTests
     <Fact>
     Public Sub LiberarUuidNomina_MuestraColumnasYAbreElXml()
         Dim uuid As String = Guid.NewGuid.ToString.ToUpper
-        SqlHelper.ExecuteNonQuery("INSERT INTO Comprobantes (UUID, Xml) VALUES (@p0, @p1)", [GLOBAL].CONFIG.SystemConnectionString, uuid, "<Nomina Folio=""31""/>")
+        SqlHelper.ExecuteNonQuery("INSERT INTO Comprobantes (UUID, Version, EmisorRFC, ReceptorRfc, Fecha, Total, Xml) VALUES (@p0, '4.0', @p2, 'EMP010101AB1', @p3, 5000, @p1)",
+                                  [GLOBAL].CONFIG.SystemConnectionString, uuid, "<Nomina Folio=""31""/>", Compania, Today)
         Call New CLS_FacturasCancelacion_BAL().Save(New CLS_FacturasCancelacion_Info With {.UUID = uuid, .RFCEmisor = Compania, .RFCReceptor = Proveedor, .ReceptorRazonSocial = "Empleado Uno",
             .FechaEmision = Today, .TipoComprobante = "N", .Estatus = "VIGENTE", .Tipo = CLS_FacturasCancelacion_Info.eTipoCancelacion.Emitidas})
         Dim cfg As New LORVAVEX.MINETRA.Satelites.CancelaNET.EntityObjects.CLS_CancelacionConfig_Info
@@ -203,6 +204,7 @@ Public Class PantallasCancelacionTests
             Assert.Equal({"<Nomina Folio=""31"" />"}, Textos)
         Finally
             Call New LORVAVEX.MINETRA.Satelites.CancelaNET.EntityObjects.CLS_CancelacionConfig_Info().SaveToFile("CancelaNET_1.xpacet")
+            SqlHelper.ExecuteNonQuery("DELETE FROM Comprobantes WHERE UUID = @p0", [GLOBAL].CONFIG.SystemConnectionString, uuid)
         End Try
     End Sub
 

@@ -45,17 +45,18 @@ Public Class VentanasTests
     Public Sub ImportacionDeCFD_LosEmitidosVanAlLibroDeEmitidos()
         Dim Uuid As String = Guid.NewGuid.ToString.ToUpper
         Using c As New Net.WebClient
-            c.UploadValues(LORVAVEX.PROCNASA.GLOBAL.CONFIG.UrlServicioSAT & "cfdi", New Specialized.NameValueCollection From {{"uuid", Uuid}, {"emisor", "LOR010101AB1"}, {"receptor", "CLI010101AA1"}, {"total", "1160"}})
+            c.UploadValues(LORVAVEX.PROCNASA.GLOBAL.CONFIG.UrlServicioSAT & "cfdi", New Specialized.NameValueCollection From {{"uuid", Uuid}, {"emisor", "LOR010101AB1"}, {"receptor", "CLI020202BB2"}, {"total", "1160"}})
         End Using
         Dim Archivo As String = Path.Combine(Path.GetTempPath(), Uuid & ".xml")
-        File.WriteAllText(Archivo, ImportacionTests.Cfdi(Uuid, "78", "CLI010101AA1").Replace("Rfc=""PRO010101AB1""", "Rfc=""LOR010101AB1"""))
+        File.WriteAllText(Archivo, ImportacionTests.Cfdi(Uuid, "78", "CLI020202BB2").Replace("Rfc=""PRO010101AB1""", "Rfc=""LOR010101AB1"""))
         Using Dialogo As New LORVAVEX.MINETRA.Satelites.Facturak.eFacturasWinForms.xFEC610014 With {.CFDDirection = CLS_ComprobanteInfo.eCFDDirection.eOut}
             Dialogo.AgregarArchivos({Archivo})
             Dialogo.Importar()
             Assert.True(CBool(Dialogo.ImportCFDXMLTable.Rows(0)("Imported")), CStr(Dialogo.ImportCFDXMLTable.Rows(0)("ResultMessage")))
         End Using
-        Assert.Equal("CLI010101AA1", Sistema("SELECT ReceptorRfc FROM Comprobantes WHERE UUID = @p0", Uuid))
+        Assert.Equal("CLI020202BB2", Sistema("SELECT ReceptorRfc FROM Comprobantes WHERE UUID = @p0", Uuid))
         Assert.Equal(0L, CLng(Sistema("SELECT COUNT(*) FROM eFact_ReceivedCFD WHERE UUID = @p0", Uuid)))
+        Sistema("DELETE FROM Comprobantes WHERE UUID = @p0", Uuid)
     End Sub
 End Class
 
