@@ -493,7 +493,6 @@ Public NotInheritable Class CancelacionDetailForm
             Dim lIndex As Integer = gcSelectedIndexes(0)
             Dim lDocType As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper))
             Dim lUUID As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldName_UUID.ToUpper))
-            Dim lInvoiceNumber As Integer = CInt(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldNameComprobanteId_FolioNumber.ToUpper))
 
             ' Switches to the project whose RFC matches the row before reading the general
             ' configuration used for the lookup.
@@ -567,7 +566,6 @@ Public NotInheritable Class CancelacionDetailForm
             Dim lIndex As Integer = gcSelectedIndexes(0)
             Dim lDocType As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper))
             Dim lUUID As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldName_UUID.ToUpper))
-            Dim lInvoiceNumber As Integer = CInt(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldNameComprobanteId_FolioNumber.ToUpper))
 
             Call Me.SetConfigDataSource(lDocType)
 

@@ -89,8 +89,9 @@ Namespace LORVAVEX.MINETRA.Satelites.Facturak.BusinessLayer
         ''' </summary>
         Public Function GetComprobantesByRangeDate(ByVal FechaInicial As Date, ByVal FechaFinal As Date, ByVal Modo As Integer) As List(Of CLS_FacturasCancelacion_Info)
             Try
-                Return Leer(String.Format("SELECT Id FROM {0} WHERE FechaEmision >= @p0 AND FechaEmision < @p1 AND {1} ORDER BY FechaEmision", Tabla,
-                                          If(Modo = 1, "TipoComprobante = 'N'", "COALESCE(TipoComprobante, '') <> 'N'")), FechaInicial.Date, FechaFinal.Date.AddDays(1))
+                Return Leer(String.Format("SELECT Id FROM {0} WHERE Tipo = @p2 AND FechaEmision >= @p0 AND FechaEmision < @p1 AND {1} ORDER BY FechaEmision", Tabla,
+                                          If(Modo = 1, "TipoComprobante = 'N'", "COALESCE(TipoComprobante, '') <> 'N'")), FechaInicial.Date, FechaFinal.Date.AddDays(1),
+                            CInt(CLS_FacturasCancelacion_Info.eTipoCancelacion.Emitidas))
             Catch ex As Exception
                 Throw New Exception(String.Format("CLS_FacturasCancelacion_BAL.GetComprobantesByRangeDate: {0}", ex.Message))
             End Try

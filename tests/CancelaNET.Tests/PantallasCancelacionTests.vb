@@ -163,10 +163,11 @@ Public Class PantallasCancelacionTests
         Assert.Equal("Notificación de cancelación", libro.<Asunto>.Value)
     End Sub
 
-    ''' <summary>(7) CancelationForm (modo 0) lista las facturas del año y guarda el estado que el SAT da a las que no lo tienen.</summary>
+    ''' <summary>(7) CancelationForm (modo 0) lista las facturas emitidas del año, sin las solicitudes de proveedores, y guarda el estado que el SAT da a las que no lo tienen.</summary>
     <Fact>
     Public Sub LiberarUuid_LlenaElEstadoDelSatYLoGuarda()
         Dim uuid As String = Guid.NewGuid.ToString.ToUpper
+        Dim s = Solicitud()
         Using w As New WebClient
             w.UploadValues([GLOBAL].CONFIG.UrlServicioSAT & "cfdi", New NameValueCollection From {{"uuid", uuid}, {"emisor", Compania}, {"receptor", Proveedor}, {"total", "120"}})
         End Using
@@ -176,6 +177,7 @@ Public Class PantallasCancelacionTests
             frm.Show()
             frm.RefreshButton.PerformClick()
             Assert.Equal("VIGENTE", frm.DataView.GetRowCellValue(Renglon(frm.DataView, "UUID", uuid), "Estatus"))
+            Assert.Throws(Of InvalidOperationException)(Function() Renglon(frm.DataView, "UUID", s.UUID))
         End Using
         Assert.Equal("VIGENTE", New CLS_FacturasCancelacion_BAL().GetCancelacionInfo(uuid).Estatus)
         Assert.Empty(Textos)

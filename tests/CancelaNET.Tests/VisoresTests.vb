@@ -49,11 +49,11 @@ Public Class VisoresTests
         Assert.Throws(Of Exception)(Function() SatelliteLauncher.GetSatelliteXml(Proyectos, "7A11B2C3-0002-4F00-9000-000000000201", 0, SatelliteLauncher.Satellite.Guardata, False))
     End Sub
 
-    ''' <summary>CancelacionDetailForm (OPCIONCN088 0): XML and acknowledgement of the issued invoice of a request whose folio (2) is also a book's id.</summary>
+    ''' <summary>CancelacionDetailForm (OPCIONCN088 0): XML and acknowledgement, found by UUID, of the issued invoice of a request that has no folio yet.</summary>
     <Fact>
     Public Sub DetalleDeCancelaciones_VisorXmlYAcuseDeLaEmitida()
         Dim UUID As String = "5E0C4A10-0001-4F00-9000-000000000102"
-        Call New CLS_FacturasCancelacion_BAL().Save(New CLS_FacturasCancelacion_Info With {.UUID = UUID, .RFCEmisor = "LOR010101AB1", .RFCReceptor = "CLI010101AA1", .FolioNumber = "2",
+        Call New CLS_FacturasCancelacion_BAL().Save(New CLS_FacturasCancelacion_Info With {.UUID = UUID, .RFCEmisor = "LOR010101AB1", .RFCReceptor = "CLI010101AA1",
             .FechaEmision = Today, .FechaSolicitud = Now, .EstatusCancelacion = CLS_ComprobanteInfo.eEstatusCancelacion.EnProceso, .Tipo = CLS_FacturasCancelacion_Info.eTipoCancelacion.PorCancelar})
         Using frm As New CancelacionDetailForm With {.TipoCancelacion = CLS_FacturasCancelacion_Info.eTipoCancelacion.PorCancelar}
             frm.Show()
