@@ -373,8 +373,7 @@ Public NotInheritable Class CancelacionDetailForm
 
     ''' <summary>
     ''' Needs exactly one non-group row. The row's RFC column selects the project, and that
-    ''' project's general configuration supplies the archive project id. The folio number must
-    ''' convert with CInt, or the catch shows the error.
+    ''' project's general configuration supplies the archive project id.
     ''' </summary>
     Private Sub RelacionarGuardataButtonItem_ItemClick(sender As Object, e As ItemClickEventArgs) _
         Handles RelacionarGuardataButtonItem.ItemClick
@@ -413,9 +412,6 @@ Public NotInheritable Class CancelacionDetailForm
             Dim lIndex As Integer = lSelectedIndexes(0)
             Dim lUUID As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.
                                                                                gFieldName_UUID.ToUpper))
-            Dim lInvoiceNumber As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.
-                                                                                        gFieldNameComprobanteId_FolioNumber.
-                                                                                        ToUpper))
             Dim lDocType As String = CStr(Me.MainGridView.GetRowCellValue(lIndex, CLS_FacturasCancelacion_Info.gFieldName_CustomerRFC.ToUpper))
 
             ' Must run before LoadGeneralConfiguracion, so the configuration read belongs to the
@@ -431,7 +427,7 @@ Public NotInheritable Class CancelacionDetailForm
             If _SplashScreen.IsSplashFormVisible Then _SplashScreen.CloseWaitForm()
 
             Call SatelliteLauncher.ShowSatelliteReport(lPDictionary, lUUID,
-                                                       CInt(lInvoiceNumber),
+                                                       0,
                                                        If(TipoCancelacion = CLS_FacturasCancelacion_Info.eTipoCancelacion.PorCancelar,
                                                           SatelliteLauncher.Satellite.Clientes,
                                                           SatelliteLauncher.Satellite.Proveedores),
@@ -1294,6 +1290,7 @@ Public NotInheritable Class CancelacionDetailForm
 
             If lReceivedInvoices IsNot Nothing AndAlso lReceivedInvoices.Count > 0 Then
                 Dim _BLL_CMP = New CLS_ReceivedComprobanteBAL
+                MOD_General.gGeneralConfig = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.Facturak.CLS_GeneralConfigBAL().LoadGeneralConfiguracion()
                 Dim connectionString = MOD_Funciones.GetProjectConnectionString(MOD_General.gGeneralConfig.IdGuardataProject)
                 Dim _GRL_BAL = New LORVAVEX.MINETRA.Satelites.Facturak.Business.CLS_gMaestraBAL With {.ConnectionString = connectionString}
                 '

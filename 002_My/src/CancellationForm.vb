@@ -1072,8 +1072,9 @@ Public NotInheritable Class CancellationForm
 
                 Dim xBAL2 As New Facturak.BusinessLayer.CLS_ReceivedComprobanteBAL
 
-                ' Reads IdGuardataProject from the Facturak global configuration, not from one
-                ' reloaded for the current project.
+                ' Reads IdGuardataProject from the Facturak global configuration, reloaded here
+                ' from the connected project, since nothing on this path loads it.
+                Facturak.MOD_General.gGeneralConfig = New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.Facturak.CLS_GeneralConfigBAL().LoadGeneralConfiguracion()
                 Dim projectConnectionString As String = Facturak.MOD_Funciones.GetProjectConnectionString(Facturak.MOD_General.gGeneralConfig.IdGuardataProject)
 
                 Dim xGuardata As New Facturak.Business.CLS_gMaestraBAL With {

@@ -227,6 +227,33 @@ Public Class PantallasCancelacionTests
         Assert.Contains("Motivo del diálogo", aviso.<Cuerpo>.Value)
     End Sub
 
+    ''' <summary>(9) CancelacionDetailForm (OPCIONCN088 1) con el origen DIMM en la configuración completa la solicitud sin emisor con el comprobante del archivo de Guardata (el proyecto de la configuración general).</summary>
+    <Fact>
+    Public Sub DetalleDeSolicitudes_CompletaLaSolicitudDesdeGuardata()
+        Dim s = Solicitud()
+        Dim sistema As String = [GLOBAL].CONFIG.SystemConnectionString, guardata As String = MOD_Funciones.GetProjectConnectionString(2)
+        Dim antes As Object = SqlHelper.ExecuteScalar("SELECT IdGuardataProject FROM GeneralConfig", sistema)
+        SqlHelper.ExecuteNonQuery("UPDATE FacturasCancelacion SET FolioNumber = NULL, EmisorRazonSocial = NULL WHERE Id = @p0; UPDATE GeneralConfig SET IdGuardataProject = 2", sistema, s.Id)
+        SqlHelper.ExecuteNonQuery("INSERT INTO MAESTRA (Nombre, TablaEncabezado) VALUES ('GEF208', 'gMaestra'); INSERT INTO gMaestra (UUID, TipoComprobante, FechaFacturacion, RFCEmisor, RFCReceptor, RazonSocialEmisor, RazonSocialReceptor, Serie, Folio, Total) VALUES (@p0, 'Ingreso', @p1, @p2, @p3, 'Proveedor Dos S.A. de C.V.', 'Lorvavex', 'PD', '7001', 348)",
+                                  guardata, s.UUID, Today, Proveedor, Compania)
+        Dim cfg As New LORVAVEX.MINETRA.Satelites.CancelaNET.EntityObjects.CLS_CancelacionConfig_Info
+        cfg.GeneralConfig.DataSource = "DIMM"
+        cfg.SaveToFile("CancelaNET_1.xpacet")
+        Try
+            Using frm As New CancelacionDetailForm With {.TipoCancelacion = CLS_FacturasCancelacion_Info.eTipoCancelacion.EnviadaAProveedor}, r As Timer = Responder()
+                frm.Show()
+                Renglon(frm.MainGridView, "UUID", s.UUID)
+            End Using
+            Assert.Empty(Textos)
+            Dim guardada = New CLS_FacturasCancelacion_BAL().GetCancelacionInfo(s.UUID)
+            Assert.Equal({"7001", "PD", "Proveedor Dos S.A. de C.V.", "I"}, {guardada.FolioNumber, guardada.FolioSerie, guardada.EmisorRazonSocial, guardada.TipoComprobante})
+        Finally
+            Call New LORVAVEX.MINETRA.Satelites.CancelaNET.EntityObjects.CLS_CancelacionConfig_Info().SaveToFile("CancelaNET_1.xpacet")
+            SqlHelper.ExecuteNonQuery("UPDATE GeneralConfig SET IdGuardataProject = @p0", sistema, antes)
+            SqlHelper.ExecuteNonQuery("DELETE FROM MAESTRA WHERE Nombre = 'GEF208'; DELETE FROM gMaestra WHERE UUID = @p0", guardata, s.UUID)
+        End Try
+    End Sub
+
 #Region "Auxiliares"
     ''' <summary>
     ''' Una solicitud del proveedor a la compañía, pendiente en el SAT de pruebas y dada de alta en el libro.

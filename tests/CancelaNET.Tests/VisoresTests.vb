@@ -49,9 +49,9 @@ Public Class VisoresTests
         Assert.Throws(Of Exception)(Function() SatelliteLauncher.GetSatelliteXml(Proyectos, "7A11B2C3-0002-4F00-9000-000000000201", 0, SatelliteLauncher.Satellite.Guardata, False))
     End Sub
 
-    ''' <summary>CancelacionDetailForm (OPCIONCN088 0): XML and acknowledgement, found by UUID, of the issued invoice of a request that has no folio yet.</summary>
+    ''' <summary>CancelacionDetailForm (OPCIONCN088 0): XML, acknowledgement and Guardata relation (the preview), found by UUID, of the issued invoice of a request that has no folio yet.</summary>
     <Fact>
-    Public Sub DetalleDeCancelaciones_VisorXmlYAcuseDeLaEmitida()
+    Public Sub DetalleDeCancelaciones_VisorXmlAcuseYRelacionDeLaEmitida()
         Dim UUID As String = "5E0C4A10-0001-4F00-9000-000000000102"
         Call New CLS_FacturasCancelacion_BAL().Save(New CLS_FacturasCancelacion_Info With {.UUID = UUID, .RFCEmisor = "LOR010101AB1", .RFCReceptor = "CLI010101AA1",
             .FechaEmision = Today, .FechaSolicitud = Now, .EstatusCancelacion = CLS_ComprobanteInfo.eEstatusCancelacion.EnProceso, .Tipo = CLS_FacturasCancelacion_Info.eTipoCancelacion.PorCancelar})
@@ -60,6 +60,7 @@ Public Class VisoresTests
             frm.MainGridView.FocusedRowHandle = Enumerable.Range(0, frm.MainGridView.RowCount).First(Function(i) Convert.ToString(frm.MainGridView.GetRowCellValue(i, "UUID")) = UUID)
             Assert.Contains("Folio=""102""", AlAbrirse(Sub() frm.VerXmlBarButtonItem.PerformClick(), Function(f) Buscar(Of TextBox)(f).Text))
             Assert.Contains("<EstatusUUID>201</EstatusUUID>", AlAbrirse(Sub() frm.VerAcuseBarButtonItem.PerformClick(), Function(f) Buscar(Of TextBox)(f).Text))
+            Assert.Equal("Vista previa " & UUID, AlAbrirse(Sub() frm.RelacionarGuardataButtonItem.PerformClick(), Function(f) f.Text))
         End Using
     End Sub
 
