@@ -179,9 +179,10 @@ public sealed class InvoicesForm : eBookGeneralRibbonForm
                saveFileDialog1.FileName = "Todos";
 
                // Only the folder of the chosen file name is kept. If the dialog is cancelled,
-               // sDowloadPath stays empty and the download still starts.
-               if (saveFileDialog1.ShowDialog() == DialogResult.OK)
-                  sDowloadPath = Path.GetDirectoryName(saveFileDialog1.FileName);
+               // no download is started.
+               if (saveFileDialog1.ShowDialog() != DialogResult.OK)
+                  return;
+               sDowloadPath = Path.GetDirectoryName(saveFileDialog1.FileName);
 
                // The flag is set before the job starts so the first PB0 callback disables this
                // button.
@@ -248,8 +249,9 @@ public sealed class InvoicesForm : eBookGeneralRibbonForm
 
                saveFileDialog1.FileName = "Todos";
 
-               if (saveFileDialog1.ShowDialog() == DialogResult.OK)
-                  sDowloadPath = Path.GetDirectoryName(saveFileDialog1.FileName);
+               if (saveFileDialog1.ShowDialog() != DialogResult.OK)
+                  return;
+               sDowloadPath = Path.GetDirectoryName(saveFileDialog1.FileName);
 
                bGeneratePDF2 = true;
                // The direction is chosen with the same mapping as the view-PDF action.
