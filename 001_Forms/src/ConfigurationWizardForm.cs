@@ -80,7 +80,7 @@ public sealed class ConfigurationWizardForm : LORVAVEX.MINETRA.WinForms.eBookGen
 
     /// <summary>
     /// Runs when the page is committed. Any exception from building or saving the settings is
-    /// swallowed, so a failed save leaves the wizard open with no message.
+    /// shown to the user in a message box.
     /// </summary>
     private void directoriesWizardPage_PageCommit(object sender, EventArgs e) {
         try {
@@ -99,7 +99,8 @@ public sealed class ConfigurationWizardForm : LORVAVEX.MINETRA.WinForms.eBookGen
             // Only the id is kept; the project name is always stored empty.
             configInfo.Proyecto = string.Empty;
             configBAL.Save(configInfo);
-        } catch (Exception) {
+        } catch (Exception ex) {
+            MessageBox.Show(ex.Message);
         }
     }
     #endregion
