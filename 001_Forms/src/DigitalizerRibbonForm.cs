@@ -229,7 +229,7 @@ public sealed partial class DigitalizerRibbonForm : LORVAVEX.MINETRA.WinForms.eB
         }
         catch (Exception ex)
         {
-            throw new Exception(ex.Message);
+            MessageBox.Show(ex.Message);
         }
         finally
         {
