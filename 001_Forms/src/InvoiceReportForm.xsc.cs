@@ -236,10 +236,13 @@ public sealed partial class InvoiceReportForm : eBookGeneralRibbonForm
 
                 // Logica
                 MailRecipientForm _objProcessSendMail = new MailRecipientForm();
-                _objProcessSendMail.ShowDialog();
+                if (_objProcessSendMail.ShowDialog() != DialogResult.OK)
+                {
+                    this.bEnableEvents = true;
+                    return;
+                }
 
-                // Both addresses are read after the recipient dialog closes, whatever button
-                // closed it.
+                // Both addresses are read after the recipient dialog is confirmed.
                 _sMailFrom = _objProcessSendMail.MailFrom.Text;
                 _sMailTo = _objProcessSendMail.MailTo.Text;
 
