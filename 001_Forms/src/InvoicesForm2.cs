@@ -190,13 +190,16 @@ public sealed class InvoicesForm2 : eBookGeneralRibbonForm
                         FileName = "Seleccione ubicación"
                     };
 
-                    // If the dialog is cancelled, sDirPath stays empty and the export is still
-                    // started with it.
+                    // If the dialog is cancelled, the export is not started.
                     if (dirDialog.ShowDialog() == DialogResult.OK)
                     {
                         // The save dialog is only used to pick a folder. The typed file name is
                         // dropped and only its directory is kept.
                         sDirPath = Path.GetDirectoryName(dirDialog.FileName);
+                    }
+                    else
+                    {
+                        return;
                     }
 
                     // The flag is set before starting so the Loading callback can disable this
@@ -279,6 +282,10 @@ public sealed class InvoicesForm2 : eBookGeneralRibbonForm
                     if (dirDialog.ShowDialog() == DialogResult.OK)
                     {
                         sDirPath = Path.GetDirectoryName(dirDialog.FileName);
+                    }
+                    else
+                    {
+                        return;
                     }
 
                     isExportingPdf = true;
