@@ -127,6 +127,8 @@ namespace LORVAVEX_BlackListNET_App.Forms
                         loader.Hide();
                         break;
                     case "bwkInsertTempCompletedByError":
+                        bEnableEvents = true;
+                        loader.Hide();
                         MessageBox.Show(e.MssgGral, "MESSAGE",
                             MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
                         if (ConsultationPending)
@@ -179,7 +181,14 @@ namespace LORVAVEX_BlackListNET_App.Forms
 
         private void bbiVerificationBlackLists_ItemClick(object sender, ItemClickEventArgs e)
         {
-            RunVerification();
+            try
+            {
+                RunVerification();
+            }
+            catch (Exception ex)
+            {
+                MessageBox.Show(ex.Message, "MESSAGE", MessageBoxButtons.OK, MessageBoxIcon.Hand);
+            }
         }
 
         private void bBtnExportBL_ItemClick(object sender, ItemClickEventArgs e)
@@ -315,7 +324,8 @@ namespace LORVAVEX_BlackListNET_App.Forms
                 // after a failed start.
                 ConsultationPending = false;
                 bbiVerificationBlackLists.Enabled = true;
-                throw new Exception(ex.Message);
+                bEnableEvents = true;
+                throw new Exception(ex.Message, ex);
             }
         }
         #endregion
