@@ -125,9 +125,10 @@ public sealed class MainForm : eBookGeneralRibbonForm
         if (e.RowHandle >= 0)
         {
             // Rows whose VERIFY value converts to false are painted Salmon to SeaShell; a null or
-            // DBNull VERIFY converts to false, so rows with no value are highlighted too. VERIFY
+            // DBNull VERIFY counts as false, so rows with no value are highlighted too. VERIFY
             // is hidden in the grid but must still exist in the data source.
-            if (!Convert.ToBoolean(nbView.GetRowCellValue(e.RowHandle, nbView.Columns["VERIFY"])))
+            object verifyValue = nbView.GetRowCellValue(e.RowHandle, nbView.Columns["VERIFY"]);
+            if (verifyValue is DBNull || !Convert.ToBoolean(verifyValue))
             {
                 e.Appearance.BackColor = System.Drawing.Color.Salmon;
                 e.Appearance.BackColor2 = System.Drawing.Color.SeaShell;
