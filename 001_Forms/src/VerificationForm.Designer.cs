@@ -1759,7 +1759,10 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
                 }
                 if (System.Windows.Forms.MessageBox.Show("¿Desea realizar la actualización?", "Proceso Minetra", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question) == System.Windows.Forms.DialogResult.Yes) {
                     MailRecipientForm msg = new MailRecipientForm();
-                    msg.ShowDialog();
+                    if (msg.ShowDialog() == System.Windows.Forms.DialogResult.Cancel) {
+                        bEnableEvents = true;
+                        return;
+                    }
                     string user = msg.UserTextEdit.Text;
                     string pwd = msg.PasswordTextEdit.Text;
                     bool auxAuto = verificationProcess.AutoSend;

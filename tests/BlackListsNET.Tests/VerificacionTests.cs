@@ -101,7 +101,10 @@ namespace BlackListsNET.Tests
             }
         }
 
-        /// <summary>(1) El reporte del artículo 69 va por correo al administrador con la cuenta dada, y el acuse sale en el visor.</summary>
+        /// <summary>
+        /// (1) El reporte del artículo 69 no sale si se cancela la ventana de la cuenta; después va por correo al
+        /// administrador con la cuenta dada, y el acuse sale en el visor.
+        /// </summary>
         [Fact]
         public void Verificacion_EnviaElReporteYGeneraElAcuse()
         {
@@ -109,13 +112,21 @@ namespace BlackListsNET.Tests
             {
                 e.InstalarVerificacion();
                 DataTable acuse = null;
+                long enviadosAlCancelar = -1;
+                int cuentas = 0;
                 Verificar(f =>
                 {
+                    Entorno.Campo<BarButtonItem>(f, "Article69ReportBarButtonItem").PerformClick();
+                    enviadosAlCancelar = Convert.ToInt64(e.Tabla("SELECT COUNT(*) FROM HistorialVerificacionLN WHERE Enviado IS NOT NULL").Rows[0][0]);
                     Entorno.Campo<BarButtonItem>(f, "Article69ReportBarButtonItem").PerformClick();
                     Entorno.Campo<BarButtonItem>(f, "AdditionalLoadBarButtonItem").PerformClick();
                 }, f =>
                 {
-                    if (f is MailRecipientForm correo)
+                    if (f is MailRecipientForm && ++cuentas == 1)
+                    {
+                        f.DialogResult = DialogResult.Cancel;
+                    }
+                    else if (f is MailRecipientForm correo)
                     {
                         correo.UserTextEdit.Text = "verificador@lorvavex.local";
                         correo.PasswordTextEdit.Text = "clave";
@@ -127,6 +138,7 @@ namespace BlackListsNET.Tests
                         f.Close();
                     }
                 });
+                Assert.Equal(0L, enviadosAlCancelar);
                 Assert.Equal("verificador@lorvavex.local|admin@lorvavex.local|Resultado de la verificación del Artículo 69 (folio 1)", e.UltimoCorreo());
                 Assert.Equal(0L, Convert.ToInt64(e.Tabla("SELECT COUNT(*) FROM HistorialVerificacionLN WHERE Enviado IS NULL").Rows[0][0]));
                 Assert.StartsWith("CLI010101AA1|ARTICULO 69|Folio 1 - ", string.Join("|", acuse.Rows[0]["Documento"], acuse.Rows[0]["DesArtc"], acuse.Rows[0]["Folio"]));
