@@ -1361,40 +1361,39 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
         {
             if (bEnableEvents) {
                 bEnableEvents = false;
-                var _with1 = this;
-                if (_with1.ArticlesTabControl.SelectedTabPage == _with1.Article69ATabPage) {
-                    _with1.SetStyleType(EntityObjects.CLS_Enums_Info.GeneralOrIndividual.General);
-                    if (!_with1.SelectOriginType()) {
+                if (ArticlesTabControl.SelectedTabPage == Article69ATabPage) {
+                    SetStyleType(EntityObjects.CLS_Enums_Info.GeneralOrIndividual.General);
+                    if (!SelectOriginType()) {
                         bEnableEvents = true;
                         return;
                     }
                 } else {
-                    _with1.SetStyleType(EntityObjects.CLS_Enums_Info.GeneralOrIndividual.Individual);
-                    _with1.SetOriginType(EntityObjects.CLS_Enums_Info.OriginType.Empresa);
+                    SetStyleType(EntityObjects.CLS_Enums_Info.GeneralOrIndividual.Individual);
+                    SetOriginType(EntityObjects.CLS_Enums_Info.OriginType.Empresa);
                 }
                 searchInProgress = true;
-                _with1.Article69AGridControl.DataSource = null;
-                _with1.StartVerificationBarButtonItem.Enabled = false;
-                _with1.generalTable.Clear();
-                _with1.individualTable.Clear();
-                EntityObjects.CLS_Enums_Info.ArticleType type = _with1.GetArticleType();
-                EntityObjects.CLS_Enums_Info.OriginType origen = _with1.GetOriginType();
-                EntityObjects.CLS_Enums_Info.VerificationType verifica = _with1.GetVerificationType();
-                EntityObjects.CLS_Enums_Info.GeneralOrIndividual estilo = _with1.GetStyleType();
-                string rfcs = _with1.RfcTextBox.Text;
+                Article69AGridControl.DataSource = null;
+                StartVerificationBarButtonItem.Enabled = false;
+                generalTable.Clear();
+                individualTable.Clear();
+                EntityObjects.CLS_Enums_Info.ArticleType type = GetArticleType();
+                EntityObjects.CLS_Enums_Info.OriginType origen = GetOriginType();
+                EntityObjects.CLS_Enums_Info.VerificationType verifica = GetVerificationType();
+                EntityObjects.CLS_Enums_Info.GeneralOrIndividual estilo = GetStyleType();
+                string rfcs = RfcTextBox.Text;
                 // Construimos las configuraciones
-                _with1.verificationProcess.SetIsAuto(false);
-                _with1.verificationProcess.SetWithForm(true);
-                _with1.verificationProcess.SetWithServer0(false);
-                _with1.verificationProcess.VerifyType = verifica;
-                _with1.verificationProcess.ArtType = type;
-                _with1.verificationProcess.OriginType = origen;
-                _with1.verificationProcess.StyleType = estilo;
-                _with1.verificationProcess.RFCs = rfcs;
-                _with1.verificationProcess.AutoSend = _with1.GetAutoSend();
-                _with1.verificationProcess.InvoiceMod = _with1.GetInvoiceModule();
-                _with1.verificationProcess.SaveInvoice = _with1.GetSaveInvoice();
-                _with1.verificationProcess.Start();
+                verificationProcess.SetIsAuto(false);
+                verificationProcess.SetWithForm(true);
+                verificationProcess.SetWithServer0(false);
+                verificationProcess.VerifyType = verifica;
+                verificationProcess.ArtType = type;
+                verificationProcess.OriginType = origen;
+                verificationProcess.StyleType = estilo;
+                verificationProcess.RFCs = rfcs;
+                verificationProcess.AutoSend = GetAutoSend();
+                verificationProcess.InvoiceMod = GetInvoiceModule();
+                verificationProcess.SaveInvoice = GetSaveInvoice();
+                verificationProcess.Start();
             }
         } catch (Exception) {
             throw;
@@ -1405,14 +1404,12 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
         PROCNASA.Forms.Generic.xFrmSimpleComboSelector xFrm =
             new PROCNASA.Forms.Generic.xFrmSimpleComboSelector();
         {
-            var _with2 = xFrm;
-            _with2.Text = "Opciones de Validación";
-            _with2.InstructionsLabelControl.Text = "Tipo de Validación:";
-            _with2.LabelControl.Text = "Origen de la Factura:";
-            _with2.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen;
-            var _with3 = _with2.ComboBoxEdit.Properties.Items;
+            xFrm.Text = "Opciones de Validación";
+            xFrm.InstructionsLabelControl.Text = "Tipo de Validación:";
+            xFrm.LabelControl.Text = "Origen de la Factura:";
+            xFrm.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen;
             foreach (string actual in Enum.GetNames(typeof(EntityObjects.CLS_Enums_Info.OriginType)))
-                _with3.Add(actual);
+                xFrm.ComboBoxEdit.Properties.Items.Add(actual);
         }
         xFrm.ComboBoxEdit.SelectedIndex = 0;
         if (xFrm.ShowDialog() == System.Windows.Forms.DialogResult.OK & xFrm.ComboBoxEdit.SelectedIndex >= 0) {
@@ -1425,17 +1422,15 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
     private void ConfigureArticle69AStatusColumn()
     {
         DevExpress.XtraGrid.Columns.GridColumn column = null;
-        var _with4 = Article69AGridView;
-        foreach (DevExpress.XtraGrid.Columns.GridColumn actual in _with4.Columns)
+        foreach (DevExpress.XtraGrid.Columns.GridColumn actual in Article69AGridView.Columns)
         {
             column = actual;
             if (column.FieldName == "EstatusInv")
             {
                 DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit radioRow = (DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit)Article69AGridControl.RepositoryItems.Add("MarkCheckEdit");
-                var _with5 = radioRow;
-                _with5.ImageOptions.ImageChecked = ImageResources.GetBitmapSecondary();
-                _with5.ImageOptions.ImageUnchecked = ImageResources.GetBitmapQuinary();
-                _with5.CheckStyle = DevExpress.XtraEditors.Controls.CheckStyles.Style16;
+                radioRow.ImageOptions.ImageChecked = ImageResources.GetBitmapSecondary();
+                radioRow.ImageOptions.ImageUnchecked = ImageResources.GetBitmapQuinary();
+                radioRow.CheckStyle = DevExpress.XtraEditors.Controls.CheckStyles.Style16;
                 column.ColumnEdit = radioRow;
                 column.Caption = column.Caption + "EstatusInv";
             }
@@ -1444,17 +1439,15 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
     private void ConfigureArticle69BStatusColumn()
     {
         DevExpress.XtraGrid.Columns.GridColumn column = null;
-        var _with6 = Article69BGridView;
-        foreach (DevExpress.XtraGrid.Columns.GridColumn actual in _with6.Columns)
+        foreach (DevExpress.XtraGrid.Columns.GridColumn actual in Article69BGridView.Columns)
         {
             column = actual;
             if (column.FieldName == "EstatusInv")
             {
                 DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit radioRow = (DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit)Article69BGridControl.RepositoryItems.Add("MarkCheckEdit");
-                var _with7 = radioRow;
-                _with7.ImageOptions.ImageChecked = ImageResources.GetBitmapSecondary();
-                _with7.ImageOptions.ImageUnchecked = ImageResources.GetBitmapQuinary();
-                _with7.CheckStyle = DevExpress.XtraEditors.Controls.CheckStyles.Style16;
+                radioRow.ImageOptions.ImageChecked = ImageResources.GetBitmapSecondary();
+                radioRow.ImageOptions.ImageUnchecked = ImageResources.GetBitmapQuinary();
+                radioRow.CheckStyle = DevExpress.XtraEditors.Controls.CheckStyles.Style16;
                 column.ColumnEdit = radioRow;
                 column.Caption = column.Caption + "EstatusInv";
             }
@@ -1465,14 +1458,14 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
         EntityObjects.GeneralConfig.CLS_ConfiguracionLNInfo config = new EntityObjects.GeneralConfig.CLS_ConfiguracionLNInfo();
         {
             config = new BusinessLayer.GeneralConfig.CLS_ConfiguracionLNBAL().GetGeneralConfigInfo();
-            var _with8 = new ConfigurationWizardForm();
+            var wizard = new ConfigurationWizardForm();
             if (config == null)
             {
-                _with8.ShowDialog();
+                wizard.ShowDialog();
             }
             else if (string.IsNullOrEmpty(config.DirDescargaCSV) || string.IsNullOrEmpty(config.DirDescargaXML))
             {
-                _with8.ShowDialog();
+                wizard.ShowDialog();
             }
         }
 
@@ -1539,137 +1532,136 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
     {
         try
         {
-            var _with9 = this;
             switch (e.StepCustom) {
                 case "BeginProccess":
-                    _with9.bEnableEvents = false;
-                    _with9.loadingSplash.Show(e.MssgGral, e.MssgDet);
-                    if (_with9.searchInProgress) {
-                        _with9.StartVerificationBarButtonItem.Enabled = false;
+                    bEnableEvents = false;
+                    loadingSplash.Show(e.MssgGral, e.MssgDet);
+                    if (searchInProgress) {
+                        StartVerificationBarButtonItem.Enabled = false;
                     }
                     break;
                 case "Done_1":
-                    _with9.Article69BGridControl.DataSource = e.TableValue;
-                    _with9.Article69BGridControl.RefreshDataSource();
+                    Article69BGridControl.DataSource = e.TableValue;
+                    Article69BGridControl.RefreshDataSource();
                     break;
                 case "Mssg_mediumAlert":
-                    _with9.loadingSplash.SetProgressValue(100);
-                    _with9.loadingSplash.Refresh();
+                    loadingSplash.SetProgressValue(100);
+                    loadingSplash.Refresh();
                     System.Threading.Thread.Sleep(1000);
                     System.Windows.Forms.MessageBox.Show("Proceso Terminado", "Proceso Terminado", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information);
-                    if (_with9.searchInProgress) {
-                        _with9.StartVerificationBarButtonItem.Enabled = true;
-                        _with9.searchInProgress = false;
-                        _with9.Article69ReportBarButtonItem.Enabled = true;
-                        _with9.AdditionalLoadBarButtonItem.Enabled = true;
+                    if (searchInProgress) {
+                        StartVerificationBarButtonItem.Enabled = true;
+                        searchInProgress = false;
+                        Article69ReportBarButtonItem.Enabled = true;
+                        AdditionalLoadBarButtonItem.Enabled = true;
                     }
                     break;
                 case "EndProccess":
-                    _with9.bEnableEvents = true;
-                    _with9.loadingSplash.Hide();
+                    bEnableEvents = true;
+                    loadingSplash.Hide();
                     break;
                 case "Mssg_Alert":
                     System.Windows.Forms.MessageBox.Show(e.MssgGral, "Proceso Terminado", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Information);
-                    if (_with9.searchInProgress) {
-                        _with9.StartVerificationBarButtonItem.Enabled = true;
-                        _with9.searchInProgress = false;
-                        _with9.Article69ReportBarButtonItem.Enabled = true;
-                        _with9.AdditionalLoadBarButtonItem.Enabled = true;
+                    if (searchInProgress) {
+                        StartVerificationBarButtonItem.Enabled = true;
+                        searchInProgress = false;
+                        Article69ReportBarButtonItem.Enabled = true;
+                        AdditionalLoadBarButtonItem.Enabled = true;
                     }
                     break;
                 case "Mssg_Error":
                     System.Windows.Forms.MessageBox.Show(e.MssgGral, "Proceso Terminado", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error);
-                    if (_with9.searchInProgress) {
-                        _with9.StartVerificationBarButtonItem.Enabled = true;
-                        _with9.searchInProgress = false;
-                        _with9.Article69ReportBarButtonItem.Enabled = true;
-                        _with9.AdditionalLoadBarButtonItem.Enabled = true;
+                    if (searchInProgress) {
+                        StartVerificationBarButtonItem.Enabled = true;
+                        searchInProgress = false;
+                        Article69ReportBarButtonItem.Enabled = true;
+                        AdditionalLoadBarButtonItem.Enabled = true;
                     }
                     break;
                 case "Done_2A":
-                    _with9.Article69AGridControl.DataSource = e.TableValue;
-                    _with9.Article69AGridControl.RefreshDataSource();
-                    _with9.generalTable = e.TableValue;
-                    _with9.Article69AGridView.ExpandAllGroups();
-                    _with9.ConfigureArticle69AStatusColumn();
+                    Article69AGridControl.DataSource = e.TableValue;
+                    Article69AGridControl.RefreshDataSource();
+                    generalTable = e.TableValue;
+                    Article69AGridView.ExpandAllGroups();
+                    ConfigureArticle69AStatusColumn();
                     break;
                 case "Done_2B":
-                    _with9.Article69BGridControl.DataSource = e.TableValue;
-                    _with9.Article69BGridControl.RefreshDataSource();
-                    _with9.individualTable = e.TableValue;
-                    _with9.Article69BGridView.ExpandAllGroups();
-                    _with9.ConfigureArticle69BStatusColumn();
+                    Article69BGridControl.DataSource = e.TableValue;
+                    Article69BGridControl.RefreshDataSource();
+                    individualTable = e.TableValue;
+                    Article69BGridView.ExpandAllGroups();
+                    ConfigureArticle69BStatusColumn();
                     break;
                 case "Next_Label":
-                    _with9.NextLabel.Text = e.StrValue;
+                    NextLabel.Text = e.StrValue;
                     break;
                 case "Start_of_Timer":
-                    if (_with9.GetVerificationType() == EntityObjects.CLS_Enums_Info.VerificationType.Offline) {
-                        _with9.TimerCaptionLabel.Text = "Última Actualización";
+                    if (GetVerificationType() == EntityObjects.CLS_Enums_Info.VerificationType.Offline) {
+                        TimerCaptionLabel.Text = "Última Actualización";
                     } else {
-                        _with9.TimerCaptionLabel.Text = "Hora de inicio";
+                        TimerCaptionLabel.Text = "Hora de inicio";
                     }
 
-                    _with9.TimerValueLabel.Text = e.StrValue != null ? e.StrValue : string.Empty;
+                    TimerValueLabel.Text = e.StrValue != null ? e.StrValue : string.Empty;
                     break;
                 case "Show_Amount":
-                    if (_with9.GetArticleType() == EntityObjects.CLS_Enums_Info.ArticleType.Article69) {
-                        _with9.Article69AGridView.Columns["MontoTotal"].DisplayFormat.FormatString = "c";
-                        _with9.Article69AGridView.Columns["MontoTotal"].DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom;
-                        _with9.Article69BGridView.Columns["MontoTotal"].DisplayFormat.FormatString = "c";
-                        _with9.Article69BGridView.Columns["MontoTotal"].DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom;
+                    if (GetArticleType() == EntityObjects.CLS_Enums_Info.ArticleType.Article69) {
+                        Article69AGridView.Columns["MontoTotal"].DisplayFormat.FormatString = "c";
+                        Article69AGridView.Columns["MontoTotal"].DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom;
+                        Article69BGridView.Columns["MontoTotal"].DisplayFormat.FormatString = "c";
+                        Article69BGridView.Columns["MontoTotal"].DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom;
                     } else {
-                        _with9.Article69AGridView.Columns["MontoClaveCancelacion"].DisplayFormat.FormatString = "c";
-                        _with9.Article69AGridView.Columns["MontoClaveCancelacion"].DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom;
-                        _with9.Article69BGridView.Columns["MontoClaveCancelacion"].DisplayFormat.FormatString = "c";
-                        _with9.Article69BGridView.Columns["MontoClaveCancelacion"].DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom;
+                        Article69AGridView.Columns["MontoClaveCancelacion"].DisplayFormat.FormatString = "c";
+                        Article69AGridView.Columns["MontoClaveCancelacion"].DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom;
+                        Article69BGridView.Columns["MontoClaveCancelacion"].DisplayFormat.FormatString = "c";
+                        Article69BGridView.Columns["MontoClaveCancelacion"].DisplayFormat.FormatType = DevExpress.Utils.FormatType.Custom;
                     }
-                    _with9.Article69AGridView.ClearGrouping();
-                    _with9.Article69BGridView.ClearGrouping();
-                    DevExpress.XtraGrid.Columns.GridColumn EstatusDocColumn = _with9.Article69AGridView.Columns["DesEstatus"];
-                    DevExpress.XtraGrid.Columns.GridColumn DesArtcColumn = _with9.Article69AGridView.Columns["DesArtc"];
-                    _with9.Article69AGridView.BeginSort();
-                    DevExpress.XtraGrid.Columns.GridColumn EstatusDocColumn2 = _with9.Article69BGridView.Columns["DesEstatus"];
-                    DevExpress.XtraGrid.Columns.GridColumn DesArtcColumn2 = _with9.Article69BGridView.Columns["DesArtc"];
-                    _with9.Article69BGridView.BeginSort();
+                    Article69AGridView.ClearGrouping();
+                    Article69BGridView.ClearGrouping();
+                    DevExpress.XtraGrid.Columns.GridColumn EstatusDocColumn = Article69AGridView.Columns["DesEstatus"];
+                    DevExpress.XtraGrid.Columns.GridColumn DesArtcColumn = Article69AGridView.Columns["DesArtc"];
+                    Article69AGridView.BeginSort();
+                    DevExpress.XtraGrid.Columns.GridColumn EstatusDocColumn2 = Article69BGridView.Columns["DesEstatus"];
+                    DevExpress.XtraGrid.Columns.GridColumn DesArtcColumn2 = Article69BGridView.Columns["DesArtc"];
+                    Article69BGridView.BeginSort();
                     EstatusDocColumn.GroupIndex = 0;
                     DesArtcColumn.GroupIndex = 1;
                     EstatusDocColumn2.GroupIndex = 0;
                     DesArtcColumn2.GroupIndex = 1;
-                    _with9.Article69AGridView.EndSort();
-                    _with9.Article69AGridView.ExpandAllGroups();
-                    _with9.Article69BGridView.EndSort();
-                    _with9.Article69BGridView.ExpandAllGroups();
+                    Article69AGridView.EndSort();
+                    Article69AGridView.ExpandAllGroups();
+                    Article69BGridView.EndSort();
+                    Article69BGridView.ExpandAllGroups();
 
                     DevExpress.XtraGrid.GridColumnSummaryItem item = new DevExpress.XtraGrid.GridColumnSummaryItem();
                     item.FieldName = "Documento";
                     item.SummaryType = DevExpress.Data.SummaryItemType.Count;
                     item.DisplayFormat = "Total de Artículos = {0}";
-                    _with9.Article69AGridView.Columns["Documento"].Summary.Add(item);
+                    Article69AGridView.Columns["Documento"].Summary.Add(item);
 
                     DevExpress.XtraGrid.GridColumnSummaryItem item2 = new DevExpress.XtraGrid.GridColumnSummaryItem();
                     item2.FieldName = "Documento";
                     item2.SummaryType = DevExpress.Data.SummaryItemType.Count;
                     item2.DisplayFormat = "Total de Artículos = {0}";
-                    _with9.Article69BGridView.Columns["Documento"].Summary.Add(item2);
+                    Article69BGridView.Columns["Documento"].Summary.Add(item2);
 
 
                     DevExpress.XtraGrid.GridGroupSummaryItem itemGrp = new DevExpress.XtraGrid.GridGroupSummaryItem();
                     itemGrp.FieldName = "Documento";
                     itemGrp.SummaryType = DevExpress.Data.SummaryItemType.Count;
                     itemGrp.DisplayFormat = "Artículos = {0}";
-                    _with9.Article69AGridView.GroupSummary.Add(itemGrp);
-                    _with9.Article69BGridView.GroupSummary.Add(itemGrp);
+                    Article69AGridView.GroupSummary.Add(itemGrp);
+                    Article69BGridView.GroupSummary.Add(itemGrp);
                     break;
                 case "Save_Last_Row":
-                    _with9.lastRowId = e.IntValue;
+                    lastRowId = e.IntValue;
                     break;
                 case "Show_Report":
                     new LORVAVEX.MINETRA.WinForms.eBook.Forms.xEBR170010() {ReportSource = (System.Data.DataSet)e.Obj, RPTPath = e.StrValue}.ShowDialog();
                     break;
                 case "Return_Section_Menu":
-                    _with9.InvestigationStatusBarSubItem = new DevExpress.XtraBars.BarSubItem();
-                    _with9.InvestigationStatusBarSubItem = (DevExpress.XtraBars.BarSubItem)e.Obj;
+                    InvestigationStatusBarSubItem = new DevExpress.XtraBars.BarSubItem();
+                    InvestigationStatusBarSubItem = (DevExpress.XtraBars.BarSubItem)e.Obj;
                     break;
             }
         } catch (Exception ex) {
@@ -1738,15 +1730,14 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
         {
             if (bEnableEvents) {
                 bEnableEvents = false;
-                var _with10 = this;
                 EntityObjects.CLS_Enums_Info.GeneralOrIndividual estilo;
                 System.Data.DataTable table = new System.Data.DataTable();
-                if (_with10.ArticlesTabControl.SelectedTabPage == _with10.Article69ATabPage) {
+                if (ArticlesTabControl.SelectedTabPage == Article69ATabPage) {
                     estilo = EntityObjects.CLS_Enums_Info.GeneralOrIndividual.General;
-                    table = (System.Data.DataTable)_with10.Article69AGridControl.DataSource;
+                    table = (System.Data.DataTable)Article69AGridControl.DataSource;
                 } else {
                     estilo = EntityObjects.CLS_Enums_Info.GeneralOrIndividual.Individual;
-                    table = (System.Data.DataTable)_with10.Article69BGridControl.DataSource;
+                    table = (System.Data.DataTable)Article69BGridControl.DataSource;
                 }
                 int id = this.GetLastHistoryId(estilo);
                 if (id == 0) {
@@ -1794,15 +1785,14 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
     {
         try
         {
-            var _with11 = this;
-            if (_with11.ArticlesTabControl.SelectedTabPage == _with11.Article69ATabPage) {
+            if (ArticlesTabControl.SelectedTabPage == Article69ATabPage) {
                 if (generalRowSelector.SelectedCount > 0) {
-                    _with11.verificationProcess.AcuseVerificacion(generalTable, this.GetArticleType(), generalRowSelector, _with11.NextLabel.Text);
+                    verificationProcess.AcuseVerificacion(generalTable, this.GetArticleType(), generalRowSelector, NextLabel.Text);
                 } else {
                     System.Windows.Forms.MessageBox.Show("Seleccione uno o varios artículos para generar los acuses.", "Proceso Terminado", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error);
                 }
             } else if (individualRowSelector.SelectedCount > 0) {
-                _with11.verificationProcess.AcuseVerificacion(individualTable, this.GetArticleType(), individualRowSelector, _with11.NextLabel.Text);
+                verificationProcess.AcuseVerificacion(individualTable, this.GetArticleType(), individualRowSelector, NextLabel.Text);
             } else {
                 System.Windows.Forms.MessageBox.Show("Seleccione uno o varios artículos para generar los acuses.", "Proceso Terminado", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error);
             }
@@ -1966,11 +1956,11 @@ public sealed class VerificationForm : WinForms.eBookGeneralRibbonForm
                     return;
                 }
             }
-            var _with12 = new DigitalizerRibbonForm();
-            _with12.SetRfc(txt);
-            _with12.SetOrigin(Tipo);
-            _with12.SetArticleType(this.GetArticleType());
-            _with12.ShowDialog();
+            var digitalizer = new DigitalizerRibbonForm();
+            digitalizer.SetRfc(txt);
+            digitalizer.SetOrigin(Tipo);
+            digitalizer.SetArticleType(this.GetArticleType());
+            digitalizer.ShowDialog();
         } catch (Exception ex) {
             System.Windows.Forms.MessageBox.Show("Hubo un error al finalizar: " + ex.Message);
         }
