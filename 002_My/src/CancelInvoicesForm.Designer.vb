@@ -38,14 +38,14 @@ Partial Class CancelInvoicesForm
         Dim ToolTipTitleItem6 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
         Me.MainGrid = New DevExpress.XtraGrid.GridControl()
         Me.MainView = New DevExpress.XtraGrid.Views.Grid.GridView()
-        Me.InvoiceColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.IssuerNameColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.ReceiverRfcColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.SeriesColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.FolioColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.IssueDateColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.ClientColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.SubtotalColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.IssuerRfcColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.TotalColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.TaxIdColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.UuidColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.CancelledColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.CancelledCheckEdit = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
         Me.ObservationsColumn = New DevExpress.XtraGrid.Columns.GridColumn()
@@ -118,7 +118,7 @@ Partial Class CancelInvoicesForm
         '
         'MainView
         '
-        Me.MainView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.InvoiceColumn, Me.SeriesColumn, Me.FolioColumn, Me.IssueDateColumn, Me.ClientColumn, Me.SubtotalColumn, Me.TotalColumn, Me.TaxIdColumn, Me.CancelledColumn, Me.ObservationsColumn, Me.StatusColumn, Me.CancelableColumn, Me.CancellationStatusColumn})
+        Me.MainView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.IssuerNameColumn, Me.ReceiverRfcColumn, Me.SeriesColumn, Me.FolioColumn, Me.IssueDateColumn, Me.IssuerRfcColumn, Me.TotalColumn, Me.UuidColumn, Me.CancelledColumn, Me.ObservationsColumn, Me.StatusColumn, Me.CancelableColumn, Me.CancellationStatusColumn})
         Me.MainView.GridControl = Me.MainGrid
         Me.MainView.GroupSummary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Count, "Total", Nothing, "{0}"), New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Count, "Total", Me.TotalColumn, "Total = {0:N2}")})
         Me.MainView.Name = "MainView"
@@ -135,65 +135,65 @@ Partial Class CancelInvoicesForm
         Me.MainView.PreviewFieldName = "Observaciones"
         Me.MainView.ViewCaption = "Comprobantes en base de caja"
         '
-        'InvoiceColumn
+        'IssuerNameColumn
         '
-        Me.InvoiceColumn.AppearanceHeader.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.InvoiceColumn.AppearanceHeader.Options.UseFont = True
-        Me.InvoiceColumn.Caption = "NombreEmisor"
-        Me.InvoiceColumn.FieldName = "NombreEmisor"
-        Me.InvoiceColumn.Name = "GridColumn6"
-        Me.InvoiceColumn.Visible = True
-        Me.InvoiceColumn.VisibleIndex = 1
+        Me.IssuerNameColumn.AppearanceHeader.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
+        Me.IssuerNameColumn.AppearanceHeader.Options.UseFont = True
+        Me.IssuerNameColumn.Caption = "NombreEmisor"
+        Me.IssuerNameColumn.FieldName = "NombreEmisor"
+        Me.IssuerNameColumn.Name = "GridColumn6"
+        Me.IssuerNameColumn.Visible = True
+        Me.IssuerNameColumn.VisibleIndex = 1
+        '
+        'ReceiverRfcColumn
+        '
+        Me.ReceiverRfcColumn.AppearanceHeader.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
+        Me.ReceiverRfcColumn.AppearanceHeader.Options.UseFont = True
+        Me.ReceiverRfcColumn.Caption = "RFCReceptor"
+        Me.ReceiverRfcColumn.FieldName = "RFCReceptor"
+        Me.ReceiverRfcColumn.Name = "GridColumn7"
+        Me.ReceiverRfcColumn.Visible = True
+        Me.ReceiverRfcColumn.VisibleIndex = 2
         '
         'SeriesColumn
         '
         Me.SeriesColumn.AppearanceHeader.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
         Me.SeriesColumn.AppearanceHeader.Options.UseFont = True
-        Me.SeriesColumn.Caption = "RFCReceptor"
-        Me.SeriesColumn.FieldName = "RFCReceptor"
-        Me.SeriesColumn.Name = "GridColumn7"
+        Me.SeriesColumn.Caption = "Serie"
+        Me.SeriesColumn.FieldName = "Serie"
+        Me.SeriesColumn.Name = "gcSerie"
         Me.SeriesColumn.Visible = True
-        Me.SeriesColumn.VisibleIndex = 2
+        Me.SeriesColumn.VisibleIndex = 3
         '
         'FolioColumn
         '
         Me.FolioColumn.AppearanceHeader.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
         Me.FolioColumn.AppearanceHeader.Options.UseFont = True
-        Me.FolioColumn.Caption = "Serie"
-        Me.FolioColumn.FieldName = "Serie"
-        Me.FolioColumn.Name = "gcSerie"
+        Me.FolioColumn.Caption = "Folio"
+        Me.FolioColumn.FieldName = "Folio"
+        Me.FolioColumn.Name = "GridColumn3"
         Me.FolioColumn.Visible = True
-        Me.FolioColumn.VisibleIndex = 3
+        Me.FolioColumn.VisibleIndex = 4
         '
         'IssueDateColumn
         '
         Me.IssueDateColumn.AppearanceHeader.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
         Me.IssueDateColumn.AppearanceHeader.Options.UseFont = True
-        Me.IssueDateColumn.Caption = "Folio"
-        Me.IssueDateColumn.FieldName = "Folio"
-        Me.IssueDateColumn.Name = "GridColumn3"
+        Me.IssueDateColumn.Caption = "FechaEmision"
+        Me.IssueDateColumn.FieldName = "FechaEmision"
+        Me.IssueDateColumn.Name = "GridColumn4"
         Me.IssueDateColumn.Visible = True
-        Me.IssueDateColumn.VisibleIndex = 4
+        Me.IssueDateColumn.VisibleIndex = 5
         '
-        'ClientColumn
+        'IssuerRfcColumn
         '
-        Me.ClientColumn.AppearanceHeader.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.ClientColumn.AppearanceHeader.Options.UseFont = True
-        Me.ClientColumn.Caption = "FechaEmision"
-        Me.ClientColumn.FieldName = "FechaEmision"
-        Me.ClientColumn.Name = "GridColumn4"
-        Me.ClientColumn.Visible = True
-        Me.ClientColumn.VisibleIndex = 5
-        '
-        'SubtotalColumn
-        '
-        Me.SubtotalColumn.AppearanceHeader.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.SubtotalColumn.AppearanceHeader.Options.UseFont = True
-        Me.SubtotalColumn.Caption = "RFCEmisor"
-        Me.SubtotalColumn.FieldName = "RFCEmisor"
-        Me.SubtotalColumn.Name = "GridColumn5"
-        Me.SubtotalColumn.Visible = True
-        Me.SubtotalColumn.VisibleIndex = 6
+        Me.IssuerRfcColumn.AppearanceHeader.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
+        Me.IssuerRfcColumn.AppearanceHeader.Options.UseFont = True
+        Me.IssuerRfcColumn.Caption = "RFCEmisor"
+        Me.IssuerRfcColumn.FieldName = "RFCEmisor"
+        Me.IssuerRfcColumn.Name = "GridColumn5"
+        Me.IssuerRfcColumn.Visible = True
+        Me.IssuerRfcColumn.VisibleIndex = 6
         '
         'TotalColumn
         '
@@ -206,15 +206,15 @@ Partial Class CancelInvoicesForm
         Me.TotalColumn.Visible = True
         Me.TotalColumn.VisibleIndex = 7
         '
-        'TaxIdColumn
+        'UuidColumn
         '
-        Me.TaxIdColumn.AppearanceHeader.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.TaxIdColumn.AppearanceHeader.Options.UseFont = True
-        Me.TaxIdColumn.Caption = "UUID"
-        Me.TaxIdColumn.FieldName = "UUID"
-        Me.TaxIdColumn.Name = "GridColumn9"
-        Me.TaxIdColumn.Visible = True
-        Me.TaxIdColumn.VisibleIndex = 8
+        Me.UuidColumn.AppearanceHeader.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
+        Me.UuidColumn.AppearanceHeader.Options.UseFont = True
+        Me.UuidColumn.Caption = "UUID"
+        Me.UuidColumn.FieldName = "UUID"
+        Me.UuidColumn.Name = "GridColumn9"
+        Me.UuidColumn.Visible = True
+        Me.UuidColumn.VisibleIndex = 8
         '
         'CancelledColumn
         '
@@ -428,13 +428,13 @@ Partial Class CancelInvoicesForm
     Friend WithEvents MainPageGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents CancelSelectionButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents GetInvoicesButton As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents InvoiceColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents IssuerNameColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ReceiverRfcColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents SeriesColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents FolioColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents IssueDateColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents SubtotalColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents IssuerRfcColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents TotalColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents TaxIdColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents UuidColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents MainLayout As DevExpress.XtraLayout.LayoutControl
     Friend WithEvents ProgressBar As DevExpress.XtraEditors.ProgressBarControl
     Friend WithEvents RootGroup As DevExpress.XtraLayout.LayoutControlGroup
@@ -446,5 +446,5 @@ Partial Class CancelInvoicesForm
     Friend WithEvents StatusColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents CancelableColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents CancellationStatusColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents ClientColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents IssueDateColumn As DevExpress.XtraGrid.Columns.GridColumn
 End Class

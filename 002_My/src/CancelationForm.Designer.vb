@@ -41,12 +41,12 @@ Partial Class CancelationForm
         Me.DataGrid = New DevExpress.XtraGrid.GridControl()
         Me.DataView = New DevExpress.XtraGrid.Views.Grid.GridView()
         Me.IdColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.CountColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.TypeColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.SeriesColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.UuidColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.RequestedGuardatasColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.AvailableGuardatasColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.RfcIssuerColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.ReceiverColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.UuidColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.RfcColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.ReceiverRfcColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.AmountColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.TotalColumn = New DevExpress.XtraGrid.Columns.GridColumn()
@@ -249,7 +249,7 @@ Partial Class CancelationForm
         '
         'DataView
         '
-        Me.DataView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.IdColumn, Me.CountColumn, Me.TypeColumn, Me.SeriesColumn, Me.RfcIssuerColumn, Me.ReceiverColumn, Me.UuidColumn, Me.ReceiverRfcColumn, Me.AmountColumn, Me.TotalColumn, Me.DateColumn, Me.TaxColumn, Me.NotesColumn, Me.DetailColumn, Me.AddressColumn, Me.KeyColumn, Me.StatusColumn, Me.ResultColumn, Me.ReasonColumn, Me.CheckColumn})
+        Me.DataView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.IdColumn, Me.UuidColumn, Me.RequestedGuardatasColumn, Me.AvailableGuardatasColumn, Me.RfcIssuerColumn, Me.ReceiverColumn, Me.RfcColumn, Me.ReceiverRfcColumn, Me.AmountColumn, Me.TotalColumn, Me.DateColumn, Me.TaxColumn, Me.NotesColumn, Me.DetailColumn, Me.AddressColumn, Me.KeyColumn, Me.StatusColumn, Me.ResultColumn, Me.ReasonColumn, Me.CheckColumn})
         Me.DataView.GridControl = Me.DataGrid
         Me.DataView.Name = "DataView"
         Me.DataView.OptionsBehavior.Editable = False
@@ -275,39 +275,39 @@ Partial Class CancelationForm
         Me.IdColumn.VisibleIndex = 1
         Me.IdColumn.Width = 49
         '
-        'CountColumn
+        'UuidColumn
         '
-        Me.CountColumn.Caption = "UUID"
-        Me.CountColumn.FieldName = "UUID"
-        Me.CountColumn.Name = "CountColumn"
-        Me.CountColumn.OptionsColumn.AllowEdit = False
-        Me.CountColumn.OptionsColumn.ReadOnly = True
-        Me.CountColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Count, "UUID", "Total: {0}")})
-        Me.CountColumn.Visible = True
-        Me.CountColumn.VisibleIndex = 2
-        Me.CountColumn.Width = 163
+        Me.UuidColumn.Caption = "UUID"
+        Me.UuidColumn.FieldName = "UUID"
+        Me.UuidColumn.Name = "UuidColumn"
+        Me.UuidColumn.OptionsColumn.AllowEdit = False
+        Me.UuidColumn.OptionsColumn.ReadOnly = True
+        Me.UuidColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Count, "UUID", "Total: {0}")})
+        Me.UuidColumn.Visible = True
+        Me.UuidColumn.VisibleIndex = 2
+        Me.UuidColumn.Width = 163
         '
-        'TypeColumn
+        'RequestedGuardatasColumn
         '
-        Me.TypeColumn.Caption = "Solicitado (Guardatas)"
-        Me.TypeColumn.FieldName = "Guardatas_Solicitados"
-        Me.TypeColumn.Name = "TypeColumn"
-        Me.TypeColumn.OptionsColumn.AllowEdit = False
-        Me.TypeColumn.OptionsColumn.ReadOnly = True
-        Me.TypeColumn.Visible = True
-        Me.TypeColumn.VisibleIndex = 3
-        Me.TypeColumn.Width = 60
+        Me.RequestedGuardatasColumn.Caption = "Solicitado (Guardatas)"
+        Me.RequestedGuardatasColumn.FieldName = "Guardatas_Solicitados"
+        Me.RequestedGuardatasColumn.Name = "RequestedGuardatasColumn"
+        Me.RequestedGuardatasColumn.OptionsColumn.AllowEdit = False
+        Me.RequestedGuardatasColumn.OptionsColumn.ReadOnly = True
+        Me.RequestedGuardatasColumn.Visible = True
+        Me.RequestedGuardatasColumn.VisibleIndex = 3
+        Me.RequestedGuardatasColumn.Width = 60
         '
-        'SeriesColumn
+        'AvailableGuardatasColumn
         '
-        Me.SeriesColumn.Caption = "Disponibles (Guardatas)"
-        Me.SeriesColumn.FieldName = "Guardatas_Disponibles"
-        Me.SeriesColumn.Name = "SeriesColumn"
-        Me.SeriesColumn.OptionsColumn.AllowEdit = False
-        Me.SeriesColumn.OptionsColumn.ReadOnly = True
-        Me.SeriesColumn.Visible = True
-        Me.SeriesColumn.VisibleIndex = 4
-        Me.SeriesColumn.Width = 50
+        Me.AvailableGuardatasColumn.Caption = "Disponibles (Guardatas)"
+        Me.AvailableGuardatasColumn.FieldName = "Guardatas_Disponibles"
+        Me.AvailableGuardatasColumn.Name = "AvailableGuardatasColumn"
+        Me.AvailableGuardatasColumn.OptionsColumn.AllowEdit = False
+        Me.AvailableGuardatasColumn.OptionsColumn.ReadOnly = True
+        Me.AvailableGuardatasColumn.Visible = True
+        Me.AvailableGuardatasColumn.VisibleIndex = 4
+        Me.AvailableGuardatasColumn.Width = 50
         '
         'RfcIssuerColumn
         '
@@ -330,16 +330,16 @@ Partial Class CancelationForm
         Me.ReceiverColumn.Visible = True
         Me.ReceiverColumn.VisibleIndex = 6
         '
-        'UuidColumn
+        'RfcColumn
         '
-        Me.UuidColumn.Caption = "RFC"
-        Me.UuidColumn.FieldName = "RFC"
-        Me.UuidColumn.Name = "UuidColumn"
-        Me.UuidColumn.OptionsColumn.AllowEdit = False
-        Me.UuidColumn.OptionsColumn.ReadOnly = True
-        Me.UuidColumn.Visible = True
-        Me.UuidColumn.VisibleIndex = 7
-        Me.UuidColumn.Width = 78
+        Me.RfcColumn.Caption = "RFC"
+        Me.RfcColumn.FieldName = "RFC"
+        Me.RfcColumn.Name = "RfcColumn"
+        Me.RfcColumn.OptionsColumn.AllowEdit = False
+        Me.RfcColumn.OptionsColumn.ReadOnly = True
+        Me.RfcColumn.Visible = True
+        Me.RfcColumn.VisibleIndex = 7
+        Me.RfcColumn.Width = 78
         '
         'ReceiverRfcColumn
         '
@@ -568,11 +568,11 @@ Partial Class CancelationForm
     Friend WithEvents YearItem As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents SpacerItem As DevExpress.XtraLayout.EmptySpaceItem
     Friend WithEvents IdColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents CountColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents TypeColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents SeriesColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents RfcIssuerColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents UuidColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RequestedGuardatasColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents AvailableGuardatasColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RfcIssuerColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RfcColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DateColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents AmountColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents ExportButton As DevExpress.XtraBars.BarButtonItem

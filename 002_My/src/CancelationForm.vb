@@ -251,9 +251,9 @@ Public NotInheritable Class CancelationForm
                     RfcIssuerColumn.Visible = True
                     RfcIssuerColumn.GroupIndex = 0
                 ElseIf _mode = 1 Then
-                    UuidColumn.Group()
-                    UuidColumn.Visible = True
-                    UuidColumn.GroupIndex = 0
+                    RfcColumn.Group()
+                    RfcColumn.Visible = True
+                    RfcColumn.GroupIndex = 0
                 End If
 
                 Try

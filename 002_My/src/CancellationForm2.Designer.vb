@@ -50,49 +50,49 @@ Partial NotInheritable Class CancellationForm2
         Dim ToolTipItem3 As DevExpress.Utils.ToolTipItem = New DevExpress.Utils.ToolTipItem()
         Dim ToolTipTitleItem3 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
         Me.CancellationView = New DevExpress.XtraGrid.Views.Grid.GridView()
-        Me.CancellationFolioColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.CancellationDateColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.CancellationRequestDateColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.CancellationUuidColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.CancellationRfcColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.CancellationAmountColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.CancellationReceiverRfcColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.CancellationClientNumberColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.CancellationNameColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.CancellationStatusColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.CancellationGrid = New DevExpress.XtraGrid.GridControl()
         Me.DetailsView = New DevExpress.XtraGrid.Views.Grid.GridView()
-        Me.DetailsFolioColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsUuidColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsTaxRegistrationColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsIssuerColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsReceiverRfcColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsClientNumberColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsIssueDateColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.DetailsTotalColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsRfcColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsSerieColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsDateColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsTaxColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsIdColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsCountColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsNameColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsIvaColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsNoteColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsCancelStatusColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsReasonColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsEmailColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsTypeColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsCancellationStatusColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsFolioColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsSubtotalColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsCancellationTotalColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.DetailsStatusColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DetailsCheckColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsNoteColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsUuidColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsCertificationDateColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsPacColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsSatCertificateColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsComplementChainColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsStatusDescriptionColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.DetailsCancelColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.DetailsCheckEdit = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
-        Me.DetailsSelectColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DetailsSeriesColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.SelectCheckEdit = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
         Me.MainCheckEdit = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
         Me.StatusCheckEdit = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
         Me.LayoutControl = New DevExpress.XtraLayout.LayoutControl()
         Me.SecondaryGrid = New DevExpress.XtraGrid.GridControl()
         Me.SecondaryView = New DevExpress.XtraGrid.Views.Grid.GridView()
-        Me.SecondaryIdColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.SecondaryNameColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.SecondaryRfcColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.SecondaryIssuerColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.SecondarySeriesColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.SecondaryAccountNumberColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.SecondaryTaxRegistrationColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.SecondaryTotalColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.SecondaryCheckColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.SecondaryDateColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.SecondaryCountColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.SecondaryStatusColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.SecondaryCancellationStatusColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.SecondaryFolioColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.SecondarySubtotalColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.SecondaryCheckEdit = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
         Me.RootLayoutGroup = New DevExpress.XtraLayout.LayoutControlGroup()
         Me.SecondaryLayoutItem = New DevExpress.XtraLayout.LayoutControlItem()
@@ -153,54 +153,54 @@ Partial NotInheritable Class CancellationForm2
         '
         'CancellationView
         '
-        Me.CancellationView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.CancellationFolioColumn, Me.CancellationDateColumn, Me.CancellationUuidColumn, Me.CancellationRfcColumn, Me.CancellationAmountColumn, Me.CancellationStatusColumn})
+        Me.CancellationView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.CancellationRequestDateColumn, Me.CancellationUuidColumn, Me.CancellationReceiverRfcColumn, Me.CancellationClientNumberColumn, Me.CancellationNameColumn, Me.CancellationStatusColumn})
         Me.CancellationView.GridControl = Me.CancellationGrid
         Me.CancellationView.Name = "GridView2"
         Me.CancellationView.OptionsBehavior.Editable = False
         Me.CancellationView.OptionsBehavior.ReadOnly = True
         Me.CancellationView.OptionsView.ShowGroupPanel = False
         '
-        'CancellationFolioColumn
+        'CancellationRequestDateColumn
         '
-        Me.CancellationFolioColumn.Caption = "Fecha Solicitud"
-        Me.CancellationFolioColumn.DisplayFormat.FormatString = "g"
-        Me.CancellationFolioColumn.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.CancellationFolioColumn.FieldName = "Q_FechaSolicitud"
-        Me.CancellationFolioColumn.Name = "Q_FechaSolicitud"
-        Me.CancellationFolioColumn.Visible = True
-        Me.CancellationFolioColumn.VisibleIndex = 0
-        '
-        'CancellationDateColumn
-        '
-        Me.CancellationDateColumn.Caption = "UUID"
-        Me.CancellationDateColumn.FieldName = "UUID"
-        Me.CancellationDateColumn.Name = "UUID"
-        Me.CancellationDateColumn.Visible = True
-        Me.CancellationDateColumn.VisibleIndex = 1
+        Me.CancellationRequestDateColumn.Caption = "Fecha Solicitud"
+        Me.CancellationRequestDateColumn.DisplayFormat.FormatString = "g"
+        Me.CancellationRequestDateColumn.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        Me.CancellationRequestDateColumn.FieldName = "Q_FechaSolicitud"
+        Me.CancellationRequestDateColumn.Name = "Q_FechaSolicitud"
+        Me.CancellationRequestDateColumn.Visible = True
+        Me.CancellationRequestDateColumn.VisibleIndex = 0
         '
         'CancellationUuidColumn
         '
-        Me.CancellationUuidColumn.Caption = "RFCReceptor"
-        Me.CancellationUuidColumn.FieldName = "RFCReceptor"
-        Me.CancellationUuidColumn.Name = "RFCReceptor"
+        Me.CancellationUuidColumn.Caption = "UUID"
+        Me.CancellationUuidColumn.FieldName = "UUID"
+        Me.CancellationUuidColumn.Name = "UUID"
         Me.CancellationUuidColumn.Visible = True
-        Me.CancellationUuidColumn.VisibleIndex = 2
+        Me.CancellationUuidColumn.VisibleIndex = 1
         '
-        'CancellationRfcColumn
+        'CancellationReceiverRfcColumn
         '
-        Me.CancellationRfcColumn.Caption = "NumCliente"
-        Me.CancellationRfcColumn.FieldName = "NumCliente"
-        Me.CancellationRfcColumn.Name = "NumCliente"
-        Me.CancellationRfcColumn.Visible = True
-        Me.CancellationRfcColumn.VisibleIndex = 3
+        Me.CancellationReceiverRfcColumn.Caption = "RFCReceptor"
+        Me.CancellationReceiverRfcColumn.FieldName = "RFCReceptor"
+        Me.CancellationReceiverRfcColumn.Name = "RFCReceptor"
+        Me.CancellationReceiverRfcColumn.Visible = True
+        Me.CancellationReceiverRfcColumn.VisibleIndex = 2
         '
-        'CancellationAmountColumn
+        'CancellationClientNumberColumn
         '
-        Me.CancellationAmountColumn.Caption = "Folio"
-        Me.CancellationAmountColumn.FieldName = "Nombre"
-        Me.CancellationAmountColumn.Name = "Nombre"
-        Me.CancellationAmountColumn.Visible = True
-        Me.CancellationAmountColumn.VisibleIndex = 4
+        Me.CancellationClientNumberColumn.Caption = "NumCliente"
+        Me.CancellationClientNumberColumn.FieldName = "NumCliente"
+        Me.CancellationClientNumberColumn.Name = "NumCliente"
+        Me.CancellationClientNumberColumn.Visible = True
+        Me.CancellationClientNumberColumn.VisibleIndex = 3
+        '
+        'CancellationNameColumn
+        '
+        Me.CancellationNameColumn.Caption = "Folio"
+        Me.CancellationNameColumn.FieldName = "Nombre"
+        Me.CancellationNameColumn.Name = "Nombre"
+        Me.CancellationNameColumn.Visible = True
+        Me.CancellationNameColumn.VisibleIndex = 4
         '
         'CancellationStatusColumn
         '
@@ -231,7 +231,7 @@ Partial NotInheritable Class CancellationForm2
         Me.DetailsView.Appearance.Preview.ForeColor = System.Drawing.Color.Black
         Me.DetailsView.Appearance.Preview.Options.UseFont = True
         Me.DetailsView.Appearance.Preview.Options.UseForeColor = True
-        Me.DetailsView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.DetailsFolioColumn, Me.DetailsUuidColumn, Me.DetailsTotalColumn, Me.DetailsRfcColumn, Me.DetailsSerieColumn, Me.DetailsDateColumn, Me.DetailsTaxColumn, Me.DetailsIdColumn, Me.DetailsCountColumn, Me.DetailsNameColumn, Me.DetailsIvaColumn, Me.DetailsNoteColumn, Me.DetailsCancelStatusColumn, Me.DetailsReasonColumn, Me.DetailsEmailColumn, Me.DetailsTypeColumn, Me.DetailsStatusColumn, Me.DetailsCheckColumn, Me.DetailsCancelColumn, Me.DetailsSelectColumn})
+        Me.DetailsView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.DetailsTaxRegistrationColumn, Me.DetailsIssuerColumn, Me.DetailsReceiverRfcColumn, Me.DetailsClientNumberColumn, Me.DetailsIssueDateColumn, Me.DetailsTotalColumn, Me.DetailsCancellationStatusColumn, Me.DetailsFolioColumn, Me.DetailsSubtotalColumn, Me.DetailsCancellationTotalColumn, Me.DetailsStatusColumn, Me.DetailsNoteColumn, Me.DetailsUuidColumn, Me.DetailsCertificationDateColumn, Me.DetailsPacColumn, Me.DetailsSatCertificateColumn, Me.DetailsComplementChainColumn, Me.DetailsStatusDescriptionColumn, Me.DetailsCancelColumn, Me.DetailsSeriesColumn})
         Me.DetailsView.GridControl = Me.CancellationGrid
         Me.DetailsView.Name = "GridView1"
         Me.DetailsView.OptionsBehavior.Editable = False
@@ -251,109 +251,109 @@ Partial NotInheritable Class CancellationForm2
         Me.DetailsView.PreviewFieldName = "DescripcionEstatus"
         Me.DetailsView.ViewCaption = "Facturas"
         '
-        'DetailsFolioColumn
+        'DetailsTaxRegistrationColumn
         '
-        Me.DetailsFolioColumn.Caption = "NumRegIdTrib"
-        Me.DetailsFolioColumn.FieldName = "NumRegIdTrib"
-        Me.DetailsFolioColumn.Name = "NumRegIdTrib"
+        Me.DetailsTaxRegistrationColumn.Caption = "NumRegIdTrib"
+        Me.DetailsTaxRegistrationColumn.FieldName = "NumRegIdTrib"
+        Me.DetailsTaxRegistrationColumn.Name = "NumRegIdTrib"
         '
-        'DetailsUuidColumn
+        'DetailsIssuerColumn
         '
-        Me.DetailsUuidColumn.Caption = "Proveedor"
-        Me.DetailsUuidColumn.FieldName = "Emisor"
-        Me.DetailsUuidColumn.Name = "Emisor"
-        Me.DetailsUuidColumn.Visible = True
-        Me.DetailsUuidColumn.VisibleIndex = 4
-        Me.DetailsUuidColumn.Width = 86
+        Me.DetailsIssuerColumn.Caption = "Proveedor"
+        Me.DetailsIssuerColumn.FieldName = "Emisor"
+        Me.DetailsIssuerColumn.Name = "Emisor"
+        Me.DetailsIssuerColumn.Visible = True
+        Me.DetailsIssuerColumn.VisibleIndex = 4
+        Me.DetailsIssuerColumn.Width = 86
+        '
+        'DetailsReceiverRfcColumn
+        '
+        Me.DetailsReceiverRfcColumn.Caption = "NumCuenta"
+        Me.DetailsReceiverRfcColumn.FieldName = "RFCReceptor"
+        Me.DetailsReceiverRfcColumn.Name = "NumCuenta"
+        Me.DetailsReceiverRfcColumn.Visible = True
+        Me.DetailsReceiverRfcColumn.VisibleIndex = 5
+        Me.DetailsReceiverRfcColumn.Width = 62
+        '
+        'DetailsClientNumberColumn
+        '
+        Me.DetailsClientNumberColumn.Caption = "Estatus"
+        Me.DetailsClientNumberColumn.FieldName = "NumCliente"
+        Me.DetailsClientNumberColumn.Name = "Estatus"
+        Me.DetailsClientNumberColumn.Visible = True
+        Me.DetailsClientNumberColumn.VisibleIndex = 6
+        Me.DetailsClientNumberColumn.Width = 71
+        '
+        'DetailsIssueDateColumn
+        '
+        Me.DetailsIssueDateColumn.Caption = "Fecha Emisión"
+        Me.DetailsIssueDateColumn.FieldName = "FechaEmision"
+        Me.DetailsIssueDateColumn.Name = "Proveedor"
+        Me.DetailsIssueDateColumn.Visible = True
+        Me.DetailsIssueDateColumn.VisibleIndex = 7
+        Me.DetailsIssueDateColumn.Width = 113
         '
         'DetailsTotalColumn
         '
-        Me.DetailsTotalColumn.Caption = "NumCuenta"
-        Me.DetailsTotalColumn.FieldName = "RFCReceptor"
-        Me.DetailsTotalColumn.Name = "NumCuenta"
+        Me.DetailsTotalColumn.Caption = "Total"
+        Me.DetailsTotalColumn.FieldName = "Total"
+        Me.DetailsTotalColumn.Name = "Serie"
         Me.DetailsTotalColumn.Visible = True
-        Me.DetailsTotalColumn.VisibleIndex = 5
-        Me.DetailsTotalColumn.Width = 62
+        Me.DetailsTotalColumn.VisibleIndex = 8
+        Me.DetailsTotalColumn.Width = 94
         '
-        'DetailsRfcColumn
+        'DetailsCancellationStatusColumn
         '
-        Me.DetailsRfcColumn.Caption = "Estatus"
-        Me.DetailsRfcColumn.FieldName = "NumCliente"
-        Me.DetailsRfcColumn.Name = "Estatus"
-        Me.DetailsRfcColumn.Visible = True
-        Me.DetailsRfcColumn.VisibleIndex = 6
-        Me.DetailsRfcColumn.Width = 71
+        Me.DetailsCancellationStatusColumn.Caption = "Estatus Cancel."
+        Me.DetailsCancellationStatusColumn.FieldName = "EstatusCancelacion"
+        Me.DetailsCancellationStatusColumn.Name = "Folio"
+        Me.DetailsCancellationStatusColumn.Visible = True
+        Me.DetailsCancellationStatusColumn.VisibleIndex = 9
+        Me.DetailsCancellationStatusColumn.Width = 94
         '
-        'DetailsSerieColumn
+        'DetailsFolioColumn
         '
-        Me.DetailsSerieColumn.Caption = "Fecha Emisión"
-        Me.DetailsSerieColumn.FieldName = "FechaEmision"
-        Me.DetailsSerieColumn.Name = "Proveedor"
-        Me.DetailsSerieColumn.Visible = True
-        Me.DetailsSerieColumn.VisibleIndex = 7
-        Me.DetailsSerieColumn.Width = 113
+        Me.DetailsFolioColumn.Caption = "Folio"
+        Me.DetailsFolioColumn.FieldName = "Folio"
+        Me.DetailsFolioColumn.Name = "SubTotal"
+        Me.DetailsFolioColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Count, "Folio", "#0 Cancelar")})
+        Me.DetailsFolioColumn.Visible = True
+        Me.DetailsFolioColumn.VisibleIndex = 10
+        Me.DetailsFolioColumn.Width = 94
         '
-        'DetailsDateColumn
+        'DetailsSubtotalColumn
         '
-        Me.DetailsDateColumn.Caption = "Total"
-        Me.DetailsDateColumn.FieldName = "Total"
-        Me.DetailsDateColumn.Name = "Serie"
-        Me.DetailsDateColumn.Visible = True
-        Me.DetailsDateColumn.VisibleIndex = 8
-        Me.DetailsDateColumn.Width = 94
+        Me.DetailsSubtotalColumn.Caption = "SubTotal"
+        Me.DetailsSubtotalColumn.DisplayFormat.FormatString = "c"
+        Me.DetailsSubtotalColumn.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
+        Me.DetailsSubtotalColumn.FieldName = "SubTotal"
+        Me.DetailsSubtotalColumn.Name = "TotalISR"
+        Me.DetailsSubtotalColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Sum, "SubTotal", "c")})
+        Me.DetailsSubtotalColumn.Visible = True
+        Me.DetailsSubtotalColumn.VisibleIndex = 11
+        Me.DetailsSubtotalColumn.Width = 94
         '
-        'DetailsTaxColumn
+        'DetailsCancellationTotalColumn
         '
-        Me.DetailsTaxColumn.Caption = "Estatus Cancel."
-        Me.DetailsTaxColumn.FieldName = "EstatusCancelacion"
-        Me.DetailsTaxColumn.Name = "Folio"
-        Me.DetailsTaxColumn.Visible = True
-        Me.DetailsTaxColumn.VisibleIndex = 9
-        Me.DetailsTaxColumn.Width = 94
+        Me.DetailsCancellationTotalColumn.Caption = "TotalCancelacion"
+        Me.DetailsCancellationTotalColumn.DisplayFormat.FormatString = "g"
+        Me.DetailsCancellationTotalColumn.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        Me.DetailsCancellationTotalColumn.FieldName = "TotalCancelacion"
+        Me.DetailsCancellationTotalColumn.Name = "TotalIVA"
+        Me.DetailsCancellationTotalColumn.Visible = True
+        Me.DetailsCancellationTotalColumn.VisibleIndex = 2
+        Me.DetailsCancellationTotalColumn.Width = 94
         '
-        'DetailsIdColumn
+        'DetailsStatusColumn
         '
-        Me.DetailsIdColumn.Caption = "Folio"
-        Me.DetailsIdColumn.FieldName = "Folio"
-        Me.DetailsIdColumn.Name = "SubTotal"
-        Me.DetailsIdColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Count, "Folio", "#0 Cancelar")})
-        Me.DetailsIdColumn.Visible = True
-        Me.DetailsIdColumn.VisibleIndex = 10
-        Me.DetailsIdColumn.Width = 94
-        '
-        'DetailsCountColumn
-        '
-        Me.DetailsCountColumn.Caption = "SubTotal"
-        Me.DetailsCountColumn.DisplayFormat.FormatString = "c"
-        Me.DetailsCountColumn.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
-        Me.DetailsCountColumn.FieldName = "SubTotal"
-        Me.DetailsCountColumn.Name = "TotalISR"
-        Me.DetailsCountColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Sum, "SubTotal", "c")})
-        Me.DetailsCountColumn.Visible = True
-        Me.DetailsCountColumn.VisibleIndex = 11
-        Me.DetailsCountColumn.Width = 94
-        '
-        'DetailsNameColumn
-        '
-        Me.DetailsNameColumn.Caption = "TotalCancelacion"
-        Me.DetailsNameColumn.DisplayFormat.FormatString = "g"
-        Me.DetailsNameColumn.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.DetailsNameColumn.FieldName = "TotalCancelacion"
-        Me.DetailsNameColumn.Name = "TotalIVA"
-        Me.DetailsNameColumn.Visible = True
-        Me.DetailsNameColumn.VisibleIndex = 2
-        Me.DetailsNameColumn.Width = 94
-        '
-        'DetailsIvaColumn
-        '
-        Me.DetailsIvaColumn.Caption = "Estatus"
-        Me.DetailsIvaColumn.DisplayFormat.FormatString = "g"
-        Me.DetailsIvaColumn.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.DetailsIvaColumn.FieldName = "EstatusCancelacion"
-        Me.DetailsIvaColumn.Name = "TotalRetencion"
-        Me.DetailsIvaColumn.Visible = True
-        Me.DetailsIvaColumn.VisibleIndex = 3
-        Me.DetailsIvaColumn.Width = 94
+        Me.DetailsStatusColumn.Caption = "Estatus"
+        Me.DetailsStatusColumn.DisplayFormat.FormatString = "g"
+        Me.DetailsStatusColumn.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        Me.DetailsStatusColumn.FieldName = "EstatusCancelacion"
+        Me.DetailsStatusColumn.Name = "TotalRetencion"
+        Me.DetailsStatusColumn.Visible = True
+        Me.DetailsStatusColumn.VisibleIndex = 3
+        Me.DetailsStatusColumn.Width = 94
         '
         'DetailsNoteColumn
         '
@@ -362,47 +362,47 @@ Partial NotInheritable Class CancellationForm2
         Me.DetailsNoteColumn.Name = "TotalCFDI"
         Me.DetailsNoteColumn.Width = 130
         '
-        'DetailsCancelStatusColumn
+        'DetailsUuidColumn
         '
-        Me.DetailsCancelStatusColumn.AppearanceCell.Font = New System.Drawing.Font("Verdana", 8.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline), System.Drawing.FontStyle))
-        Me.DetailsCancelStatusColumn.AppearanceCell.Options.UseFont = True
-        Me.DetailsCancelStatusColumn.Caption = "UUID"
-        Me.DetailsCancelStatusColumn.FieldName = "UUID"
-        Me.DetailsCancelStatusColumn.Name = "UUID2"
-        Me.DetailsCancelStatusColumn.Visible = True
-        Me.DetailsCancelStatusColumn.VisibleIndex = 1
-        Me.DetailsCancelStatusColumn.Width = 120
+        Me.DetailsUuidColumn.AppearanceCell.Font = New System.Drawing.Font("Verdana", 8.25!, CType((System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Underline), System.Drawing.FontStyle))
+        Me.DetailsUuidColumn.AppearanceCell.Options.UseFont = True
+        Me.DetailsUuidColumn.Caption = "UUID"
+        Me.DetailsUuidColumn.FieldName = "UUID"
+        Me.DetailsUuidColumn.Name = "UUID2"
+        Me.DetailsUuidColumn.Visible = True
+        Me.DetailsUuidColumn.VisibleIndex = 1
+        Me.DetailsUuidColumn.Width = 120
         '
-        'DetailsReasonColumn
+        'DetailsCertificationDateColumn
         '
-        Me.DetailsReasonColumn.Caption = "FechaCert"
-        Me.DetailsReasonColumn.FieldName = "FechaCert"
-        Me.DetailsReasonColumn.Name = "FechaCert"
+        Me.DetailsCertificationDateColumn.Caption = "FechaCert"
+        Me.DetailsCertificationDateColumn.FieldName = "FechaCert"
+        Me.DetailsCertificationDateColumn.Name = "FechaCert"
         '
-        'DetailsEmailColumn
+        'DetailsPacColumn
         '
-        Me.DetailsEmailColumn.Caption = "PAC"
-        Me.DetailsEmailColumn.FieldName = "PAC"
-        Me.DetailsEmailColumn.Name = "PAC"
+        Me.DetailsPacColumn.Caption = "PAC"
+        Me.DetailsPacColumn.FieldName = "PAC"
+        Me.DetailsPacColumn.Name = "PAC"
         '
-        'DetailsTypeColumn
+        'DetailsSatCertificateColumn
         '
-        Me.DetailsTypeColumn.Caption = "NoCertificadoSAT"
-        Me.DetailsTypeColumn.FieldName = "NoCertificadoSAT"
-        Me.DetailsTypeColumn.Name = "NoCertificadoSAT"
+        Me.DetailsSatCertificateColumn.Caption = "NoCertificadoSAT"
+        Me.DetailsSatCertificateColumn.FieldName = "NoCertificadoSAT"
+        Me.DetailsSatCertificateColumn.Name = "NoCertificadoSAT"
         '
-        'DetailsStatusColumn
+        'DetailsComplementChainColumn
         '
-        Me.DetailsStatusColumn.Caption = "CadenaComplemento"
-        Me.DetailsStatusColumn.FieldName = "CadenaComplemento"
-        Me.DetailsStatusColumn.Name = "CadenaComplemento"
+        Me.DetailsComplementChainColumn.Caption = "CadenaComplemento"
+        Me.DetailsComplementChainColumn.FieldName = "CadenaComplemento"
+        Me.DetailsComplementChainColumn.Name = "CadenaComplemento"
         '
-        'DetailsCheckColumn
+        'DetailsStatusDescriptionColumn
         '
-        Me.DetailsCheckColumn.Caption = "DescripcionEstatus"
-        Me.DetailsCheckColumn.FieldName = "DescripcionEstatus"
-        Me.DetailsCheckColumn.Name = "DescripcionEstatus"
-        Me.DetailsCheckColumn.OptionsEditForm.Visible = DevExpress.Utils.DefaultBoolean.[False]
+        Me.DetailsStatusDescriptionColumn.Caption = "DescripcionEstatus"
+        Me.DetailsStatusDescriptionColumn.FieldName = "DescripcionEstatus"
+        Me.DetailsStatusDescriptionColumn.Name = "DescripcionEstatus"
+        Me.DetailsStatusDescriptionColumn.OptionsEditForm.Visible = DevExpress.Utils.DefaultBoolean.[False]
         '
         'DetailsCancelColumn
         '
@@ -419,11 +419,11 @@ Partial NotInheritable Class CancellationForm2
         Me.DetailsCheckEdit.DisplayValueUnchecked = "Cancelar"
         Me.DetailsCheckEdit.Name = "RepositoryItemCheckEdit4"
         '
-        'DetailsSelectColumn
+        'DetailsSeriesColumn
         '
-        Me.DetailsSelectColumn.Caption = "Serie"
-        Me.DetailsSelectColumn.FieldName = "Serie"
-        Me.DetailsSelectColumn.Name = "FechaEmision"
+        Me.DetailsSeriesColumn.Caption = "Serie"
+        Me.DetailsSeriesColumn.FieldName = "Serie"
+        Me.DetailsSeriesColumn.Name = "FechaEmision"
         '
         'SelectCheckEdit
         '
@@ -474,9 +474,9 @@ Partial NotInheritable Class CancellationForm2
         '
         'SecondaryView
         '
-        Me.SecondaryView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.SecondaryIdColumn, Me.SecondaryNameColumn, Me.SecondaryRfcColumn, Me.SecondaryTotalColumn, Me.SecondaryCheckColumn, Me.SecondaryDateColumn, Me.SecondaryCountColumn, Me.SecondaryStatusColumn})
+        Me.SecondaryView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.SecondaryIssuerColumn, Me.SecondarySeriesColumn, Me.SecondaryAccountNumberColumn, Me.SecondaryTaxRegistrationColumn, Me.SecondaryTotalColumn, Me.SecondaryCancellationStatusColumn, Me.SecondaryFolioColumn, Me.SecondarySubtotalColumn})
         Me.SecondaryView.GridControl = Me.SecondaryGrid
-        Me.SecondaryView.GroupSummary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Count, "Folio", Nothing, "#0 Facturas"), New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Count, "Folio", Me.SecondaryCountColumn, "#0 Cancelar")})
+        Me.SecondaryView.GroupSummary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Count, "Folio", Nothing, "#0 Facturas"), New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Count, "Folio", Me.SecondaryFolioColumn, "#0 Cancelar")})
         Me.SecondaryView.Name = "GridView4"
         Me.SecondaryView.OptionsBehavior.Editable = False
         Me.SecondaryView.OptionsBehavior.ReadOnly = True
@@ -489,70 +489,70 @@ Partial NotInheritable Class CancellationForm2
         Me.SecondaryView.PreviewFieldName = "Seleccionado"
         Me.SecondaryView.ViewCaption = "Facturas"
         '
-        'SecondaryIdColumn
+        'SecondaryIssuerColumn
         '
-        Me.SecondaryIdColumn.Caption = "Emisor"
-        Me.SecondaryIdColumn.FieldName = "Emisor"
-        Me.SecondaryIdColumn.Name = "Emisor2"
-        Me.SecondaryIdColumn.Visible = True
-        Me.SecondaryIdColumn.VisibleIndex = 2
+        Me.SecondaryIssuerColumn.Caption = "Emisor"
+        Me.SecondaryIssuerColumn.FieldName = "Emisor"
+        Me.SecondaryIssuerColumn.Name = "Emisor2"
+        Me.SecondaryIssuerColumn.Visible = True
+        Me.SecondaryIssuerColumn.VisibleIndex = 2
         '
-        'SecondaryNameColumn
+        'SecondarySeriesColumn
         '
-        Me.SecondaryNameColumn.Caption = "Serie"
-        Me.SecondaryNameColumn.FieldName = "Serie"
-        Me.SecondaryNameColumn.Name = "Serie2"
-        Me.SecondaryNameColumn.Visible = True
-        Me.SecondaryNameColumn.VisibleIndex = 3
+        Me.SecondarySeriesColumn.Caption = "Serie"
+        Me.SecondarySeriesColumn.FieldName = "Serie"
+        Me.SecondarySeriesColumn.Name = "Serie2"
+        Me.SecondarySeriesColumn.Visible = True
+        Me.SecondarySeriesColumn.VisibleIndex = 3
         '
-        'SecondaryRfcColumn
+        'SecondaryAccountNumberColumn
         '
-        Me.SecondaryRfcColumn.Caption = "NumCuenta"
-        Me.SecondaryRfcColumn.FieldName = "NumCuenta"
-        Me.SecondaryRfcColumn.Name = "Fecha"
-        Me.SecondaryRfcColumn.Visible = True
-        Me.SecondaryRfcColumn.VisibleIndex = 4
+        Me.SecondaryAccountNumberColumn.Caption = "NumCuenta"
+        Me.SecondaryAccountNumberColumn.FieldName = "NumCuenta"
+        Me.SecondaryAccountNumberColumn.Name = "Fecha"
+        Me.SecondaryAccountNumberColumn.Visible = True
+        Me.SecondaryAccountNumberColumn.VisibleIndex = 4
+        '
+        'SecondaryTaxRegistrationColumn
+        '
+        Me.SecondaryTaxRegistrationColumn.Caption = "NumRegIdTrib"
+        Me.SecondaryTaxRegistrationColumn.FieldName = "NumRegIdTrib"
+        Me.SecondaryTaxRegistrationColumn.Name = "Total"
+        Me.SecondaryTaxRegistrationColumn.Visible = True
+        Me.SecondaryTaxRegistrationColumn.VisibleIndex = 5
         '
         'SecondaryTotalColumn
         '
-        Me.SecondaryTotalColumn.Caption = "NumRegIdTrib"
-        Me.SecondaryTotalColumn.FieldName = "NumRegIdTrib"
-        Me.SecondaryTotalColumn.Name = "Total"
+        Me.SecondaryTotalColumn.Caption = "Total"
+        Me.SecondaryTotalColumn.FieldName = "Total"
+        Me.SecondaryTotalColumn.Name = "SecondaryTotalColumn"
         Me.SecondaryTotalColumn.Visible = True
-        Me.SecondaryTotalColumn.VisibleIndex = 5
+        Me.SecondaryTotalColumn.VisibleIndex = 0
         '
-        'SecondaryCheckColumn
+        'SecondaryCancellationStatusColumn
         '
-        Me.SecondaryCheckColumn.Caption = "Total"
-        Me.SecondaryCheckColumn.FieldName = "Total"
-        Me.SecondaryCheckColumn.Name = "SecondaryCheckColumn"
-        Me.SecondaryCheckColumn.Visible = True
-        Me.SecondaryCheckColumn.VisibleIndex = 0
+        Me.SecondaryCancellationStatusColumn.Caption = "EstatusCancelacion"
+        Me.SecondaryCancellationStatusColumn.FieldName = "EstatusCancelacion"
+        Me.SecondaryCancellationStatusColumn.Name = "SecondaryCancellationStatusColumn"
+        Me.SecondaryCancellationStatusColumn.Visible = True
+        Me.SecondaryCancellationStatusColumn.VisibleIndex = 1
         '
-        'SecondaryDateColumn
+        'SecondaryFolioColumn
         '
-        Me.SecondaryDateColumn.Caption = "EstatusCancelacion"
-        Me.SecondaryDateColumn.FieldName = "EstatusCancelacion"
-        Me.SecondaryDateColumn.Name = "SecondaryDateColumn"
-        Me.SecondaryDateColumn.Visible = True
-        Me.SecondaryDateColumn.VisibleIndex = 1
+        Me.SecondaryFolioColumn.Caption = "Folio"
+        Me.SecondaryFolioColumn.FieldName = "Folio"
+        Me.SecondaryFolioColumn.Name = "TotalCancelacion"
+        Me.SecondaryFolioColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Count, "Folio", "#0 Cancelar")})
+        Me.SecondaryFolioColumn.Visible = True
+        Me.SecondaryFolioColumn.VisibleIndex = 6
         '
-        'SecondaryCountColumn
+        'SecondarySubtotalColumn
         '
-        Me.SecondaryCountColumn.Caption = "Folio"
-        Me.SecondaryCountColumn.FieldName = "Folio"
-        Me.SecondaryCountColumn.Name = "TotalCancelacion"
-        Me.SecondaryCountColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Count, "Folio", "#0 Cancelar")})
-        Me.SecondaryCountColumn.Visible = True
-        Me.SecondaryCountColumn.VisibleIndex = 6
-        '
-        'SecondaryStatusColumn
-        '
-        Me.SecondaryStatusColumn.Caption = "SubTotal"
-        Me.SecondaryStatusColumn.FieldName = "SubTotal"
-        Me.SecondaryStatusColumn.Name = "UsuarioElaboro"
-        Me.SecondaryStatusColumn.Visible = True
-        Me.SecondaryStatusColumn.VisibleIndex = 7
+        Me.SecondarySubtotalColumn.Caption = "SubTotal"
+        Me.SecondarySubtotalColumn.FieldName = "SubTotal"
+        Me.SecondarySubtotalColumn.Name = "UsuarioElaboro"
+        Me.SecondarySubtotalColumn.Visible = True
+        Me.SecondarySubtotalColumn.VisibleIndex = 7
         '
         'SecondaryCheckEdit
         '
@@ -713,48 +713,48 @@ Partial NotInheritable Class CancellationForm2
     Friend WithEvents StatusCheckEdit As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
     Friend WithEvents CancellationGrid As DevExpress.XtraGrid.GridControl
     Friend WithEvents CancellationView As DevExpress.XtraGrid.Views.Grid.GridView
-    Friend WithEvents CancellationFolioColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents CancellationDateColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents CancellationRequestDateColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents CancellationUuidColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents CancellationRfcColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents CancellationAmountColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents CancellationReceiverRfcColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents CancellationClientNumberColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents CancellationNameColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents CancellationStatusColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DetailsView As DevExpress.XtraGrid.Views.Grid.GridView
-    Friend WithEvents DetailsFolioColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsUuidColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsTaxRegistrationColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsIssuerColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsReceiverRfcColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsClientNumberColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsIssueDateColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DetailsTotalColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsRfcColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsSerieColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsDateColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsTaxColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsIdColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsCountColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsNameColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsIvaColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsNoteColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsCancelStatusColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsReasonColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsEmailColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsTypeColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsCancellationStatusColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsFolioColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsSubtotalColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsCancellationTotalColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DetailsStatusColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DetailsCheckColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsNoteColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsUuidColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsCertificationDateColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsPacColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsSatCertificateColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsComplementChainColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsStatusDescriptionColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DetailsCancelColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents DetailsCheckEdit As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
-    Friend WithEvents DetailsSelectColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DetailsSeriesColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents SelectCheckEdit As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
     Friend WithEvents MainCheckEdit As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
     Friend WithEvents CancellationLayoutItem As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents SecondaryGrid As DevExpress.XtraGrid.GridControl
     Friend WithEvents SecondaryView As DevExpress.XtraGrid.Views.Grid.GridView
-    Friend WithEvents SecondaryIdColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents SecondaryNameColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents SecondaryRfcColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents SecondaryTotalColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents SecondaryDateColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents SecondaryCountColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents SecondaryStatusColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SecondaryIssuerColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SecondarySeriesColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SecondaryAccountNumberColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SecondaryTaxRegistrationColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SecondaryCancellationStatusColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SecondaryFolioColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SecondarySubtotalColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents SecondaryCheckEdit As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
     Friend WithEvents SecondaryLayoutItem As DevExpress.XtraLayout.LayoutControlItem
-    Friend WithEvents SecondaryCheckColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SecondaryTotalColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents LayoutSplitter As DevExpress.XtraLayout.SplitterItem
 End Class

@@ -34,11 +34,11 @@ Partial Class CancellationMonitorForm
         Me.ResultsGrid = New DevExpress.XtraGrid.GridControl()
         Me.ResultsView = New DevExpress.XtraGrid.Views.Grid.GridView()
         Me.ProjectColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.DateColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.RfcColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.SupplierRfcColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.SupplierColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.ClientColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.TotalColumn = New DevExpress.XtraGrid.Columns.GridColumn()
-        Me.AmountColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.DateColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.ReceptionDateColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.UuidColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.CancelDateColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.ReasonColumn = New DevExpress.XtraGrid.Columns.GridColumn()
@@ -160,7 +160,7 @@ Partial Class CancellationMonitorForm
         '
         'ResultsView
         '
-        Me.ResultsView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.ProjectColumn, Me.DateColumn, Me.RfcColumn, Me.ClientColumn, Me.TotalColumn, Me.AmountColumn, Me.UuidColumn, Me.CancelDateColumn, Me.ReasonColumn, Me.HiddenColumn, Me.StatusColumn})
+        Me.ResultsView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.ProjectColumn, Me.SupplierRfcColumn, Me.SupplierColumn, Me.ClientColumn, Me.DateColumn, Me.ReceptionDateColumn, Me.UuidColumn, Me.CancelDateColumn, Me.ReasonColumn, Me.HiddenColumn, Me.StatusColumn})
         Me.ResultsView.GridControl = Me.ResultsGrid
         Me.ResultsView.Name = "GridView1"
         Me.ResultsView.OptionsBehavior.Editable = False
@@ -183,23 +183,23 @@ Partial Class CancellationMonitorForm
         Me.ProjectColumn.VisibleIndex = 5
         Me.ProjectColumn.Width = 95
         '
-        'DateColumn
+        'SupplierRfcColumn
         '
-        Me.DateColumn.Caption = "RFC"
-        Me.DateColumn.FieldName = "RfcProveedor"
-        Me.DateColumn.Name = "GridColumn2"
-        Me.DateColumn.Visible = True
-        Me.DateColumn.VisibleIndex = 6
-        Me.DateColumn.Width = 94
+        Me.SupplierRfcColumn.Caption = "RFC"
+        Me.SupplierRfcColumn.FieldName = "RfcProveedor"
+        Me.SupplierRfcColumn.Name = "GridColumn2"
+        Me.SupplierRfcColumn.Visible = True
+        Me.SupplierRfcColumn.VisibleIndex = 6
+        Me.SupplierRfcColumn.Width = 94
         '
-        'RfcColumn
+        'SupplierColumn
         '
-        Me.RfcColumn.Caption = "Proveedor"
-        Me.RfcColumn.FieldName = "Proveedor"
-        Me.RfcColumn.Name = "GridColumn5"
-        Me.RfcColumn.Visible = True
-        Me.RfcColumn.VisibleIndex = 3
-        Me.RfcColumn.Width = 82
+        Me.SupplierColumn.Caption = "Proveedor"
+        Me.SupplierColumn.FieldName = "Proveedor"
+        Me.SupplierColumn.Name = "GridColumn5"
+        Me.SupplierColumn.Visible = True
+        Me.SupplierColumn.VisibleIndex = 3
+        Me.SupplierColumn.Width = 82
         '
         'ClientColumn
         '
@@ -210,27 +210,27 @@ Partial Class CancellationMonitorForm
         Me.ClientColumn.VisibleIndex = 4
         Me.ClientColumn.Width = 95
         '
-        'TotalColumn
+        'DateColumn
         '
-        Me.TotalColumn.Caption = "Fecha"
-        Me.TotalColumn.DisplayFormat.FormatString = "g"
-        Me.TotalColumn.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.TotalColumn.FieldName = "Fecha"
-        Me.TotalColumn.Name = "GridColumn8"
-        Me.TotalColumn.Visible = True
-        Me.TotalColumn.VisibleIndex = 2
-        Me.TotalColumn.Width = 93
+        Me.DateColumn.Caption = "Fecha"
+        Me.DateColumn.DisplayFormat.FormatString = "g"
+        Me.DateColumn.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        Me.DateColumn.FieldName = "Fecha"
+        Me.DateColumn.Name = "GridColumn8"
+        Me.DateColumn.Visible = True
+        Me.DateColumn.VisibleIndex = 2
+        Me.DateColumn.Width = 93
         '
-        'AmountColumn
+        'ReceptionDateColumn
         '
-        Me.AmountColumn.Caption = "Recepción"
-        Me.AmountColumn.DisplayFormat.FormatString = "g"
-        Me.AmountColumn.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.AmountColumn.FieldName = "FechaDeRecepcion"
-        Me.AmountColumn.Name = "GridColumn9"
-        Me.AmountColumn.Visible = True
-        Me.AmountColumn.VisibleIndex = 0
-        Me.AmountColumn.Width = 165
+        Me.ReceptionDateColumn.Caption = "Recepción"
+        Me.ReceptionDateColumn.DisplayFormat.FormatString = "g"
+        Me.ReceptionDateColumn.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
+        Me.ReceptionDateColumn.FieldName = "FechaDeRecepcion"
+        Me.ReceptionDateColumn.Name = "GridColumn9"
+        Me.ReceptionDateColumn.Visible = True
+        Me.ReceptionDateColumn.VisibleIndex = 0
+        Me.ReceptionDateColumn.Width = 165
         '
         'UuidColumn
         '
@@ -381,11 +381,11 @@ Partial Class CancellationMonitorForm
     Friend WithEvents ResultsGrid As DevExpress.XtraGrid.GridControl
     Friend WithEvents ResultsView As DevExpress.XtraGrid.Views.Grid.GridView
     Friend WithEvents ProjectColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents DateColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents RfcColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SupplierRfcColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SupplierColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents ClientColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents TotalColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend WithEvents AmountColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DateColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ReceptionDateColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents UuidColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents CancelDateColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents ReasonColumn As DevExpress.XtraGrid.Columns.GridColumn
