@@ -46,11 +46,11 @@ public sealed partial class DigitalizerRibbonForm
 	
 	private GridColumn ColDescripcion;
 	
-	private GridColumn ColOperador;
+	private GridColumn ColFileName;
 	
 	private GridColumn colWasUploaded;
 	
-	private GridColumn ColCreatedDate;
+	private GridColumn ColFileType;
 	
 	private GridColumn ColTimeElapsedTotalTime;
 	
@@ -80,8 +80,8 @@ public sealed partial class DigitalizerRibbonForm
 		this.gridColumn4 = new DevExpress.XtraGrid.Columns.GridColumn();
 		this.Col_FileName = new DevExpress.XtraGrid.Columns.GridColumn();
 		this.ColDescripcion = new DevExpress.XtraGrid.Columns.GridColumn();
-		this.ColOperador = new DevExpress.XtraGrid.Columns.GridColumn();
-		this.ColCreatedDate = new DevExpress.XtraGrid.Columns.GridColumn();
+		this.ColFileName = new DevExpress.XtraGrid.Columns.GridColumn();
+		this.ColFileType = new DevExpress.XtraGrid.Columns.GridColumn();
 		this.colWasUploaded = new DevExpress.XtraGrid.Columns.GridColumn();
 		this.GridColumn5 = new DevExpress.XtraGrid.Columns.GridColumn();
 		this.ColTimeElapsedTotalTime = new DevExpress.XtraGrid.Columns.GridColumn();
@@ -149,8 +149,8 @@ public sealed partial class DigitalizerRibbonForm
 			this.gridColumn4,
 			this.Col_FileName,
 			this.ColDescripcion,
-			this.ColOperador,
-			this.ColCreatedDate,
+			this.ColFileName,
+			this.ColFileType,
 			this.colWasUploaded,
 			this.GridColumn5,
 			this.ColTimeElapsedTotalTime
@@ -224,19 +224,19 @@ public sealed partial class DigitalizerRibbonForm
 		//
 		//GridColumn1
 		//
-		this.ColOperador.Caption = "File Name";
-		this.ColOperador.FieldName = "filename";
-		this.ColOperador.Name = "GridColumn1";
-		this.ColOperador.OptionsColumn.AllowEdit = false;
-		this.ColOperador.Width = 68;
+		this.ColFileName.Caption = "File Name";
+		this.ColFileName.FieldName = "filename";
+		this.ColFileName.Name = "GridColumn1";
+		this.ColFileName.OptionsColumn.AllowEdit = false;
+		this.ColFileName.Width = 68;
 		//
 		//GridColumn2
 		//
-		this.ColCreatedDate.Caption = "filetype";
-		this.ColCreatedDate.FieldName = "filetype";
-		this.ColCreatedDate.Name = "GridColumn2";
-		this.ColCreatedDate.OptionsColumn.AllowEdit = false;
-		this.ColCreatedDate.Width = 46;
+		this.ColFileType.Caption = "filetype";
+		this.ColFileType.FieldName = "filetype";
+		this.ColFileType.Name = "GridColumn2";
+		this.ColFileType.OptionsColumn.AllowEdit = false;
+		this.ColFileType.Width = 46;
 		//
 		//GridColumn3
 		//
