@@ -26,7 +26,7 @@ Partial Class CancelationForm
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(CancelationForm))
         Me.MainPage = New DevExpress.XtraBars.Ribbon.RibbonPage()
         Me.ReportGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
-        Me.CancelButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.SatelliteReportButton = New DevExpress.XtraBars.BarButtonItem()
         Me.ViewXmlButton = New DevExpress.XtraBars.BarButtonItem()
         Me.PlaceholderButton = New DevExpress.XtraBars.BarButtonItem()
         Me.ToolsGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
@@ -89,7 +89,7 @@ Partial Class CancelationForm
         'RibbonControl
         '
         Me.RibbonControl.ExpandCollapseItem.Id = 0
-        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.ReservedItem, Me.ExportButton, Me.FindButton, Me.CancelButton, Me.ViewXmlButton, Me.AboutButton, Me.PlaceholderButton})
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.ReservedItem, Me.ExportButton, Me.FindButton, Me.SatelliteReportButton, Me.ViewXmlButton, Me.AboutButton, Me.PlaceholderButton})
         Me.RibbonControl.MaxItemId = 17
         Me.RibbonControl.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.MainPage})
         Me.RibbonControl.Size = New System.Drawing.Size(790, 130)
@@ -118,18 +118,18 @@ Partial Class CancelationForm
         '
         'ReportGroup
         '
-        Me.ReportGroup.ItemLinks.Add(Me.CancelButton)
+        Me.ReportGroup.ItemLinks.Add(Me.SatelliteReportButton)
         Me.ReportGroup.ItemLinks.Add(Me.ViewXmlButton)
         Me.ReportGroup.ItemLinks.Add(Me.PlaceholderButton)
         Me.ReportGroup.Name = "ReportGroup"
         Me.ReportGroup.Text = "Informacion"
         '
-        'CancelButton
+        'SatelliteReportButton
         '
-        Me.CancelButton.Caption = "Consultar Satelite"
-        Me.CancelButton.Id = 13
-        Me.CancelButton.ImageOptions.LargeImage = UiResources.GetBitmapFour()
-        Me.CancelButton.Name = "CancelButton"
+        Me.SatelliteReportButton.Caption = "Consultar Satelite"
+        Me.SatelliteReportButton.Id = 13
+        Me.SatelliteReportButton.ImageOptions.LargeImage = UiResources.GetBitmapFour()
+        Me.SatelliteReportButton.Name = "SatelliteReportButton"
         '
         'ViewXmlButton
         '
@@ -588,7 +588,7 @@ Partial Class CancelationForm
     Friend WithEvents ReceiverColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents ReceiverRfcColumn As DevExpress.XtraGrid.Columns.GridColumn
     Friend WithEvents ResultColumn As DevExpress.XtraGrid.Columns.GridColumn
-    Friend Shadows WithEvents CancelButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SatelliteReportButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents ViewXmlButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents ReportGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents ReasonColumn As DevExpress.XtraGrid.Columns.GridColumn

@@ -351,7 +351,7 @@ Public NotInheritable Class CancelationForm
         End Try
     End Sub
 
-    Private Sub CancelButton_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles CancelButton.ItemClick
+    Private Sub SatelliteReportButton_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles SatelliteReportButton.ItemClick
         Dim _splashManager As New DevExpress.XtraSplashScreen.SplashScreenManager(Me, GetType(WaitForm1), True, False)
 
         Try

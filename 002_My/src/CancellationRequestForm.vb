@@ -121,11 +121,11 @@ Public NotInheritable Class CancellationRequestForm
         End Try
     End Sub
 
-    Private Sub HandleBtnMotivoCancelacion(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles ExitItem.ItemClick
+    Private Sub ExitItem_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles ExitItem.ItemClick
         Me.Close()
     End Sub
 
-    Private Sub HandleBtnBaseDatosSalir(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles CancelItem.ItemClick
+    Private Sub CancelItem_ItemClick(ByVal sender As Object, ByVal e As ItemClickEventArgs) Handles CancelItem.ItemClick
         Try
             Dim cs = ReferenceEdit.Text
             Dim xm = NoteBox.Text
