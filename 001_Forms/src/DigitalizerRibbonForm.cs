@@ -195,7 +195,7 @@ public sealed partial class DigitalizerRibbonForm : LORVAVEX.MINETRA.WinForms.eB
 		objRM_ProcessForm.SetBookId(this.m_objCLS_DigitalizadorBL.BookId);
         objRM_ProcessForm.SetArticleType(this.GetArticleType());
         objRM_ProcessForm.SetRfc(this.GetRfc());
-        ((Form)objRM_ProcessForm).ShowDialog();
+        objRM_ProcessForm.ShowDialog();
         // This runs only after the modal dialog has closed, so the job never restarts while the
         // dialog is open.
         this.m_objCLS_DigitalizadorBL.Start();
