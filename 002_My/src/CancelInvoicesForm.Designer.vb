@@ -120,7 +120,7 @@ Partial Class CancelInvoicesForm
         '
         Me.MainView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.IssuerNameColumn, Me.ReceiverRfcColumn, Me.SeriesColumn, Me.FolioColumn, Me.IssueDateColumn, Me.IssuerRfcColumn, Me.TotalColumn, Me.UuidColumn, Me.CancelledColumn, Me.ObservationsColumn, Me.StatusColumn, Me.CancelableColumn, Me.CancellationStatusColumn})
         Me.MainView.GridControl = Me.MainGrid
-        Me.MainView.GroupSummary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Count, "Total", Nothing, "{0}"), New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Count, "Total", Me.TotalColumn, "Total = {0:N2}")})
+        Me.MainView.GroupSummary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Count, "Total", Nothing, "{0}"), New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Sum, "Total", Me.TotalColumn, "Total = {0:N2}")})
         Me.MainView.Name = "MainView"
         Me.MainView.OptionsBehavior.Editable = False
         Me.MainView.OptionsBehavior.ReadOnly = True
@@ -202,7 +202,7 @@ Partial Class CancelInvoicesForm
         Me.TotalColumn.Caption = "Total"
         Me.TotalColumn.FieldName = "Total"
         Me.TotalColumn.Name = "GridColumn11"
-        Me.TotalColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Count, "Total", "Total = {0:N2}")})
+        Me.TotalColumn.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Sum, "Total", "Total = {0:N2}")})
         Me.TotalColumn.Visible = True
         Me.TotalColumn.VisibleIndex = 7
         '
