@@ -47,7 +47,7 @@ Friend NotInheritable Class CancelaApplication
                 If ([GLOBAL].gUsuario Is Nothing OrElse [GLOBAL].gUsuario.Login.Trim = String.Empty) AndAlso e.CommandLine.Count > 0 Then
                     ' Command-line arguments are read in order: login, password, menu option, then
                     ' that option's parameters.
-                    If Classes.CLS_USUARIO.ExistUsuario_(e.CommandLine(0), e.CommandLine(1)) Then
+                    If Classes.CLS_USUARIO.ExistUsuario_(e.CommandLine(0), If(e.CommandLine.Count > 1, e.CommandLine(1), String.Empty)) Then
                         [GLOBAL].gUsuario = Classes.CLS_USUARIO.GetUsuaurioByLogin_(e.CommandLine(0))
                     Else
                         MessageBox.Show([GLOBAL].Resource.msg_usuario_incorrecto, [GLOBAL].Resource.msg_Info_de_Acceso, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -72,8 +72,9 @@ Friend NotInheritable Class CancelaApplication
                 End
             End If
         Catch ex As Exception
-            ' Startup is not cancelled after this message, so the main window still opens.
+            ' Startup is cancelled after this message, so the main window does not open.
             MessageBox.Show(String.Format([GLOBAL].Resource.msg_data_error, ex.TargetSite.Name, ex.Message))
+            e.Cancel = True
         End Try
     End Sub
 
