@@ -262,9 +262,10 @@ Public NotInheritable Class CancelationConfigForm2
         If bEnableEvents Then
             bEnableEvents = False
             Cursor = Cursors.WaitCursor
+            Dim objFrm As SmtpSettingsForm = Nothing
             Try
                 MyBase.SetProgramMessage("Conectando con el correo de administrador")
-                Dim objFrm As New SmtpSettingsForm
+                objFrm = New SmtpSettingsForm
 
                 objFrm.SetSenderInfo(New CLS_EmailSenderInfo)
                 Dim objEmailSender As CLS_EmailSenderInfo = objFrm.GetSenderInfo()
@@ -291,6 +292,7 @@ Public NotInheritable Class CancelationConfigForm2
             Catch ex As Exception
                 MessageBox.Show($"Ha ocurrido un error al tratar de obtener los datos del correo.{vbNewLine}{vbNewLine}Detalle: {ex.Message}", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Finally
+                If objFrm IsNot Nothing Then objFrm.Dispose()
                 MyBase.SetProgramMessage(String.Empty)
                 Cursor = Cursors.Default
                 bEnableEvents = True
