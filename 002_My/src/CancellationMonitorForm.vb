@@ -384,7 +384,7 @@ Partial Public NotInheritable Class CancellationMonitorForm
             LogListView.Items.Add(message)
             LogListView.EnsureVisible(LogListView.Items.Count - 1)
 
-            IO.File.AppendAllText(_failedLogPath, message)
+            IO.File.AppendAllText(_failedLogPath, message & Environment.NewLine)
 
         Catch ex As Exception
 
@@ -747,7 +747,9 @@ Partial Public NotInheritable Class CancellationMonitorForm
                         Try
 
                             'Cambiar contexto al proyecto
-                            ConfigureProject(primaryObjProject.ProjectId)
+                            If Not ConfigureProject(primaryObjProject.ProjectId) Then
+                                Throw New Exception("No se pudo configurar el proyecto.")
+                            End If
 
                             'Buscar información financiera del proyecto
                             Dim CompaniaInfo = (New CLS_CompaniaBAL).GetCompaniaInfo
@@ -788,7 +790,7 @@ Partial Public NotInheritable Class CancellationMonitorForm
                     Next
 
                     If Not _HasAttempsClient Then
-                        _HasAttempsClient = False
+                        _AttempsClient = 0
                     End If
 
                     ' This is written even when some projects failed, so the next daily hour or
@@ -842,7 +844,9 @@ Partial Public NotInheritable Class CancellationMonitorForm
                         Try
 
                             'Cambiar contexto al proyecto
-                            ConfigureProject(primaryObjProject.ProjectId)
+                            If Not ConfigureProject(primaryObjProject.ProjectId) Then
+                                Throw New Exception("No se pudo configurar el proyecto.")
+                            End If
 
                             'Buscar información financiera del proyecto
                             Dim CompaniaInfo = (New CLS_CompaniaBAL).GetCompaniaInfo
@@ -892,7 +896,7 @@ Partial Public NotInheritable Class CancellationMonitorForm
                     Next
 
                     If Not _HasAttempsSupplier Then
-                        _HasAttempsSupplier = False
+                        _AttempsSupplier = 0
                     End If
 
                     SetLastCheckedDateFromFileSupplier(Now)
@@ -923,7 +927,9 @@ Partial Public NotInheritable Class CancellationMonitorForm
                     Try
 
                         'Cambiar contexto al proyecto
-                        ConfigureProject(primaryObjProject.ProjectId)
+                        If Not ConfigureProject(primaryObjProject.ProjectId) Then
+                            Throw New Exception("No se pudo configurar el proyecto.")
+                        End If
 
                         SetVar(VERSION_INFO, True)
                         ' If a project's phase failed before its list was added, the dictionary

@@ -161,6 +161,8 @@ Public Class PantallasCancelacionTests
         Assert.Single(Correos(uuid), Function(m) m.<Asunto>.Value.Length > 0 AndAlso m.<Para>.<Direccion>.Value = "admin@lorvavex.local")
         Dim libro As XElement = Correos(admin).Single
         Assert.Equal("Notificación de cancelación", libro.<Asunto>.Value)
+        Dim historial As String = Path.Combine(Environment.CurrentDirectory, "HistorialCancelacionComprobantes", "CancelacionHistorial_" & Now.ToString(FORMAT_FECHA_HOY))
+        Assert.Contains(File.ReadAllLines(historial), Function(l) Text.RegularExpressions.Regex.IsMatch(l, "^\[[^\]]+\] - Buscando respuestas de cancelación de comprobantes: RFC \[" & Compania & "\]\. \[Versión [^\]]+\]$"))
     End Sub
 
     ''' <summary>(7) CancelationForm (modo 0) lista las facturas emitidas del año, sin las solicitudes de proveedores, y guarda el estado que el SAT da a las que no lo tienen.</summary>
