@@ -69,6 +69,7 @@ Public NotInheritable Class MainForm
                 ' This close covers the success path. On error, Catch has already closed the form
                 ' and the check skips it.
                 If MySplashScreenManager.IsSplashFormVisible Then MySplashScreenManager.CloseWaitForm()
+                MySplashScreenManager.Dispose()
                 Me.SetProgramMessage(String.Empty)
                 Me.Cursor = Cursors.Default
                 Me.bEnableEvents = True
