@@ -80,6 +80,7 @@ Public NotInheritable Class SmtpSettingsForm
 
         Finally
             If splashMgr.IsSplashFormVisible Then splashMgr.CloseWaitForm()
+            splashMgr.Dispose()
             SetProgramMessage(String.Empty)
             Cursor = Cursors.Default
             bEnableEvents = True
