@@ -365,7 +365,7 @@ Public Class CLS_ChkValidaNet
                     newInfo = New CoreFoundation.Estuder.EntityObjects.CLS_RibbonConfigurationInfo
 
                     ' GetValue(0) throws when no option has this label, and the catch below then
-                    ' only shows a message. Columns 0 and 1 are read as the option id and name.
+                    ' rethrows it. Columns 0 and 1 are read as the option id and name.
                     Dim Rows2 As DataRow = TableOpcionesMenu.Select(String.Format("Opcion = '{0}'", OpcionMenu)).GetValue(0)
                     Dim menuId As Integer
                     Dim menuName As String
@@ -385,10 +385,10 @@ Public Class CLS_ChkValidaNet
                 Next
             End If
         Catch ex As Exception
-            ' Errors are shown and swallowed, not rethrown. Once the parent row is stored, the
-            ' check above skips the whole block on later runs, so children missing after a failed
-            ' run are not added again.
-            MessageBox.Show(ex.Message, "Informacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            ' Errors are rethrown so the caller rolls back the whole set-up. Once the parent row
+            ' is stored, the check above skips the whole block on later runs, so the ribbon must
+            ' not be committed partially.
+            Throw New Exception(String.Format("VerifyValidaNetRibbon: {0}", ex.Message))
         End Try
     End Sub
 
