@@ -88,7 +88,7 @@ Partial Public Class InvoiceValidationForm
                         ui = False
                     End If
 
-                    SplashScreenManager1.SetWaitFormCaption("Removiendo Estatus {0}")
+                    SplashScreenManager1.SetWaitFormCaption(String.Format("Removiendo Estatus {0}", FolioSeries))
                     SplashScreenManager1.SetWaitFormDescription(String.Format("Removido {0} de {1}", iCont + 1, TempGridCheckMarksSelection.SelectedCount))
 
                 Next
@@ -110,12 +110,13 @@ Partial Public Class InvoiceValidationForm
     End Sub
 
     Private Sub CbbBarButtonItem_ItemClick(sender As Object, e As ItemClickEventArgs) Handles CbbBarButtonItem.ItemClick
-        Dim frmCbbImport As New ReceivedCbbImportForm
+        Using frmCbbImport As New ReceivedCbbImportForm
         Try
             frmCbbImport.ShowDialog(Me)
         Catch ex As Exception
             MessageBox.Show(String.Format("CbbBarButtonItem_ItemClick: {0}", ex.Message))
         End Try
+        End Using
     End Sub
 
     Private Sub SearchBarButtonItem1_ItemClick(sender As Object, e As ItemClickEventArgs) Handles SearchBarButtonItem1.ItemClick
@@ -176,6 +177,8 @@ Partial Public Class InvoiceValidationForm
 
         Dim IsCancelSat As Boolean = False
         Dim IscancelPrevio As Boolean = False
+
+        If Not bEnableEvents Then Exit Sub
 
         Try
 
@@ -426,7 +429,7 @@ Partial Public Class InvoiceValidationForm
                         Dim adjuntarPdfCrFK As Boolean = True
                         ' Answering No skips every save below. The file name is still reset
                         ' afterwards.
-                        If Not String.IsNullOrEmpty(oOperacionInfo.PDFFile) Then
+                        If oOperacionInfo IsNot Nothing AndAlso Not String.IsNullOrEmpty(oOperacionInfo.PDFFile) Then
                             If MessageBox.Show("La factura seleccionada ya tiene un archivo pdf. ¿Desea reemplazarlo?", "Pregunta",
                                                 MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                                 adjuntarPdfCrFK = False
