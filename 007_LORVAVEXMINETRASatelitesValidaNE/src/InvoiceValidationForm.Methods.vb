@@ -396,6 +396,7 @@ Partial Public Class InvoiceValidationForm
                 TempGridCheckMarksSelection.ClearSelection()
             End Try
         End If
+        CambiarEstatusPagado = huboPagadosCorrectos
     End Function
 
     ''' <summary>
