@@ -59,6 +59,11 @@ Partial Public Class InvoiceValidationForm
                             dt = busComp.GetComprobantesTable3("eFact_ReceivedCFD", sYear, iMes)
                         End If
                     End If
+
+                    If dt Is Nothing Then
+                        MessageBox.Show("No se encontró la configuración general", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        Exit Sub
+                    End If
                 End If
 
 
@@ -75,6 +80,11 @@ Partial Public Class InvoiceValidationForm
 
                     If Buq_User_Fechas.FHAINIBarEditItem.DateTime > Buq_User_Fechas.FHAFINBarEditItem.DateTime Then
                         MessageBox.Show("Es requerido un rango de fechas valido para realizar la busqueda")
+                        Exit Sub
+                    End If
+
+                    If Buq_User_Fechas.UsrTextEdit.GetSelectedDataRow() Is Nothing Then
+                        MessageBox.Show("Seleccione un usuario para realizar la busqueda")
                         Exit Sub
                     End If
 
@@ -132,7 +142,7 @@ Partial Public Class InvoiceValidationForm
                 Dim pc As Object = New DataRelation("Pagos", dt.Columns("UUID"), _paymentsTable.Columns("UUID"), False)
                 ds.Relations.Add(pc)
 
-                GridControl3.DataSource = ds.Tables("Compr")
+                GridControl3.DataSource = New DataView(ds.Tables("Compr"), dtView.RowFilter, dtView.Sort, DataViewRowState.CurrentRows)
 
                 GridViewFacRec.OptionsView.ColumnAutoWidth = False
 
@@ -217,7 +227,7 @@ Partial Public Class InvoiceValidationForm
                     pro = licenseService.GetProject(IdGuardataProject)
                 End If
 
-                ConnectionString = SqlHelper.BuildSQLConnectionString(pro.EbookServer, pro.EbookUser, pro.EbookPassword, pro.EbookDatabase)
+                If Not (pro Is Nothing) Then ConnectionString = SqlHelper.BuildSQLConnectionString(pro.EbookServer, pro.EbookUser, pro.EbookPassword, pro.EbookDatabase)
 
                 Dim xImportar As New CLS_Interface2Guardata
                 If Not (pro Is Nothing) AndAlso pro.Id > 0 Then

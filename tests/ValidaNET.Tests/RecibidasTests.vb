@@ -50,7 +50,7 @@ Public Class RecibidasTests
     <Fact>
     Public Sub Lista_BuscaElMesConSusPagos()
         Using frm As InvoiceValidationForm = Abrir(Of InvoiceValidationForm)()
-            Dim Facturas As DataTable = CType(frm.GridControl3.DataSource, DataTable)
+            Dim Facturas As DataTable = CType(frm.GridControl3.DataSource, DataView).Table
             Assert.Equal(2, Facturas.Select(String.Format("UUID IN ('{0}', '{1}', '{2}')", Pue, Ppd, Pago)).Length)
             Dim Pagos As DataRow() = Facturas.Select(String.Format("UUID = '{0}'", Ppd))(0).GetChildRows("Pagos")
             Assert.Equal(Pago, CStr(Pagos.Single()("PUUID")))
@@ -67,7 +67,7 @@ Public Class RecibidasTests
         File.WriteAllText(Archivo, Cfdi(Nuevo, "9", 500, "PUE", "I", ""))
         Using frm As InvoiceValidationForm = Abrir(Of InvoiceValidationForm)()
             frm.ImportCFDBarButtonItem.PerformClick()
-            Assert.Single(CType(frm.GridControl3.DataSource, DataTable).Select(String.Format("UUID = '{0}'", Nuevo)))
+            Assert.Single(CType(frm.GridControl3.DataSource, DataView).Table.Select(String.Format("UUID = '{0}'", Nuevo)))
         End Using
     End Sub
 
@@ -112,7 +112,7 @@ Public Class RecibidasTests
             Buscar(frm) : Marcar(frm.GridControl3, Pue)
             Estatus("Remover Estatus").PerformClick()
             Assert.Equal({False, 0}, {CBool(Dato("IsPaid", Pue)), CInt(Dato("EstadoPagado", Pue))})
-            Assert.IsType(Of DBNull)(CType(frm.GridControl3.DataSource, DataTable).Select(String.Format("UUID = '{0}'", Pue))(0)("IMAGE"))
+            Assert.IsType(Of DBNull)(CType(frm.GridControl3.DataSource, DataView).Table.Select(String.Format("UUID = '{0}'", Pue))(0)("IMAGE"))
         End Using
     End Sub
 
@@ -161,7 +161,7 @@ Public Class RecibidasTests
             frm.AdjuntarPDFBarButtonItem.PerformClick()
             Assert.Contains(Textos, Function(t) t.Contains("ha sido adjuntado correctamente"))
             Buscar(frm)
-            Assert.True(CBool(CType(frm.GridControl3.DataSource, DataTable).Select(String.Format("UUID = '{0}'", Pue))(0)("HASATTACHMENT")))
+            Assert.True(CBool(CType(frm.GridControl3.DataSource, DataView).Table.Select(String.Format("UUID = '{0}'", Pue))(0)("HASATTACHMENT")))
         End Using
         Assert.IsType(Of DBNull)(Dato("Iva", Pue))
         Assert.Equal("factura_" & Pue & ".pdf", New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_FileFieldAttachmentBAL().GetFileName(
@@ -192,7 +192,7 @@ Public Class RecibidasTests
                          Marcar(frm.GridControl3, Pue, Ppd)
                          frm.Sent2GuardataBarButtonItem.PerformClick()
                          Buscar(frm)
-                         Enviada = CType(frm.GridControl3.DataSource, DataTable).Select(String.Format("UUID = '{0}'", Pue))(0)("IsInGuardata")
+                         Enviada = CType(frm.GridControl3.DataSource, DataView).Table.Select(String.Format("UUID = '{0}'", Pue))(0)("IsInGuardata")
                      End Using
                  End Sub, False)
         Assert.Equal(2L, CLng(SqlHelperGuardata("SELECT COUNT(*) FROM gMaestra WHERE UUID IN (@p0, @p1) AND Origen = 'Proveedores'", Pue, Ppd)))
