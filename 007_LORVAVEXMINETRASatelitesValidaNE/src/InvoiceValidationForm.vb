@@ -60,6 +60,7 @@ Partial Public Class InvoiceValidationForm
 
                         ' The saved layout is restored after the image columns are created, so it
                         ' can position and size them too.
+                        Me.GridViewFacRec.BestFitColumns()
                         InvoiceFunctions.RestoreDevexpressLayout(Me, Me.GridViewFacRec)
 
                         Dim businesslayer As New CLS_GeneralConfigBAL
@@ -75,8 +76,9 @@ Partial Public Class InvoiceValidationForm
                             GridViewFacRec.Columns("HASATTACHMENT").Visible = True
                         End If
 
+                    Else
+                        Me.GridViewFacRec.BestFitColumns()
                     End If
-                    Me.GridViewFacRec.BestFitColumns()
                     Dim CLS_Estatus As New ClS_EstatusPagadoBAL
                     dtEstados = CLS_Estatus.GetEstadosPagado
 
@@ -200,8 +202,10 @@ Partial Public Class InvoiceValidationForm
                     Else
                         CLS_FacturaPreview.ShowPreviewPDF(com_Info, False)
                     End If
-                Else
+                ElseIf com_Info IsNot Nothing Then
                     CLS_FacturaPreview.ShowPreviewCBB(com_Info)
+                Else
+                    Throw New Exception("No se encontró el comprobante seleccionado.")
                 End If
 
             End If
