@@ -36,7 +36,7 @@ Partial Class MyApplication
             If gUsuario Is Nothing OrElse gUsuario.Login.Trim = "" Then
 
                 If e.CommandLine.Count > 0 Then
-                    If CLS_USUARIO.ExistUsuario_(e.CommandLine(0), e.CommandLine(1)) Then
+                    If CLS_USUARIO.ExistUsuario_(e.CommandLine(0), If(e.CommandLine.Count > 1, e.CommandLine(1), "")) Then
                         gUsuario = CLS_USUARIO.GetUsuaurioByLogin_(e.CommandLine(0))
                     Else
                         MessageBox.Show("No existe el usuario", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -138,10 +138,18 @@ Partial Class MyApplication
                         PerformSendCFD2Customer(Nothing)
                         End
                     Case "MFR"
-                        PerformPreviewDataFactRecibidas(e.CommandLine.Item(3))
+                        If e.CommandLine.Count > 3 Then
+                            PerformPreviewDataFactRecibidas(e.CommandLine.Item(3))
+                        Else
+                            MessageBox.Show("Falta parámetro", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        End If
                         End
                     Case "VFR"
-                        VerXMLFact(e.CommandLine.Item(3))
+                        If e.CommandLine.Count > 3 Then
+                            VerXMLFact(e.CommandLine.Item(3))
+                        Else
+                            MessageBox.Show("Falta parámetro", "Información", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        End If
                         End
                     Case "61"
                         PerformImportCfd(Nothing)
