@@ -224,8 +224,9 @@ Public Class ReceivedCbbImportForm
             comprobanteInfo.Iva = Val(txtIva.Text.Replace(",", ""))
             comprobanteInfo.IvaRetenido = Val(txtIvaRetenido.Text.Replace(",", ""))
             comprobanteInfo.IsrRetenido = Val(txtIsrRetenido.Text.Replace(",", ""))
-            ' Total is taken from the displayed text, not recomputed, so it only reflects the last
-            ' LostFocus recalculation.
+            ' Total is recalculated from the current amounts before being read from the displayed
+            ' text.
+            CalculateTotalAmount()
             comprobanteInfo.Total = Val(txtTotal.Text.Replace("$", "").Replace(",", ""))
             ' The rate items are " 0%", "11%" and "16%", so removing "%" leaves 0, 11 or 16.
             comprobanteInfo.TasaIVA = Val(cmbTasaIva.Text.Replace("%", ""))

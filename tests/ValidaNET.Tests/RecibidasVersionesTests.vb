@@ -206,7 +206,6 @@ Public Class RecibidasVersionesTests
                 frm.dtpFecha.DateTime = New Date(2024, 2, 12)
                 frm.txtSerie.Text = "CBB" : frm.txtFolio.Text = Folio
                 frm.txtSubtotal.Text = "1,000.00" : frm.txtIva.Text = "160"
-                GetType(ReceivedCbbImportForm).GetMethod("CalculateTotalAmount", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
                 frm.txtArchivo.Text = Archivo
                 frm.GuardarBarButtonItem.PerformClick()
                 Application.DoEvents()
