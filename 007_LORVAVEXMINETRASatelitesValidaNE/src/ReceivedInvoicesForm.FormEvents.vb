@@ -87,7 +87,9 @@ Partial Public Class ReceivedInvoicesForm
     ''' depends on that setup having reached its creation.
     ''' </summary>
     Private Sub xFEC630011_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        InvoiceFunctions.SaveDevexpressLayout(Me, GridView1)
+        If InvoiceFunctions IsNot Nothing Then
+            InvoiceFunctions.SaveDevexpressLayout(Me, GridView1)
+        End If
     End Sub
 
     Private Sub ExportBarButtonItem_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles ExportBarButtonItem.ItemClick
