@@ -435,7 +435,7 @@ Partial Public Class ReceivedInvoicesForm
                                 For ixx = 0 To rows_pagos.Count - 1
 
                                     Dim es_cancel_pagos As Boolean = True
-                                    Dim estadoSatEsCancelada_pagos As Boolean = True
+                                    Dim estadoSatEsCancelada_pagos As Boolean = False
 
                                     Dim UUIDPago = rows_pagos(ixx)("PUUID").ToString()
                                     VComp_pagos = Business.GetComprobante(UUIDPago)
@@ -454,7 +454,7 @@ Partial Public Class ReceivedInvoicesForm
                                         VComp_pagos.EstatusSAT = estado_SatPagos
 
                                         If estado_SatPagos = "VIGENTE" Or estado_SatPagos = "CANCELADO" Then
-
+                                            estadoSatEsCancelada_pagos = True
                                             If estado_SatPagos = "VIGENTE" Then es_cancel_pagos = True
                                             If estado_SatPagos = "CANCELADO" Then es_cancel_pagos = False
                                         End If
