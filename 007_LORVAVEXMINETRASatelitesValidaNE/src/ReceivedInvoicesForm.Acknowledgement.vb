@@ -209,7 +209,7 @@ Partial Public Class ReceivedInvoicesForm
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show($"No se completó el envío de acuses: {ex.Message}", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
