@@ -137,7 +137,9 @@ Partial Public Class ReceivedInvoicesForm2
                 Comprobante.ComprobanteBookId = BookID
                 Comprobante.FolioSeries = Serie
                 Comprobante = m.GetComprobante(Comprobante)
-                If Comprobante IsNot Nothing AndAlso Comprobante.Version <> "CBB" Then
+                If Comprobante Is Nothing Then
+                    MessageBox.Show("No se encontró la Factura seleccionada.", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                ElseIf Comprobante.Version <> "CBB" Then
                     ' The series is replaced with "Recibidas" only after the lookup, which used
                     ' the row's real series. The preview receives this label instead.
                     Comprobante.FolioSeries = ("Recibidas")
@@ -193,8 +195,9 @@ Partial Public Class ReceivedInvoicesForm2
 
                 ' Documents with the "CBB" version have no XML view, only this message.
                 If Comprobante.Version <> "CBB" Then
-                    Dim xfec750010frm = New xFEC750010(Comprobante)
-                    xfec750010frm.ShowDialog(Me)
+                    Using xfec750010frm = New xFEC750010(Comprobante)
+                        xfec750010frm.ShowDialog(Me)
+                    End Using
                 Else
                     MessageBox.Show("El Documento seleccionado pertenece al esquema CBB.", "Presione el botón para continuar", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
