@@ -213,6 +213,8 @@ Partial Public Class ReceivedInvoicesForm2
                     Me.GridView1.Columns(0).Fixed = FixedStyle.Left
                 End If
 
+            Else
+                Me.GridControl1.DataSource = Nothing
             End If
 
         Catch ex As Exception
