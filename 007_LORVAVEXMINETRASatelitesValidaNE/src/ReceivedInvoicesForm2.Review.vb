@@ -83,6 +83,8 @@ Partial Public Class ReceivedInvoicesForm2
             vFormHelper.ShowDialog(Me)
         Catch ex As Exception
             MessageBox.Show($"CbbBarButtonItem_ItemClick: {ex.Message}")
+        Finally
+            vFormHelper.Dispose()
         End Try
     End Sub
 
@@ -202,21 +204,21 @@ Partial Public Class ReceivedInvoicesForm2
                             bSelect = 1
 
                             'Consumo del Servicio de SAT para conocer el Estatus del Comprobante
-                            Dim total = vComprobanteInfo.CFDXML.ToLower().Replace(vbNewLine, " ")
+                            Dim total = vComprobanteInfo.CFDXML.ToLower().Replace(vbNewLine, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                             ' The amount is read from the stored XML text. It is lowercased so
                             ' "Total" also matches, and the leading space keeps "subtotal"
                             ' from matching. The value runs up to the next quote. Example: ...
                             ' total="1160.00" ... gives "1160.00" and then 1160.00. The XML
-                            ' must contain ' total="' followed by at least 50 more characters,
+                            ' must contain ' total="' followed by a closing quote,
                             ' or Substring or CDec throws and the outer Catch ends the whole
                             ' batch.
-                            Dim valortotal = total.Substring(total.IndexOf(" total=""") + 8, 50)
+                            Dim valortotal = total.Substring(total.IndexOf(" total=""") + 8)
                             Dim ValorTotalDec = CDec(valortotal.Substring(0, valortotal.IndexOf("""")))
                             Dim vEstatusSAT As String = vComprobanteBL.EstatusAnteSAT(vComprobanteInfo.EmisorRFC.ToString, vComprobanteInfo.ReceptorRfc.ToString, ValorTotalDec, vComprobanteInfo.UUID)
 
                             vComprobanteInfo.EstatusSAT = vEstatusSAT
-                            ' Any status other than VIGENTE or CANCELADO leaves bValido True,
-                            ' so the invoice is saved as not cancelled.
+                            ' Any status other than VIGENTE or CANCELADO clears bSelect,
+                            ' so the invoice is not saved and is counted as not found.
                             If vEstatusSAT = "VIGENTE" Or vEstatusSAT = "CANCELADO" Then
                                 If vEstatusSAT = "VIGENTE" Then
                                     bValido = True
@@ -224,6 +226,8 @@ Partial Public Class ReceivedInvoicesForm2
                                 If vEstatusSAT = "CANCELADO" Then
                                     bValido = False
                                 End If
+                            Else
+                                bSelect = 0
                             End If
 
                             If bSelect <> 0 Then
@@ -352,10 +356,10 @@ Partial Public Class ReceivedInvoicesForm2
 
                         Dim vOperacionBL As New CLS_OperacionBAL
                         Dim vOperacionInfo As New CLS_OperacionInfo
-                        vOperacionInfo = vOperacionBL.GetOperacionByComprobante(vSerieInfo, vComprobanteInfo1.OperationBookId, vComprobanteInfo1.OperationId)
+                        vOperacionInfo = If(vComprobanteInfo1 Is Nothing, Nothing, vOperacionBL.GetOperacionByComprobante(vSerieInfo, vComprobanteInfo1.OperationBookId, vComprobanteInfo1.OperationId))
                         Dim bContinuaRegistro As Boolean = True
 
-                        If Not String.IsNullOrEmpty(vOperacionInfo.PDFFile) Then
+                        If vOperacionInfo IsNot Nothing AndAlso Not String.IsNullOrEmpty(vOperacionInfo.PDFFile) Then
 
                             ' Answering No keeps the existing PDF; nothing below is saved.
                             If MessageBox.Show("La factura seleccionada ya tiene un archivo pdf. ¿Desea reemplazarlo?", "Pregunta", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
@@ -405,8 +409,8 @@ Partial Public Class ReceivedInvoicesForm2
     End Sub
 
     Private Sub btnValidacionInterna_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnValidacionInterna.ItemClick
-        ' Each row has its own Try block, so one failed row neither stops the others nor shows
-        ' an error.
+        ' Each row has its own Try block, so one failed row does not stop the others; its
+        ' error is shown.
         If TempGridCheckMarksSelection.SelectedCount > 0 Then
             For i As Integer = 0 To TempGridCheckMarksSelection.SelectedCount - 1
                 Try
@@ -419,6 +423,7 @@ Partial Public Class ReceivedInvoicesForm2
                     TryCast(TempGridCheckMarksSelection.GetSelectedRow(i), DataRowView).Item("ValInterna") = IIf(TryCast(TempGridCheckMarksSelection.GetSelectedRow(i), DataRowView).Item("ValInterna") = 1, 0, 1)
 
                 Catch ex As Exception
+                    MessageBox.Show("btnValidacionInterna_ItemClick: " & ex.Message)
 
                 End Try
             Next
@@ -436,7 +441,7 @@ Partial Public Class ReceivedInvoicesForm2
             Try
                 Dim vvComentario As String = ""
                 ' The prompt opens empty. On OK the grid's Observaciones cell is replaced with
-                ' the entered text; on Cancel nothing changes. Errors are not reported.
+                ' the entered text; on Cancel nothing changes. Errors are shown in a message.
                 If CLS_Prompt.Show("Comentario", "Comentario", vvComentario) = DialogResult.OK Then
                     Dim vcomprobanteBAL As New CLS_ComprobanteBAL
                     vcomprobanteBAL.ConnectionString = CONFIG.SystemConnectionString
@@ -445,6 +450,7 @@ Partial Public Class ReceivedInvoicesForm2
                     CType(TempGridCheckMarksSelection.GetSelectedRow(0), DataRowView).Item("Observaciones") = vvComentario
                 End If
             Catch ex As Exception
+                MessageBox.Show("btnComentarios_ItemClick: " & ex.Message)
 
             End Try
         End If

@@ -43,6 +43,15 @@ Public Class RecibidasVersionesTests
         End Using
         Assert.Equal({True, True, False}, {CBool(RecibidasTests.Dato("IsCancelled", R.Pue)), CBool(RecibidasTests.Dato("IsCancelledSAT", R.Pue)), CBool(RecibidasTests.Dato("IsCancelled", R.Ppd))})
         Assert.Contains(R.Textos, Function(t) t.StartsWith("El proceso de validación ha finalizado, se encontraron: " & vbCrLf & "1 comprobantes cancelados en SAT." & vbCrLf & "0 comprobantes cancelados en el Sistema."))
+        ' Un XML con saltos de línea LF y una cancelada que el SAT ya no encuentra: se cuenta y sigue cancelada.
+        Configuracion.Sistema("UPDATE eFact_ReceivedCFD SET CFDXML = REPLACE(CFDXML, ' Total=', @p0), IsCancelled = 1 WHERE UUID = @p1", vbLf & "Total=", R.Ppd)
+        RecibidasTests.Timbrar(R.Ppd, "1", "Cancelable con aceptación")
+        Using frm As ReceivedInvoicesForm2 = Abrir()
+            RecibidasTests.Marcar(frm.GridControl1, R.Ppd)
+            frm.btnValidarContraSAT.PerformClick()
+        End Using
+        Assert.True(CBool(RecibidasTests.Dato("IsCancelled", R.Ppd)))
+        Assert.Contains(R.Textos, Function(t) t.Contains("1 comprobantes NO encontrados en el SAT."))
     End Sub
 
     ''' <summary>
