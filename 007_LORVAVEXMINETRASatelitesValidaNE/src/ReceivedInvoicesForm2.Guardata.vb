@@ -182,6 +182,7 @@ Partial Public Class ReceivedInvoicesForm2
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -219,7 +220,7 @@ Partial Public Class ReceivedInvoicesForm2
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -255,7 +256,7 @@ Partial Public Class ReceivedInvoicesForm2
                 TryCast(TempGridCheckMarksSelection.GetSelectedRow(0), DataRowView)("Referencia") = Referencia
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
