@@ -61,9 +61,9 @@ Partial Public Class ReceivedInvoicesForm2
         Try
             Using objSATconsult As New LORVAVEX.MINETRA.Satelites.Facturak.ConsultaCFDI.ConsultaCFDIServiceClient
                 ' Issuer, receiver, total and UUID go into one query string. The total is
-                ' formatted with six decimals, so 1234.5 becomes "1234.500000". Only the issuer
-                ' RFC has "&" replaced with "&amp;".
-                Dim sCadenaQRCode As String = String.Format("?re={0}&rr={1}&tt={2}&id={3}", ComprobanteInfo.EmisorRFC.Replace("&", "&amp;"), ComprobanteInfo.ReceptorRfc, Convert.ToDecimal(ComprobanteInfo.Total).ToString("F6"), ComprobanteInfo.UUID.ToString.Trim)
+                ' formatted with six decimals, so 1234.5 becomes "1234.500000". Both the issuer
+                ' and receiver RFC have "&" replaced with "&amp;".
+                Dim sCadenaQRCode As String = String.Format("?re={0}&rr={1}&tt={2}&id={3}", ComprobanteInfo.EmisorRFC.Replace("&", "&amp;"), ComprobanteInfo.ReceptorRfc.Replace("&", "&amp;"), Convert.ToDecimal(ComprobanteInfo.Total).ToString("F6"), ComprobanteInfo.UUID.ToString.Trim)
                 Dim acuseInfo As LORVAVEX.MINETRA.Satelites.Facturak.ConsultaCFDI.Acuse
                 acuseInfo = objSATconsult.Consulta(sCadenaQRCode)
                 If Not (acuseInfo Is Nothing) Then
@@ -122,7 +122,7 @@ Partial Public Class ReceivedInvoicesForm2
                         oCLS_gMaestraBAL.Save(CLS_gMaestraInfo, Nothing, Nothing, CadenaSQL)
                         LORVAVEX.MINETRA.Satelites.Facturak.Business.CLS_BitacoraBAL.PushBitacora("Canceladas", String.Format("{0}{1}.xml", _
                                                                                          CLS_gMaestraInfo.Serie, CLS_gMaestraInfo.Folio), _
-                                                                                         "", 0, "Válido", CLS_gMaestraInfo.Origen, "")
+                                                                                         "", 0, "Cancelada OK", CLS_gMaestraInfo.Origen, "")
                         CanceladoEnGuardata = True
                     Else
                         CLS_gMaestraInfo.Cancelado = False
