@@ -259,7 +259,7 @@ Public Class ValidaNetConnectorForm
                 ' point at the same file.
                 Dim File_browse As String = $"{PROCNASA.Funciones.mod_path_(TempPath)}{ExcelFileName}"
                 Dim ProcessInfo As New ProcessStartInfo
-                Dim Process As Process = New Process()
+                Using Process As Process = New Process()
 
                 ProcessInfo.FileName = File_browse
                 ProcessInfo.WorkingDirectory = TempPath
@@ -268,6 +268,7 @@ Public Class ValidaNetConnectorForm
                 ' The file opens in its associated application and the call returns at once. The
                 ' user must save the file before clicking import.
                 Process.Start()
+                End Using
 
                 Return File_browse
             Catch ex As Exception
