@@ -34,9 +34,8 @@ Public Class xFEC770010
     Private Sub BarButtonItem1_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem1.ItemClick
         Try
 
-            ' Only both dates empty is rejected; if just one is filled, Start still runs and gets
-            ' an empty string for the other.
-            If dtFechaIni.Text = "" And dtFechaFin.Text = "" Then
+            ' Either date empty is rejected; Start runs only when both are filled.
+            If dtFechaIni.Text = "" Or dtFechaFin.Text = "" Then
                 MsgBox("Debe ingresar su UUID")
             Else
                 ' Mode flags are set on every click, just before Start, instead of relying on the
