@@ -308,8 +308,8 @@ Public Class xVNC100010
 
     Private Sub SaveConfigButton_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles SaveConfigButton.ItemClick
 
+        If Not bEnableEvents Then Exit Sub
         Try
-            If Not bEnableEvents Then Exit Sub
             bEnableEvents = False
             Cursor = Cursors.WaitCursor
             SetProgramMessage("Guardando configuración general")
@@ -412,8 +412,9 @@ Public Class xVNC100010
 #End Region
 
     Private Sub txtFormatOutputNameTextEdit_DoubleClick(sender As Object, e As EventArgs) Handles txtFormatOutputNameTextEdit.DoubleClick
-        Dim xfec250012 As New xFEC250012
-        xfec250012.ShowDialog()
+        Using xfec250012 As New xFEC250012
+            xfec250012.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>
@@ -421,8 +422,9 @@ Public Class xVNC100010
     ''' </summary>
     Private Sub txtFormatOutputNameTextEdit_KeyDown(sender As Object, e As KeyEventArgs) Handles txtFormatOutputNameTextEdit.KeyDown
         If e.KeyCode = Keys.F4 Then
-            Dim xfec250012 As New xFEC250012
-            xfec250012.ShowDialog()
+            Using xfec250012 As New xFEC250012
+                xfec250012.ShowDialog()
+            End Using
         End If
     End Sub
 
