@@ -350,7 +350,7 @@ Partial Public Class InvoiceValidationForm
                         BAL1.Save(eInfo, Nothing, Nothing, server)
                         CLS_BitacoraBAL.PushBitacora("Canceladas",
                                                      String.Format("{0}{1}.xml", eInfo.Serie, eInfo.Folio),
-                                                     "", 0, "Válido", eInfo.Origen, "")
+                                                     "", 0, "Cancelada OK", eInfo.Origen, "")
                         CanceladoEnGuardata = True
                     Else
                         eInfo.Cancelado = False

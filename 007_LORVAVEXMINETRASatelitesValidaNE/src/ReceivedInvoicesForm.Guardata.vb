@@ -293,7 +293,7 @@ Partial Public Class ReceivedInvoicesForm
                             gMaestrainfo.Cancelado = True
                             gMaestrainfo.Informacion = "Cancelado"
                             gMaestrabal.Save(gMaestrainfo, Nothing, Nothing, ConnectionString)
-                            Business.CLS_BitacoraBAL.PushBitacora("Canceladas", String.Format("{0}{1}.xml", gMaestrainfo.Serie, gMaestrainfo.Folio), "", 0, "Válido", gMaestrainfo.Origen, "")
+                            Business.CLS_BitacoraBAL.PushBitacora("Canceladas", String.Format("{0}{1}.xml", gMaestrainfo.Serie, gMaestrainfo.Folio), "", 0, "Cancelada OK", gMaestrainfo.Origen, "")
                             CanceladoEnGuardata = True
                         Else
                             gMaestrainfo.Cancelado = False
