@@ -276,7 +276,7 @@ Partial Public Class InvoiceValidationForm
                 ' query parameters, so it is sent escaped, e.g. "A&B010101AB1" becomes
                 ' "A&amp;B010101AB1".
                 Dim F As String = String.Format("?re={0}&rr={1}&tt={2}&id={3}",
-                                        ComprobanteInfo.EmisorRFC.Replace("&", "&amp;"), ComprobanteInfo.ReceptorRfc,
+                                        ComprobanteInfo.EmisorRFC.Replace("&", "&amp;"), ComprobanteInfo.ReceptorRfc.Replace("&", "&amp;"),
                                         Convert.ToDecimal(ComprobanteInfo.Total).ToString("F6"), ComprobanteInfo.UUID.ToString.Trim)
 
                 Dim resultado As ConsultaCFDI.Acuse = Servicio.Consulta(F)

@@ -240,7 +240,7 @@ Partial Public Class ReceivedInvoicesForm
                 Dim expresion As String
                 ' The total is sent with six decimals, for example 1160.5 becomes "1160.500000".
                 ' An "&" left in the issuer RFC would start a new parameter in this query.
-                expresion = String.Format("?re={0}&rr={1}&tt={2}&id={3}", ComprobanteInfo.EmisorRFC.Replace("&", "&amp;"), ComprobanteInfo.ReceptorRfc, Convert.ToDecimal(ComprobanteInfo.Total).ToString("F6"), ComprobanteInfo.UUID.ToString().Trim)
+                expresion = String.Format("?re={0}&rr={1}&tt={2}&id={3}", ComprobanteInfo.EmisorRFC.Replace("&", "&amp;"), ComprobanteInfo.ReceptorRfc.Replace("&", "&amp;"), Convert.ToDecimal(ComprobanteInfo.Total).ToString("F6"), ComprobanteInfo.UUID.ToString().Trim)
                 Dim Acuse = ServiceSAT.Consulta(expresion)
                 If Acuse IsNot Nothing Then
                     If Acuse.Estado.Trim.ToUpper = "CANCELADO" Then
