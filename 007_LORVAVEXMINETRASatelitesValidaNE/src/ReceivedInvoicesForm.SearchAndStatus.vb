@@ -203,6 +203,8 @@ Partial Public Class ReceivedInvoicesForm
 
         Catch ex As Exception
             MessageBox.Show($"CbbBarButtonItem_ItemClick: {ex.Message}")
+        Finally
+            frm.Dispose()
         End Try
 
     End Sub
