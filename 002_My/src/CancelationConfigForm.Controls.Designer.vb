@@ -1,7 +1,7 @@
 Partial Public NotInheritable Class CancelationConfigForm
     Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
-    Friend WithEvents ItemClickButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents SaveButton As DevExpress.XtraBars.BarButtonItem
 
     Friend WithEvents MainRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPage
 
@@ -11,71 +11,71 @@ Partial Public NotInheritable Class CancelationConfigForm
 
     Friend WithEvents MainLayoutGroup As DevExpress.XtraLayout.LayoutControlGroup
 
-    Friend WithEvents IntervalSpinEdit As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents TimeIntervalSpin As DevExpress.XtraEditors.SpinEdit
 
-    Friend WithEvents IntervalItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents TimeIntervalItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents EnableCheckBox As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents AutomaticEnabledCheck As DevExpress.XtraEditors.CheckEdit
 
-    Friend WithEvents EnableItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents AutomaticEnabledItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents PrimaryButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents AddHourButton As DevExpress.XtraEditors.SimpleButton
 
-    Friend WithEvents PrimaryButtonItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents AddHourItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents StartTimeEdit As DevExpress.XtraEditors.TimeEdit
+    Friend WithEvents HourTimeEdit As DevExpress.XtraEditors.TimeEdit
 
-    Friend WithEvents StartTimeItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents HourItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents PagesGrid As DevExpress.XtraGrid.GridControl
+    Friend WithEvents DailyHoursGrid As DevExpress.XtraGrid.GridControl
 
-    Friend WithEvents PagesGridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents DailyHoursView As DevExpress.XtraGrid.Views.Grid.GridView
 
-    Friend WithEvents PagesGridItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents DailyHoursItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents SecondaryButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents RemoveHourButton As DevExpress.XtraEditors.SimpleButton
 
-    Friend WithEvents SecondaryButtonItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents RemoveHourItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents LimitSpinEdit As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents AttemptsSpin As DevExpress.XtraEditors.SpinEdit
 
-    Friend WithEvents LimitItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents AttemptsItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents OffsetSpinEdit As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents TimeAttempSpin As DevExpress.XtraEditors.SpinEdit
 
-    Friend WithEvents OffsetItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents TimeAttempItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents PageNumberColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents HourColumn As DevExpress.XtraGrid.Columns.GridColumn
 
     Private WithEvents TimeRepositoryEdit As DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit
 
-    Friend WithEvents DurationSpinEdit As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents AfterHourSpin As DevExpress.XtraEditors.SpinEdit
 
-    Friend WithEvents DurationItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents AfterHourItem As DevExpress.XtraLayout.LayoutControlItem
 
     Friend WithEvents CaptionLabelItem As DevExpress.XtraLayout.SimpleLabelItem
 
-    Friend WithEvents VisibleCheckBox As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents SupplierCancellationCheck As DevExpress.XtraEditors.CheckEdit
 
-    Friend WithEvents VisibleItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents SupplierCancellationItem As DevExpress.XtraLayout.LayoutControlItem
 
     Friend WithEvents SettingsTabs As DevExpress.XtraTab.XtraTabControl
 
     Friend WithEvents GeneralTab As DevExpress.XtraTab.XtraTabPage
 
-    Friend WithEvents AdvancedTab As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents ProjectsTab As DevExpress.XtraTab.XtraTabPage
 
-    Friend WithEvents ContentSplitter As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents ProjectsSplitter As DevExpress.XtraEditors.SplitContainerControl
 
-    Friend WithEvents DetailLayout As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents ProjectsLayout As DevExpress.XtraLayout.LayoutControl
 
-    Friend WithEvents SaveButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents DeleteProjectButton As DevExpress.XtraEditors.SimpleButton
 
-    Friend WithEvents CancelButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents NewProjectButton As DevExpress.XtraEditors.SimpleButton
 
-    Private WithEvents LookupGrid As DevExpress.XtraGrid.GridControl
+    Private WithEvents ProjectsGrid As DevExpress.XtraGrid.GridControl
 
-    Friend WithEvents LookupGridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents ProjectsView As DevExpress.XtraGrid.Views.Grid.GridView
 
     Private WithEvents LookupKeyColumn As DevExpress.XtraGrid.Columns.GridColumn
 
@@ -85,58 +85,58 @@ Partial Public NotInheritable Class CancelationConfigForm
 
     Private WithEvents TextRepositoryEdit As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
 
-    Friend WithEvents DetailGroup As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents ProjectsLayoutRoot As DevExpress.XtraLayout.LayoutControlGroup
 
-    Friend WithEvents LookupGridItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ProjectsGridItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents CancelButtonItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents NewProjectItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents SaveButtonItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents DeleteProjectItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents FooterLayout As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents ProjectInputLayout As DevExpress.XtraLayout.LayoutControl
 
-    Friend WithEvents ResetButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents CancelProjectButton As DevExpress.XtraEditors.SimpleButton
 
-    Friend WithEvents ApplyButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents AddProjectButton As DevExpress.XtraEditors.SimpleButton
 
-    Friend WithEvents TemplateLookUpEdit As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents ProjectIdLookUp As DevExpress.XtraEditors.LookUpEdit
 
-    Friend WithEvents TitleTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents RfcTextEdit As DevExpress.XtraEditors.TextEdit
 
-    Friend WithEvents StatusLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents ProjectTitleLabel As DevExpress.XtraEditors.LabelControl
 
-    Friend WithEvents FooterGroup As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents ProjectInputRoot As DevExpress.XtraLayout.LayoutControlGroup
 
-    Friend WithEvents FooterItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ProjectTitleItem As DevExpress.XtraLayout.LayoutControlItem
 
     Friend WithEvents FooterSpacer As DevExpress.XtraLayout.EmptySpaceItem
 
-    Friend WithEvents SpareItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents RfcItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents NotesItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ProjectIdItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents TagsItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents AddProjectItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents ResetButtonItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents CancelProjectItem As DevExpress.XtraLayout.LayoutControlItem
 
     Friend WithEvents ActionSpacer As DevExpress.XtraLayout.EmptySpaceItem
 
     Friend WithEvents ButtonSpacer As DevExpress.XtraLayout.EmptySpaceItem
 
-    Friend WithEvents ActiveCheckBox As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ClientCancellationCheck As DevExpress.XtraEditors.CheckEdit
 
-    Friend WithEvents ActiveItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents ClientCancellationItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents NameTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents AdminEmailEdit As DevExpress.XtraEditors.TextEdit
 
-    Friend WithEvents NameItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents AdminEmailItem As DevExpress.XtraLayout.LayoutControlItem
 
-    Friend WithEvents BrowseButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents EmailSettingsButton As DevExpress.XtraEditors.SimpleButton
 
-    Friend WithEvents BrowseItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents EmailSettingsItem As DevExpress.XtraLayout.LayoutControlItem
 
     Friend WithEvents IconImages As DevExpress.Utils.ImageCollection
 
-    Friend WithEvents ViewComboBox As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents DataSourceCombo As DevExpress.XtraEditors.ComboBoxEdit
 
 End Class

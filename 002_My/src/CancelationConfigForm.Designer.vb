@@ -61,82 +61,82 @@ Partial Public NotInheritable Class CancelationConfigForm
         Dim ToolTipItem12 As DevExpress.Utils.ToolTipItem = New DevExpress.Utils.ToolTipItem()
         Dim ToolTipSeparatorItem5 As DevExpress.Utils.ToolTipSeparatorItem = New DevExpress.Utils.ToolTipSeparatorItem()
         Dim ToolTipTitleItem24 As DevExpress.Utils.ToolTipTitleItem = New DevExpress.Utils.ToolTipTitleItem()
-        Me.PageNumberColumn = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.HourColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.TimeRepositoryEdit = New DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit()
         Me.MainRibbonPage = New DevExpress.XtraBars.Ribbon.RibbonPage()
         Me.MainRibbonGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
-        Me.ItemClickButton = New DevExpress.XtraBars.BarButtonItem()
+        Me.SaveButton = New DevExpress.XtraBars.BarButtonItem()
         Me.MainLayout = New DevExpress.XtraLayout.LayoutControl()
         Me.LabelAttempts = New System.Windows.Forms.Label()
         Me.LabelHours = New System.Windows.Forms.Label()
         Me.SpinRejectAfterHours = New DevExpress.XtraEditors.SpinEdit()
         Me.SpinRejectPrevious = New DevExpress.XtraEditors.SpinEdit()
-        Me.ViewComboBox = New DevExpress.XtraEditors.ComboBoxEdit()
-        Me.ActiveCheckBox = New DevExpress.XtraEditors.CheckEdit()
-        Me.VisibleCheckBox = New DevExpress.XtraEditors.CheckEdit()
-        Me.DurationSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.OffsetSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.SecondaryButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.StartTimeEdit = New DevExpress.XtraEditors.TimeEdit()
-        Me.PagesGrid = New DevExpress.XtraGrid.GridControl()
-        Me.PagesGridView = New DevExpress.XtraGrid.Views.Grid.GridView()
-        Me.PrimaryButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.EnableCheckBox = New DevExpress.XtraEditors.CheckEdit()
-        Me.IntervalSpinEdit = New DevExpress.XtraEditors.SpinEdit()
-        Me.LimitSpinEdit = New DevExpress.XtraEditors.SpinEdit()
+        Me.DataSourceCombo = New DevExpress.XtraEditors.ComboBoxEdit()
+        Me.ClientCancellationCheck = New DevExpress.XtraEditors.CheckEdit()
+        Me.SupplierCancellationCheck = New DevExpress.XtraEditors.CheckEdit()
+        Me.AfterHourSpin = New DevExpress.XtraEditors.SpinEdit()
+        Me.TimeAttempSpin = New DevExpress.XtraEditors.SpinEdit()
+        Me.RemoveHourButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.HourTimeEdit = New DevExpress.XtraEditors.TimeEdit()
+        Me.DailyHoursGrid = New DevExpress.XtraGrid.GridControl()
+        Me.DailyHoursView = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.AddHourButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.AutomaticEnabledCheck = New DevExpress.XtraEditors.CheckEdit()
+        Me.TimeIntervalSpin = New DevExpress.XtraEditors.SpinEdit()
+        Me.AttemptsSpin = New DevExpress.XtraEditors.SpinEdit()
         Me.MainLayoutGroup = New DevExpress.XtraLayout.LayoutControlGroup()
-        Me.EnableItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.PrimaryButtonItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.PagesGridItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.StartTimeItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.LimitItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.OffsetItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.IntervalItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.DurationItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.AutomaticEnabledItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.AddHourItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.DailyHoursItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.HourItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.AttemptsItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.TimeAttempItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.TimeIntervalItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.AfterHourItem = New DevExpress.XtraLayout.LayoutControlItem()
         Me.CaptionLabelItem = New DevExpress.XtraLayout.SimpleLabelItem()
-        Me.VisibleItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.ActiveItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.ViewComboItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.SupplierCancellationItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.ClientCancellationItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.DataSourceItem = New DevExpress.XtraLayout.LayoutControlItem()
         Me.SeparatorMain = New DevExpress.XtraLayout.SimpleSeparator()
-        Me.RecurrenceItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.ItemAttempts = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.RejectPreviousItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.RejectAfterHoursItem = New DevExpress.XtraLayout.LayoutControlItem()
         Me.ItemTimeInterval = New DevExpress.XtraLayout.LayoutControlItem()
         Me.ItemAfterHour = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.SecondaryButtonItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.RemoveHourItem = New DevExpress.XtraLayout.LayoutControlItem()
         Me.SettingsTabs = New DevExpress.XtraTab.XtraTabControl()
         Me.GeneralTab = New DevExpress.XtraTab.XtraTabPage()
-        Me.AdvancedTab = New DevExpress.XtraTab.XtraTabPage()
-        Me.ContentSplitter = New DevExpress.XtraEditors.SplitContainerControl()
-        Me.DetailLayout = New DevExpress.XtraLayout.LayoutControl()
-        Me.BrowseButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.NameTextEdit = New DevExpress.XtraEditors.TextEdit()
-        Me.SaveButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.CancelButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.LookupGrid = New DevExpress.XtraGrid.GridControl()
-        Me.LookupGridView = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.ProjectsTab = New DevExpress.XtraTab.XtraTabPage()
+        Me.ProjectsSplitter = New DevExpress.XtraEditors.SplitContainerControl()
+        Me.ProjectsLayout = New DevExpress.XtraLayout.LayoutControl()
+        Me.EmailSettingsButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.AdminEmailEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.DeleteProjectButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.NewProjectButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.ProjectsGrid = New DevExpress.XtraGrid.GridControl()
+        Me.ProjectsView = New DevExpress.XtraGrid.Views.Grid.GridView()
         Me.LookupKeyColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.LookupValueColumn = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.LookupRepositoryEdit = New DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit()
         Me.TextRepositoryEdit = New DevExpress.XtraEditors.Repository.RepositoryItemTextEdit()
-        Me.DetailGroup = New DevExpress.XtraLayout.LayoutControlGroup()
-        Me.LookupGridItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.CancelButtonItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.SaveButtonItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.NameItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.BrowseItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.FooterLayout = New DevExpress.XtraLayout.LayoutControl()
-        Me.ResetButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.ApplyButton = New DevExpress.XtraEditors.SimpleButton()
-        Me.TemplateLookUpEdit = New DevExpress.XtraEditors.LookUpEdit()
-        Me.TitleTextEdit = New DevExpress.XtraEditors.TextEdit()
-        Me.StatusLabel = New DevExpress.XtraEditors.LabelControl()
-        Me.FooterGroup = New DevExpress.XtraLayout.LayoutControlGroup()
-        Me.FooterItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.ProjectsLayoutRoot = New DevExpress.XtraLayout.LayoutControlGroup()
+        Me.ProjectsGridItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.NewProjectItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.DeleteProjectItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.AdminEmailItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.EmailSettingsItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.ProjectInputLayout = New DevExpress.XtraLayout.LayoutControl()
+        Me.CancelProjectButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.AddProjectButton = New DevExpress.XtraEditors.SimpleButton()
+        Me.ProjectIdLookUp = New DevExpress.XtraEditors.LookUpEdit()
+        Me.RfcTextEdit = New DevExpress.XtraEditors.TextEdit()
+        Me.ProjectTitleLabel = New DevExpress.XtraEditors.LabelControl()
+        Me.ProjectInputRoot = New DevExpress.XtraLayout.LayoutControlGroup()
+        Me.ProjectTitleItem = New DevExpress.XtraLayout.LayoutControlItem()
         Me.FooterSpacer = New DevExpress.XtraLayout.EmptySpaceItem()
-        Me.SpareItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.NotesItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.TagsItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.ResetButtonItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.RfcItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.ProjectIdItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.AddProjectItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.CancelProjectItem = New DevExpress.XtraLayout.LayoutControlItem()
         Me.ActionSpacer = New DevExpress.XtraLayout.EmptySpaceItem()
         Me.ButtonSpacer = New DevExpress.XtraLayout.EmptySpaceItem()
         Me.IconImages = New DevExpress.Utils.ImageCollection(Me._components)
@@ -152,66 +152,66 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.MainLayout.SuspendLayout()
         CType(Me.SpinRejectAfterHours.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.SpinRejectPrevious.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ViewComboBox.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ActiveCheckBox.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.VisibleCheckBox.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.DurationSpinEdit.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.OffsetSpinEdit.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.StartTimeEdit.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.PagesGrid, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.PagesGridView, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.EnableCheckBox.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.IntervalSpinEdit.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.LimitSpinEdit.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DataSourceCombo.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ClientCancellationCheck.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SupplierCancellationCheck.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AfterHourSpin.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TimeAttempSpin.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.HourTimeEdit.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DailyHoursGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DailyHoursView, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AutomaticEnabledCheck.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TimeIntervalSpin.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AttemptsSpin.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.MainLayoutGroup, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.EnableItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.PrimaryButtonItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.PagesGridItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.StartTimeItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.LimitItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.OffsetItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.IntervalItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.DurationItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AutomaticEnabledItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AddHourItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DailyHoursItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.HourItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AttemptsItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TimeAttempItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TimeIntervalItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AfterHourItem, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.CaptionLabelItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.VisibleItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ActiveItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ViewComboItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SupplierCancellationItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ClientCancellationItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DataSourceItem, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.SeparatorMain, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.RecurrenceItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ItemAttempts, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.RejectPreviousItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.RejectAfterHoursItem, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ItemTimeInterval, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ItemAfterHour, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.SecondaryButtonItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.RemoveHourItem, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.SettingsTabs, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SettingsTabs.SuspendLayout()
         Me.GeneralTab.SuspendLayout()
-        Me.AdvancedTab.SuspendLayout()
-        CType(Me.ContentSplitter, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.ContentSplitter.SuspendLayout()
-        CType(Me.DetailLayout, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.DetailLayout.SuspendLayout()
-        CType(Me.NameTextEdit.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.LookupGrid, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.LookupGridView, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ProjectsTab.SuspendLayout()
+        CType(Me.ProjectsSplitter, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ProjectsSplitter.SuspendLayout()
+        CType(Me.ProjectsLayout, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ProjectsLayout.SuspendLayout()
+        CType(Me.AdminEmailEdit.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ProjectsGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ProjectsView, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.LookupRepositoryEdit, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.TextRepositoryEdit, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.DetailGroup, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.LookupGridItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.CancelButtonItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.SaveButtonItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.NameItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.BrowseItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.FooterLayout, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.FooterLayout.SuspendLayout()
-        CType(Me.TemplateLookUpEdit.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.TitleTextEdit.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.FooterGroup, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.FooterItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ProjectsLayoutRoot, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ProjectsGridItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.NewProjectItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DeleteProjectItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AdminEmailItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.EmailSettingsItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ProjectInputLayout, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ProjectInputLayout.SuspendLayout()
+        CType(Me.ProjectIdLookUp.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.RfcTextEdit.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ProjectInputRoot, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ProjectTitleItem, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.FooterSpacer, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.SpareItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.NotesItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.TagsItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ResetButtonItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.RfcItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ProjectIdItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AddProjectItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.CancelProjectItem, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ActionSpacer, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ButtonSpacer, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.IconImages, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -223,7 +223,7 @@ Partial Public NotInheritable Class CancelationConfigForm
         '
         Me.RibbonControl.ApplicationButtonImageOptions.Image = CType(resources.GetObject("RibbonControl.ApplicationButtonImageOptions.Image"), System.Drawing.Image)
         Me.RibbonControl.ExpandCollapseItem.Id = 0
-        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.ItemClickButton})
+        Me.RibbonControl.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.SaveButton})
         Me.RibbonControl.LargeImages = Me.IconImages
         Me.RibbonControl.MaxItemId = 10
         Me.RibbonControl.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.MainRibbonPage})
@@ -244,19 +244,19 @@ Partial Public NotInheritable Class CancelationConfigForm
         '
         Me.GeneralSmallImageCollection.ImageStream = CType(resources.GetObject("GeneralSmallImageCollection.ImageStream"), DevExpress.Utils.ImageCollectionStreamer)
         '
-        'PageNumberColumn
+        'HourColumn
         '
-        Me.PageNumberColumn.Caption = "Producto/Servicio"
-        Me.PageNumberColumn.ColumnEdit = Me.TimeRepositoryEdit
-        Me.PageNumberColumn.FieldName = "Hour"
-        Me.PageNumberColumn.FilterMode = DevExpress.XtraGrid.ColumnFilterMode.DisplayText
-        Me.PageNumberColumn.Name = "CestaProductosServicios"
-        Me.PageNumberColumn.OptionsFilter.AllowAutoFilter = False
-        Me.PageNumberColumn.OptionsFilter.AllowFilter = False
-        Me.PageNumberColumn.SortMode = DevExpress.XtraGrid.ColumnSortMode.Value
-        Me.PageNumberColumn.Visible = True
-        Me.PageNumberColumn.VisibleIndex = 1
-        Me.PageNumberColumn.Width = 282
+        Me.HourColumn.Caption = "Producto/Servicio"
+        Me.HourColumn.ColumnEdit = Me.TimeRepositoryEdit
+        Me.HourColumn.FieldName = "Hour"
+        Me.HourColumn.FilterMode = DevExpress.XtraGrid.ColumnFilterMode.DisplayText
+        Me.HourColumn.Name = "CestaProductosServicios"
+        Me.HourColumn.OptionsFilter.AllowAutoFilter = False
+        Me.HourColumn.OptionsFilter.AllowFilter = False
+        Me.HourColumn.SortMode = DevExpress.XtraGrid.ColumnSortMode.Value
+        Me.HourColumn.Visible = True
+        Me.HourColumn.VisibleIndex = 1
+        Me.HourColumn.Width = 282
         '
         'TimeRepositoryEdit
         '
@@ -276,17 +276,17 @@ Partial Public NotInheritable Class CancelationConfigForm
         '
         'MainRibbonGroup
         '
-        Me.MainRibbonGroup.ItemLinks.Add(Me.ItemClickButton)
+        Me.MainRibbonGroup.ItemLinks.Add(Me.SaveButton)
         Me.MainRibbonGroup.Name = "RecepcionComprobantesRibbonPageGroup"
         Me.MainRibbonGroup.Text = "Manejo de Recepción de Autodescargas"
         '
-        'ItemClickButton
+        'SaveButton
         '
-        Me.ItemClickButton.Caption = "Perfil de Recepción de Autodescargas"
-        Me.ItemClickButton.Id = 9
-        Me.ItemClickButton.ImageOptions.LargeImageIndex = 0
-        Me.ItemClickButton.Name = "BarButtonItem1"
-        Me.ItemClickButton.RibbonStyle = DevExpress.XtraBars.Ribbon.RibbonItemStyles.Large
+        Me.SaveButton.Caption = "Perfil de Recepción de Autodescargas"
+        Me.SaveButton.Id = 9
+        Me.SaveButton.ImageOptions.LargeImageIndex = 0
+        Me.SaveButton.Name = "BarButtonItem1"
+        Me.SaveButton.RibbonStyle = DevExpress.XtraBars.Ribbon.RibbonItemStyles.Large
         '
         'MainLayout
         '
@@ -295,18 +295,18 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.MainLayout.Controls.Add(Me.LabelHours)
         Me.MainLayout.Controls.Add(Me.SpinRejectAfterHours)
         Me.MainLayout.Controls.Add(Me.SpinRejectPrevious)
-        Me.MainLayout.Controls.Add(Me.ViewComboBox)
-        Me.MainLayout.Controls.Add(Me.ActiveCheckBox)
-        Me.MainLayout.Controls.Add(Me.VisibleCheckBox)
-        Me.MainLayout.Controls.Add(Me.DurationSpinEdit)
-        Me.MainLayout.Controls.Add(Me.OffsetSpinEdit)
-        Me.MainLayout.Controls.Add(Me.SecondaryButton)
-        Me.MainLayout.Controls.Add(Me.StartTimeEdit)
-        Me.MainLayout.Controls.Add(Me.PagesGrid)
-        Me.MainLayout.Controls.Add(Me.PrimaryButton)
-        Me.MainLayout.Controls.Add(Me.EnableCheckBox)
-        Me.MainLayout.Controls.Add(Me.IntervalSpinEdit)
-        Me.MainLayout.Controls.Add(Me.LimitSpinEdit)
+        Me.MainLayout.Controls.Add(Me.DataSourceCombo)
+        Me.MainLayout.Controls.Add(Me.ClientCancellationCheck)
+        Me.MainLayout.Controls.Add(Me.SupplierCancellationCheck)
+        Me.MainLayout.Controls.Add(Me.AfterHourSpin)
+        Me.MainLayout.Controls.Add(Me.TimeAttempSpin)
+        Me.MainLayout.Controls.Add(Me.RemoveHourButton)
+        Me.MainLayout.Controls.Add(Me.HourTimeEdit)
+        Me.MainLayout.Controls.Add(Me.DailyHoursGrid)
+        Me.MainLayout.Controls.Add(Me.AddHourButton)
+        Me.MainLayout.Controls.Add(Me.AutomaticEnabledCheck)
+        Me.MainLayout.Controls.Add(Me.TimeIntervalSpin)
+        Me.MainLayout.Controls.Add(Me.AttemptsSpin)
         Me.MainLayout.Dock = System.Windows.Forms.DockStyle.Fill
         Me.MainLayout.Location = New System.Drawing.Point(0, 0)
         Me.MainLayout.Name = "LayoutControl2"
@@ -363,27 +363,27 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.SpinRejectPrevious.StyleController = Me.MainLayout
         Me.SpinRejectPrevious.TabIndex = 22
         '
-        'ViewComboBox
+        'DataSourceCombo
         '
-        Me.ViewComboBox.Location = New System.Drawing.Point(214, 377)
-        Me.ViewComboBox.MenuManager = Me.RibbonControl
-        Me.ViewComboBox.Name = "ComboManejoProductoCancelado"
-        Me.ViewComboBox.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        Me.ViewComboBox.Properties.Items.AddRange(New Object() {"Ignorar Producto de Cancelación", "Entregar a Proveedor de Certificación", "Registrar Producto de Cancelación"})
-        Me.ViewComboBox.Size = New System.Drawing.Size(193, 20)
-        Me.ViewComboBox.StyleController = Me.MainLayout
-        Me.ViewComboBox.TabIndex = 21
-        Me.ViewComboBox.ToolTip = "Ignorar Producto de Cancelación - Cancela el documento a la brevedad posible." &
+        Me.DataSourceCombo.Location = New System.Drawing.Point(214, 377)
+        Me.DataSourceCombo.MenuManager = Me.RibbonControl
+        Me.DataSourceCombo.Name = "ComboManejoProductoCancelado"
+        Me.DataSourceCombo.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.DataSourceCombo.Properties.Items.AddRange(New Object() {"Ignorar Producto de Cancelación", "Entregar a Proveedor de Certificación", "Registrar Producto de Cancelación"})
+        Me.DataSourceCombo.Size = New System.Drawing.Size(193, 20)
+        Me.DataSourceCombo.StyleController = Me.MainLayout
+        Me.DataSourceCombo.TabIndex = 21
+        Me.DataSourceCombo.ToolTip = "Ignorar Producto de Cancelación - Cancela el documento a la brevedad posible." &
     vbNewLine & "Entregar a Proveedor de Certificación - Cancela asegurando el CFDI."
         '
-        'ActiveCheckBox
+        'ClientCancellationCheck
         '
-        Me.ActiveCheckBox.Location = New System.Drawing.Point(22, 329)
-        Me.ActiveCheckBox.MenuManager = Me.RibbonControl
-        Me.ActiveCheckBox.Name = "CheckReplicarInactivo"
-        Me.ActiveCheckBox.Properties.Caption = "Replicar comprobantes resultantes de la recepción con estatus inactivo"
-        Me.ActiveCheckBox.Size = New System.Drawing.Size(385, 20)
-        Me.ActiveCheckBox.StyleController = Me.MainLayout
+        Me.ClientCancellationCheck.Location = New System.Drawing.Point(22, 329)
+        Me.ClientCancellationCheck.MenuManager = Me.RibbonControl
+        Me.ClientCancellationCheck.Name = "CheckReplicarInactivo"
+        Me.ClientCancellationCheck.Properties.Caption = "Replicar comprobantes resultantes de la recepción con estatus inactivo"
+        Me.ClientCancellationCheck.Size = New System.Drawing.Size(385, 20)
+        Me.ClientCancellationCheck.StyleController = Me.MainLayout
         ToolTipTitleItem1.Text = "Replicar comprobantes resultantes de la recepción con estatus inactivo"
         ToolTipItem1.LeftIndent = 6
         ToolTipItem1.Text = "Al activar esta opción, se replicaran los comprobantes inactivos, al desactivarla" &
@@ -394,17 +394,17 @@ Partial Public NotInheritable Class CancelationConfigForm
         SuperToolTip1.Items.Add(ToolTipItem1)
         SuperToolTip1.Items.Add(ToolTipSeparatorItem1)
         SuperToolTip1.Items.Add(ToolTipTitleItem2)
-        Me.ActiveCheckBox.SuperTip = SuperToolTip1
-        Me.ActiveCheckBox.TabIndex = 20
+        Me.ClientCancellationCheck.SuperTip = SuperToolTip1
+        Me.ClientCancellationCheck.TabIndex = 20
         '
-        'VisibleCheckBox
+        'SupplierCancellationCheck
         '
-        Me.VisibleCheckBox.Location = New System.Drawing.Point(22, 353)
-        Me.VisibleCheckBox.MenuManager = Me.RibbonControl
-        Me.VisibleCheckBox.Name = "CheckLimpiarConexion"
-        Me.VisibleCheckBox.Properties.Caption = "Limpiar campos de conexión al grabar o cerrar el perfil"
-        Me.VisibleCheckBox.Size = New System.Drawing.Size(385, 20)
-        Me.VisibleCheckBox.StyleController = Me.MainLayout
+        Me.SupplierCancellationCheck.Location = New System.Drawing.Point(22, 353)
+        Me.SupplierCancellationCheck.MenuManager = Me.RibbonControl
+        Me.SupplierCancellationCheck.Name = "CheckLimpiarConexion"
+        Me.SupplierCancellationCheck.Properties.Caption = "Limpiar campos de conexión al grabar o cerrar el perfil"
+        Me.SupplierCancellationCheck.Size = New System.Drawing.Size(385, 20)
+        Me.SupplierCancellationCheck.StyleController = Me.MainLayout
         ToolTipTitleItem3.Text = "Limpiar campos de conexión al grabar o cerrar el perfil"
         ToolTipItem2.LeftIndent = 6
         ToolTipItem2.Text = "Se limpiaran los datos de conexión contenidos en la pantalla de configuración de " &
@@ -414,21 +414,21 @@ Partial Public NotInheritable Class CancelationConfigForm
         SuperToolTip2.Items.Add(ToolTipTitleItem3)
         SuperToolTip2.Items.Add(ToolTipItem2)
         SuperToolTip2.Items.Add(ToolTipTitleItem4)
-        Me.VisibleCheckBox.SuperTip = SuperToolTip2
-        Me.VisibleCheckBox.TabIndex = 19
+        Me.SupplierCancellationCheck.SuperTip = SuperToolTip2
+        Me.SupplierCancellationCheck.TabIndex = 19
         '
-        'DurationSpinEdit
+        'AfterHourSpin
         '
-        Me.DurationSpinEdit.EditValue = New Decimal(New Integer() {24, 0, 0, 0})
-        Me.DurationSpinEdit.Location = New System.Drawing.Point(214, 150)
-        Me.DurationSpinEdit.MenuManager = Me.RibbonControl
-        Me.DurationSpinEdit.Name = "SpinEditDesbordamiento"
-        Me.DurationSpinEdit.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        Me.DurationSpinEdit.Properties.IsFloatValue = False
-        Me.DurationSpinEdit.Properties.Mask.EditMask = "N00"
-        Me.DurationSpinEdit.Properties.MaxValue = New Decimal(New Integer() {168, 0, 0, 0})
-        Me.DurationSpinEdit.Size = New System.Drawing.Size(50, 20)
-        Me.DurationSpinEdit.StyleController = Me.MainLayout
+        Me.AfterHourSpin.EditValue = New Decimal(New Integer() {24, 0, 0, 0})
+        Me.AfterHourSpin.Location = New System.Drawing.Point(214, 150)
+        Me.AfterHourSpin.MenuManager = Me.RibbonControl
+        Me.AfterHourSpin.Name = "SpinEditDesbordamiento"
+        Me.AfterHourSpin.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.AfterHourSpin.Properties.IsFloatValue = False
+        Me.AfterHourSpin.Properties.Mask.EditMask = "N00"
+        Me.AfterHourSpin.Properties.MaxValue = New Decimal(New Integer() {168, 0, 0, 0})
+        Me.AfterHourSpin.Size = New System.Drawing.Size(50, 20)
+        Me.AfterHourSpin.StyleController = Me.MainLayout
         ToolTipTitleItem5.Text = "Desbordamiento de Horas de Ejecución"
         ToolTipItem3.LeftIndent = 6
         ToolTipItem3.Text = resources.GetString("ToolTipItem10.Text")
@@ -437,21 +437,21 @@ Partial Public NotInheritable Class CancelationConfigForm
         SuperToolTip3.Items.Add(ToolTipTitleItem5)
         SuperToolTip3.Items.Add(ToolTipItem3)
         SuperToolTip3.Items.Add(ToolTipTitleItem6)
-        Me.DurationSpinEdit.SuperTip = SuperToolTip3
-        Me.DurationSpinEdit.TabIndex = 18
+        Me.AfterHourSpin.SuperTip = SuperToolTip3
+        Me.AfterHourSpin.TabIndex = 18
         '
-        'OffsetSpinEdit
+        'TimeAttempSpin
         '
-        Me.OffsetSpinEdit.EditValue = New Decimal(New Integer() {15, 0, 0, 0})
-        Me.OffsetSpinEdit.Location = New System.Drawing.Point(214, 198)
-        Me.OffsetSpinEdit.MenuManager = Me.RibbonControl
-        Me.OffsetSpinEdit.Name = "SpinEditIntervalo"
-        Me.OffsetSpinEdit.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        Me.OffsetSpinEdit.Properties.IsFloatValue = False
-        Me.OffsetSpinEdit.Properties.Mask.EditMask = "N00"
-        Me.OffsetSpinEdit.Properties.MaxValue = New Decimal(New Integer() {60, 0, 0, 0})
-        Me.OffsetSpinEdit.Size = New System.Drawing.Size(193, 20)
-        Me.OffsetSpinEdit.StyleController = Me.MainLayout
+        Me.TimeAttempSpin.EditValue = New Decimal(New Integer() {15, 0, 0, 0})
+        Me.TimeAttempSpin.Location = New System.Drawing.Point(214, 198)
+        Me.TimeAttempSpin.MenuManager = Me.RibbonControl
+        Me.TimeAttempSpin.Name = "SpinEditIntervalo"
+        Me.TimeAttempSpin.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.TimeAttempSpin.Properties.IsFloatValue = False
+        Me.TimeAttempSpin.Properties.Mask.EditMask = "N00"
+        Me.TimeAttempSpin.Properties.MaxValue = New Decimal(New Integer() {60, 0, 0, 0})
+        Me.TimeAttempSpin.Size = New System.Drawing.Size(193, 20)
+        Me.TimeAttempSpin.StyleController = Me.MainLayout
         ToolTipTitleItem7.Text = "Verificar Autodescarga Cada"
         ToolTipItem4.LeftIndent = 6
         ToolTipItem4.Text = "Indica el tiempo de espera entre busqueda de autodescargas, esto quiere decir qu" &
@@ -462,71 +462,71 @@ Partial Public NotInheritable Class CancelationConfigForm
         SuperToolTip4.Items.Add(ToolTipTitleItem7)
         SuperToolTip4.Items.Add(ToolTipItem4)
         SuperToolTip4.Items.Add(ToolTipTitleItem8)
-        Me.OffsetSpinEdit.SuperTip = SuperToolTip4
-        Me.OffsetSpinEdit.TabIndex = 17
+        Me.TimeAttempSpin.SuperTip = SuperToolTip4
+        Me.TimeAttempSpin.TabIndex = 17
         '
-        'SecondaryButton
+        'RemoveHourButton
         '
-        Me.SecondaryButton.Location = New System.Drawing.Point(22, 116)
-        Me.SecondaryButton.Name = "ExportarPerfilButton"
-        Me.SecondaryButton.Size = New System.Drawing.Size(385, 22)
-        Me.SecondaryButton.StyleController = Me.MainLayout
-        Me.SecondaryButton.TabIndex = 16
-        Me.SecondaryButton.Text = "Exportar Perfil"
+        Me.RemoveHourButton.Location = New System.Drawing.Point(22, 116)
+        Me.RemoveHourButton.Name = "ExportarPerfilButton"
+        Me.RemoveHourButton.Size = New System.Drawing.Size(385, 22)
+        Me.RemoveHourButton.StyleController = Me.MainLayout
+        Me.RemoveHourButton.TabIndex = 16
+        Me.RemoveHourButton.Text = "Exportar Perfil"
         '
-        'StartTimeEdit
+        'HourTimeEdit
         '
-        Me.StartTimeEdit.EditValue = New Date(2018, 8, 31, 0, 0, 0, 0)
-        Me.StartTimeEdit.Location = New System.Drawing.Point(214, 12)
-        Me.StartTimeEdit.MenuManager = Me.RibbonControl
-        Me.StartTimeEdit.Name = "TimeEditReplicador"
-        Me.StartTimeEdit.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        Me.StartTimeEdit.Properties.Mask.EditMask = "HH:mm"
-        Me.StartTimeEdit.Size = New System.Drawing.Size(50, 20)
-        Me.StartTimeEdit.StyleController = Me.MainLayout
-        Me.StartTimeEdit.TabIndex = 11
+        Me.HourTimeEdit.EditValue = New Date(2018, 8, 31, 0, 0, 0, 0)
+        Me.HourTimeEdit.Location = New System.Drawing.Point(214, 12)
+        Me.HourTimeEdit.MenuManager = Me.RibbonControl
+        Me.HourTimeEdit.Name = "TimeEditReplicador"
+        Me.HourTimeEdit.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.HourTimeEdit.Properties.Mask.EditMask = "HH:mm"
+        Me.HourTimeEdit.Size = New System.Drawing.Size(50, 20)
+        Me.HourTimeEdit.StyleController = Me.MainLayout
+        Me.HourTimeEdit.TabIndex = 11
         '
-        'PagesGrid
+        'DailyHoursGrid
         '
-        Me.PagesGrid.Location = New System.Drawing.Point(22, 38)
-        Me.PagesGrid.MainView = Me.PagesGridView
-        Me.PagesGrid.MenuManager = Me.RibbonControl
-        Me.PagesGrid.Name = "CestaGridControl"
-        Me.PagesGrid.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.TimeRepositoryEdit})
-        Me.PagesGrid.Size = New System.Drawing.Size(385, 74)
-        Me.PagesGrid.TabIndex = 10
-        Me.PagesGrid.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.PagesGridView})
+        Me.DailyHoursGrid.Location = New System.Drawing.Point(22, 38)
+        Me.DailyHoursGrid.MainView = Me.DailyHoursView
+        Me.DailyHoursGrid.MenuManager = Me.RibbonControl
+        Me.DailyHoursGrid.Name = "CestaGridControl"
+        Me.DailyHoursGrid.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.TimeRepositoryEdit})
+        Me.DailyHoursGrid.Size = New System.Drawing.Size(385, 74)
+        Me.DailyHoursGrid.TabIndex = 10
+        Me.DailyHoursGrid.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.DailyHoursView})
         '
-        'PagesGridView
+        'DailyHoursView
         '
-        Me.PagesGridView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.PageNumberColumn})
-        Me.PagesGridView.GridControl = Me.PagesGrid
-        Me.PagesGridView.Name = "CestaGridView"
-        Me.PagesGridView.OptionsSelection.CheckBoxSelectorColumnWidth = 30
-        Me.PagesGridView.OptionsSelection.MultiSelect = True
-        Me.PagesGridView.OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CheckBoxRowSelect
-        Me.PagesGridView.OptionsSelection.ShowCheckBoxSelectorInColumnHeader = DevExpress.Utils.DefaultBoolean.[True]
-        Me.PagesGridView.OptionsSelection.ShowCheckBoxSelectorInGroupRow = DevExpress.Utils.DefaultBoolean.[False]
-        Me.PagesGridView.OptionsView.ShowGroupPanel = False
-        Me.PagesGridView.SortInfo.AddRange(New DevExpress.XtraGrid.Columns.GridColumnSortInfo() {New DevExpress.XtraGrid.Columns.GridColumnSortInfo(Me.PageNumberColumn, DevExpress.Data.ColumnSortOrder.Ascending)})
+        Me.DailyHoursView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.HourColumn})
+        Me.DailyHoursView.GridControl = Me.DailyHoursGrid
+        Me.DailyHoursView.Name = "CestaGridView"
+        Me.DailyHoursView.OptionsSelection.CheckBoxSelectorColumnWidth = 30
+        Me.DailyHoursView.OptionsSelection.MultiSelect = True
+        Me.DailyHoursView.OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CheckBoxRowSelect
+        Me.DailyHoursView.OptionsSelection.ShowCheckBoxSelectorInColumnHeader = DevExpress.Utils.DefaultBoolean.[True]
+        Me.DailyHoursView.OptionsSelection.ShowCheckBoxSelectorInGroupRow = DevExpress.Utils.DefaultBoolean.[False]
+        Me.DailyHoursView.OptionsView.ShowGroupPanel = False
+        Me.DailyHoursView.SortInfo.AddRange(New DevExpress.XtraGrid.Columns.GridColumnSortInfo() {New DevExpress.XtraGrid.Columns.GridColumnSortInfo(Me.HourColumn, DevExpress.Data.ColumnSortOrder.Ascending)})
         '
-        'PrimaryButton
+        'AddHourButton
         '
-        Me.PrimaryButton.Location = New System.Drawing.Point(268, 12)
-        Me.PrimaryButton.Name = "PerfilRecepcionComprobantesButton"
-        Me.PrimaryButton.Size = New System.Drawing.Size(139, 22)
-        Me.PrimaryButton.StyleController = Me.MainLayout
-        Me.PrimaryButton.TabIndex = 9
-        Me.PrimaryButton.Text = "CURMDA"
+        Me.AddHourButton.Location = New System.Drawing.Point(268, 12)
+        Me.AddHourButton.Name = "PerfilRecepcionComprobantesButton"
+        Me.AddHourButton.Size = New System.Drawing.Size(139, 22)
+        Me.AddHourButton.StyleController = Me.MainLayout
+        Me.AddHourButton.TabIndex = 9
+        Me.AddHourButton.Text = "CURMDA"
         '
-        'EnableCheckBox
+        'AutomaticEnabledCheck
         '
-        Me.EnableCheckBox.Location = New System.Drawing.Point(22, 305)
-        Me.EnableCheckBox.MenuManager = Me.RibbonControl
-        Me.EnableCheckBox.Name = "CheckCertificarXMLS"
-        Me.EnableCheckBox.Properties.Caption = "Certificar XML's Recibidos"
-        Me.EnableCheckBox.Size = New System.Drawing.Size(385, 20)
-        Me.EnableCheckBox.StyleController = Me.MainLayout
+        Me.AutomaticEnabledCheck.Location = New System.Drawing.Point(22, 305)
+        Me.AutomaticEnabledCheck.MenuManager = Me.RibbonControl
+        Me.AutomaticEnabledCheck.Name = "CheckCertificarXMLS"
+        Me.AutomaticEnabledCheck.Properties.Caption = "Certificar XML's Recibidos"
+        Me.AutomaticEnabledCheck.Size = New System.Drawing.Size(385, 20)
+        Me.AutomaticEnabledCheck.StyleController = Me.MainLayout
         ToolTipTitleItem9.Text = "Certificar XML's Recibidos"
         ToolTipItem5.LeftIndent = 6
         ToolTipItem5.Text = "Al activar esta opción se certificarán los XMLs recibidos y los productos de canc" &
@@ -537,22 +537,22 @@ Partial Public NotInheritable Class CancelationConfigForm
         SuperToolTip5.Items.Add(ToolTipTitleItem9)
         SuperToolTip5.Items.Add(ToolTipItem5)
         SuperToolTip5.Items.Add(ToolTipTitleItem10)
-        Me.EnableCheckBox.SuperTip = SuperToolTip5
-        Me.EnableCheckBox.TabIndex = 7
+        Me.AutomaticEnabledCheck.SuperTip = SuperToolTip5
+        Me.AutomaticEnabledCheck.TabIndex = 7
         '
-        'IntervalSpinEdit
+        'TimeIntervalSpin
         '
-        Me.IntervalSpinEdit.EditValue = New Decimal(New Integer() {5, 0, 0, 0})
-        Me.IntervalSpinEdit.Location = New System.Drawing.Point(214, 222)
-        Me.IntervalSpinEdit.MenuManager = Me.RibbonControl
-        Me.IntervalSpinEdit.Name = "SpinEditMaximoCestas"
-        Me.IntervalSpinEdit.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        Me.IntervalSpinEdit.Properties.IsFloatValue = False
-        Me.IntervalSpinEdit.Properties.Mask.EditMask = "N00"
-        Me.IntervalSpinEdit.Properties.MaxValue = New Decimal(New Integer() {60, 0, 0, 0})
-        Me.IntervalSpinEdit.Properties.MinValue = New Decimal(New Integer() {1, 0, 0, 0})
-        Me.IntervalSpinEdit.Size = New System.Drawing.Size(193, 20)
-        Me.IntervalSpinEdit.StyleController = Me.MainLayout
+        Me.TimeIntervalSpin.EditValue = New Decimal(New Integer() {5, 0, 0, 0})
+        Me.TimeIntervalSpin.Location = New System.Drawing.Point(214, 222)
+        Me.TimeIntervalSpin.MenuManager = Me.RibbonControl
+        Me.TimeIntervalSpin.Name = "SpinEditMaximoCestas"
+        Me.TimeIntervalSpin.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.TimeIntervalSpin.Properties.IsFloatValue = False
+        Me.TimeIntervalSpin.Properties.Mask.EditMask = "N00"
+        Me.TimeIntervalSpin.Properties.MaxValue = New Decimal(New Integer() {60, 0, 0, 0})
+        Me.TimeIntervalSpin.Properties.MinValue = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.TimeIntervalSpin.Size = New System.Drawing.Size(193, 20)
+        Me.TimeIntervalSpin.StyleController = Me.MainLayout
         ToolTipTitleItem11.Text = "Máximo de cestas"
         ToolTipItem6.LeftIndent = 6
         ToolTipItem6.Text = "Indica el número máximo de cestas que se pueden recibir en un proceso de recepció" &
@@ -562,21 +562,21 @@ Partial Public NotInheritable Class CancelationConfigForm
         SuperToolTip6.Items.Add(ToolTipTitleItem11)
         SuperToolTip6.Items.Add(ToolTipItem6)
         SuperToolTip6.Items.Add(ToolTipTitleItem12)
-        Me.IntervalSpinEdit.SuperTip = SuperToolTip6
-        Me.IntervalSpinEdit.TabIndex = 6
+        Me.TimeIntervalSpin.SuperTip = SuperToolTip6
+        Me.TimeIntervalSpin.TabIndex = 6
         '
-        'LimitSpinEdit
+        'AttemptsSpin
         '
-        Me.LimitSpinEdit.EditValue = New Decimal(New Integer() {3, 0, 0, 0})
-        Me.LimitSpinEdit.Location = New System.Drawing.Point(214, 174)
-        Me.LimitSpinEdit.MenuManager = Me.RibbonControl
-        Me.LimitSpinEdit.Name = "SpinEditMaximoDocumentosCestas"
-        Me.LimitSpinEdit.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        Me.LimitSpinEdit.Properties.IsFloatValue = False
-        Me.LimitSpinEdit.Properties.Mask.EditMask = "N00"
-        Me.LimitSpinEdit.Properties.MaxValue = New Decimal(New Integer() {10, 0, 0, 0})
-        Me.LimitSpinEdit.Size = New System.Drawing.Size(193, 20)
-        Me.LimitSpinEdit.StyleController = Me.MainLayout
+        Me.AttemptsSpin.EditValue = New Decimal(New Integer() {3, 0, 0, 0})
+        Me.AttemptsSpin.Location = New System.Drawing.Point(214, 174)
+        Me.AttemptsSpin.MenuManager = Me.RibbonControl
+        Me.AttemptsSpin.Name = "SpinEditMaximoDocumentosCestas"
+        Me.AttemptsSpin.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.AttemptsSpin.Properties.IsFloatValue = False
+        Me.AttemptsSpin.Properties.Mask.EditMask = "N00"
+        Me.AttemptsSpin.Properties.MaxValue = New Decimal(New Integer() {10, 0, 0, 0})
+        Me.AttemptsSpin.Size = New System.Drawing.Size(193, 20)
+        Me.AttemptsSpin.StyleController = Me.MainLayout
         ToolTipTitleItem13.Text = "Documentos de Cestas"
         ToolTipItem7.LeftIndent = 6
         ToolTipItem7.Text = "Indica el número máximo de barridos de documentos de comprobantes en cestas que s" &
@@ -586,8 +586,8 @@ Partial Public NotInheritable Class CancelationConfigForm
         SuperToolTip7.Items.Add(ToolTipTitleItem13)
         SuperToolTip7.Items.Add(ToolTipItem7)
         SuperToolTip7.Items.Add(ToolTipTitleItem14)
-        Me.LimitSpinEdit.SuperTip = SuperToolTip7
-        Me.LimitSpinEdit.TabIndex = 5
+        Me.AttemptsSpin.SuperTip = SuperToolTip7
+        Me.AttemptsSpin.TabIndex = 5
         '
         'MainLayoutGroup
         '
@@ -598,93 +598,93 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.MainLayoutGroup.AppearanceGroup.Options.UseBorderColor = True
         Me.MainLayoutGroup.EnableIndentsWithoutBorders = DevExpress.Utils.DefaultBoolean.[True]
         Me.MainLayoutGroup.GroupBordersVisible = False
-        Me.MainLayoutGroup.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.EnableItem, Me.PrimaryButtonItem, Me.PagesGridItem, Me.StartTimeItem, Me.LimitItem, Me.OffsetItem, Me.IntervalItem, Me.DurationItem, Me.CaptionLabelItem, Me.VisibleItem, Me.ActiveItem, Me.ViewComboItem, Me.SeparatorMain, Me.RecurrenceItem, Me.ItemAttempts, Me.ItemTimeInterval, Me.ItemAfterHour, Me.SecondaryButtonItem, Me.ComboRejectTypeItem})
+        Me.MainLayoutGroup.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.AutomaticEnabledItem, Me.AddHourItem, Me.DailyHoursItem, Me.HourItem, Me.AttemptsItem, Me.TimeAttempItem, Me.TimeIntervalItem, Me.AfterHourItem, Me.CaptionLabelItem, Me.SupplierCancellationItem, Me.ClientCancellationItem, Me.DataSourceItem, Me.SeparatorMain, Me.RejectPreviousItem, Me.RejectAfterHoursItem, Me.ItemTimeInterval, Me.ItemAfterHour, Me.RemoveHourItem, Me.ComboRejectTypeItem})
         Me.MainLayoutGroup.Name = "LayoutControlGroup3"
         Me.MainLayoutGroup.Padding = New DevExpress.XtraLayout.Utils.Padding(20, 20, 10, 10)
         Me.MainLayoutGroup.Size = New System.Drawing.Size(429, 409)
         Me.MainLayoutGroup.TextVisible = False
         '
-        'EnableItem
+        'AutomaticEnabledItem
         '
-        Me.EnableItem.Control = Me.EnableCheckBox
-        Me.EnableItem.Location = New System.Drawing.Point(0, 293)
-        Me.EnableItem.Name = "LayoutControlItem10"
-        Me.EnableItem.Size = New System.Drawing.Size(389, 24)
-        Me.EnableItem.TextSize = New System.Drawing.Size(0, 0)
-        Me.EnableItem.TextVisible = False
+        Me.AutomaticEnabledItem.Control = Me.AutomaticEnabledCheck
+        Me.AutomaticEnabledItem.Location = New System.Drawing.Point(0, 293)
+        Me.AutomaticEnabledItem.Name = "LayoutControlItem10"
+        Me.AutomaticEnabledItem.Size = New System.Drawing.Size(389, 24)
+        Me.AutomaticEnabledItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.AutomaticEnabledItem.TextVisible = False
         '
-        'PrimaryButtonItem
+        'AddHourItem
         '
-        Me.PrimaryButtonItem.Control = Me.PrimaryButton
-        Me.PrimaryButtonItem.Location = New System.Drawing.Point(246, 0)
-        Me.PrimaryButtonItem.Name = "LayoutControlItem13"
-        Me.PrimaryButtonItem.Size = New System.Drawing.Size(143, 26)
-        Me.PrimaryButtonItem.TextSize = New System.Drawing.Size(0, 0)
-        Me.PrimaryButtonItem.TextVisible = False
+        Me.AddHourItem.Control = Me.AddHourButton
+        Me.AddHourItem.Location = New System.Drawing.Point(246, 0)
+        Me.AddHourItem.Name = "LayoutControlItem13"
+        Me.AddHourItem.Size = New System.Drawing.Size(143, 26)
+        Me.AddHourItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.AddHourItem.TextVisible = False
         '
-        'PagesGridItem
+        'DailyHoursItem
         '
-        Me.PagesGridItem.Control = Me.PagesGrid
-        Me.PagesGridItem.Location = New System.Drawing.Point(0, 26)
-        Me.PagesGridItem.Name = "LayoutControlItem1"
-        Me.PagesGridItem.Size = New System.Drawing.Size(389, 78)
-        Me.PagesGridItem.TextSize = New System.Drawing.Size(0, 0)
-        Me.PagesGridItem.TextVisible = False
+        Me.DailyHoursItem.Control = Me.DailyHoursGrid
+        Me.DailyHoursItem.Location = New System.Drawing.Point(0, 26)
+        Me.DailyHoursItem.Name = "LayoutControlItem1"
+        Me.DailyHoursItem.Size = New System.Drawing.Size(389, 78)
+        Me.DailyHoursItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.DailyHoursItem.TextVisible = False
         '
-        'StartTimeItem
+        'HourItem
         '
-        Me.StartTimeItem.AppearanceItemCaption.Options.UseTextOptions = True
-        Me.StartTimeItem.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
-        Me.StartTimeItem.Control = Me.StartTimeEdit
-        Me.StartTimeItem.Location = New System.Drawing.Point(0, 0)
-        Me.StartTimeItem.Name = "LayoutControlItem4"
-        Me.StartTimeItem.Size = New System.Drawing.Size(246, 26)
-        Me.StartTimeItem.Text = "Verificación de replica inicial:"
-        Me.StartTimeItem.TextSize = New System.Drawing.Size(189, 13)
+        Me.HourItem.AppearanceItemCaption.Options.UseTextOptions = True
+        Me.HourItem.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.HourItem.Control = Me.HourTimeEdit
+        Me.HourItem.Location = New System.Drawing.Point(0, 0)
+        Me.HourItem.Name = "LayoutControlItem4"
+        Me.HourItem.Size = New System.Drawing.Size(246, 26)
+        Me.HourItem.Text = "Verificación de replica inicial:"
+        Me.HourItem.TextSize = New System.Drawing.Size(189, 13)
         '
-        'LimitItem
+        'AttemptsItem
         '
-        Me.LimitItem.AppearanceItemCaption.Options.UseTextOptions = True
-        Me.LimitItem.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
-        Me.LimitItem.Control = Me.LimitSpinEdit
-        Me.LimitItem.Location = New System.Drawing.Point(0, 162)
-        Me.LimitItem.Name = "LayoutControlItem11"
-        Me.LimitItem.Size = New System.Drawing.Size(389, 24)
-        Me.LimitItem.Text = "Máximo documentos de cestas:"
-        Me.LimitItem.TextSize = New System.Drawing.Size(189, 13)
+        Me.AttemptsItem.AppearanceItemCaption.Options.UseTextOptions = True
+        Me.AttemptsItem.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.AttemptsItem.Control = Me.AttemptsSpin
+        Me.AttemptsItem.Location = New System.Drawing.Point(0, 162)
+        Me.AttemptsItem.Name = "LayoutControlItem11"
+        Me.AttemptsItem.Size = New System.Drawing.Size(389, 24)
+        Me.AttemptsItem.Text = "Máximo documentos de cestas:"
+        Me.AttemptsItem.TextSize = New System.Drawing.Size(189, 13)
         '
-        'OffsetItem
+        'TimeAttempItem
         '
-        Me.OffsetItem.AppearanceItemCaption.Options.UseTextOptions = True
-        Me.OffsetItem.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
-        Me.OffsetItem.Control = Me.OffsetSpinEdit
-        Me.OffsetItem.Location = New System.Drawing.Point(0, 186)
-        Me.OffsetItem.Name = "LayoutControlItem12"
-        Me.OffsetItem.Size = New System.Drawing.Size(389, 24)
-        Me.OffsetItem.Text = "Verificar autodescarga cada:"
-        Me.OffsetItem.TextSize = New System.Drawing.Size(189, 13)
+        Me.TimeAttempItem.AppearanceItemCaption.Options.UseTextOptions = True
+        Me.TimeAttempItem.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.TimeAttempItem.Control = Me.TimeAttempSpin
+        Me.TimeAttempItem.Location = New System.Drawing.Point(0, 186)
+        Me.TimeAttempItem.Name = "LayoutControlItem12"
+        Me.TimeAttempItem.Size = New System.Drawing.Size(389, 24)
+        Me.TimeAttempItem.Text = "Verificar autodescarga cada:"
+        Me.TimeAttempItem.TextSize = New System.Drawing.Size(189, 13)
         '
-        'IntervalItem
+        'TimeIntervalItem
         '
-        Me.IntervalItem.AppearanceItemCaption.Options.UseTextOptions = True
-        Me.IntervalItem.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
-        Me.IntervalItem.Control = Me.IntervalSpinEdit
-        Me.IntervalItem.Location = New System.Drawing.Point(0, 210)
-        Me.IntervalItem.Name = "LayoutControlItem14"
-        Me.IntervalItem.Size = New System.Drawing.Size(389, 24)
-        Me.IntervalItem.Text = "Máximo de cestas:"
-        Me.IntervalItem.TextSize = New System.Drawing.Size(189, 13)
+        Me.TimeIntervalItem.AppearanceItemCaption.Options.UseTextOptions = True
+        Me.TimeIntervalItem.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.TimeIntervalItem.Control = Me.TimeIntervalSpin
+        Me.TimeIntervalItem.Location = New System.Drawing.Point(0, 210)
+        Me.TimeIntervalItem.Name = "LayoutControlItem14"
+        Me.TimeIntervalItem.Size = New System.Drawing.Size(389, 24)
+        Me.TimeIntervalItem.Text = "Máximo de cestas:"
+        Me.TimeIntervalItem.TextSize = New System.Drawing.Size(189, 13)
         '
-        'DurationItem
+        'AfterHourItem
         '
-        Me.DurationItem.AppearanceItemCaption.Options.UseTextOptions = True
-        Me.DurationItem.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
-        Me.DurationItem.Control = Me.DurationSpinEdit
-        Me.DurationItem.Location = New System.Drawing.Point(0, 138)
-        Me.DurationItem.Name = "LayoutControlItem15"
-        Me.DurationItem.Size = New System.Drawing.Size(246, 24)
-        Me.DurationItem.Text = "Desbordamiento de horas de ejecución:"
-        Me.DurationItem.TextSize = New System.Drawing.Size(189, 13)
+        Me.AfterHourItem.AppearanceItemCaption.Options.UseTextOptions = True
+        Me.AfterHourItem.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.AfterHourItem.Control = Me.AfterHourSpin
+        Me.AfterHourItem.Location = New System.Drawing.Point(0, 138)
+        Me.AfterHourItem.Name = "LayoutControlItem15"
+        Me.AfterHourItem.Size = New System.Drawing.Size(246, 24)
+        Me.AfterHourItem.Text = "Desbordamiento de horas de ejecución:"
+        Me.AfterHourItem.TextSize = New System.Drawing.Size(189, 13)
         '
         'CaptionLabelItem
         '
@@ -699,32 +699,32 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.CaptionLabelItem.TextAlignMode = DevExpress.XtraLayout.TextAlignModeItem.CustomSize
         Me.CaptionLabelItem.TextSize = New System.Drawing.Size(50, 20)
         '
-        'VisibleItem
+        'SupplierCancellationItem
         '
-        Me.VisibleItem.Control = Me.VisibleCheckBox
-        Me.VisibleItem.Location = New System.Drawing.Point(0, 341)
-        Me.VisibleItem.Name = "LayoutControlItem9"
-        Me.VisibleItem.Size = New System.Drawing.Size(389, 24)
-        Me.VisibleItem.TextSize = New System.Drawing.Size(0, 0)
-        Me.VisibleItem.TextVisible = False
+        Me.SupplierCancellationItem.Control = Me.SupplierCancellationCheck
+        Me.SupplierCancellationItem.Location = New System.Drawing.Point(0, 341)
+        Me.SupplierCancellationItem.Name = "LayoutControlItem9"
+        Me.SupplierCancellationItem.Size = New System.Drawing.Size(389, 24)
+        Me.SupplierCancellationItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.SupplierCancellationItem.TextVisible = False
         '
-        'ActiveItem
+        'ClientCancellationItem
         '
-        Me.ActiveItem.Control = Me.ActiveCheckBox
-        Me.ActiveItem.Location = New System.Drawing.Point(0, 317)
-        Me.ActiveItem.Name = "LayoutControlItem19"
-        Me.ActiveItem.Size = New System.Drawing.Size(389, 24)
-        Me.ActiveItem.TextSize = New System.Drawing.Size(0, 0)
-        Me.ActiveItem.TextVisible = False
+        Me.ClientCancellationItem.Control = Me.ClientCancellationCheck
+        Me.ClientCancellationItem.Location = New System.Drawing.Point(0, 317)
+        Me.ClientCancellationItem.Name = "LayoutControlItem19"
+        Me.ClientCancellationItem.Size = New System.Drawing.Size(389, 24)
+        Me.ClientCancellationItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.ClientCancellationItem.TextVisible = False
         '
-        'ViewComboItem
+        'DataSourceItem
         '
-        Me.ViewComboItem.Control = Me.ViewComboBox
-        Me.ViewComboItem.Location = New System.Drawing.Point(0, 365)
-        Me.ViewComboItem.Name = "SimpleLabelItem2"
-        Me.ViewComboItem.Size = New System.Drawing.Size(389, 24)
-        Me.ViewComboItem.Text = "Manejo de cancelación:"
-        Me.ViewComboItem.TextSize = New System.Drawing.Size(189, 13)
+        Me.DataSourceItem.Control = Me.DataSourceCombo
+        Me.DataSourceItem.Location = New System.Drawing.Point(0, 365)
+        Me.DataSourceItem.Name = "SimpleLabelItem2"
+        Me.DataSourceItem.Size = New System.Drawing.Size(389, 24)
+        Me.DataSourceItem.Text = "Manejo de cancelación:"
+        Me.DataSourceItem.TextSize = New System.Drawing.Size(189, 13)
         '
         'SeparatorMain
         '
@@ -734,31 +734,31 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.SeparatorMain.Size = New System.Drawing.Size(389, 11)
         Me.SeparatorMain.Spacing = New DevExpress.XtraLayout.Utils.Padding(0, 0, 5, 5)
         '
-        'RecurrenceItem
+        'RejectPreviousItem
         '
-        Me.RecurrenceItem.AppearanceItemCaption.Options.UseTextOptions = True
-        Me.RecurrenceItem.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
-        Me.RecurrenceItem.Control = Me.SpinRejectPrevious
-        Me.RecurrenceItem.Location = New System.Drawing.Point(0, 245)
-        Me.RecurrenceItem.Name = "LayoutControlItem2"
-        Me.RecurrenceItem.OptionsToolTip.ToolTip = "Programar la ejecución recurrente del perfil de recepción de autodescargas."
-        Me.RecurrenceItem.OptionsToolTip.ToolTipTitle = "Ejecución Recurrente"
-        Me.RecurrenceItem.Size = New System.Drawing.Size(246, 24)
-        Me.RecurrenceItem.Text = "Programar ejecución recurrente:"
-        Me.RecurrenceItem.TextSize = New System.Drawing.Size(189, 13)
+        Me.RejectPreviousItem.AppearanceItemCaption.Options.UseTextOptions = True
+        Me.RejectPreviousItem.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.RejectPreviousItem.Control = Me.SpinRejectPrevious
+        Me.RejectPreviousItem.Location = New System.Drawing.Point(0, 245)
+        Me.RejectPreviousItem.Name = "LayoutControlItem2"
+        Me.RejectPreviousItem.OptionsToolTip.ToolTip = "Programar la ejecución recurrente del perfil de recepción de autodescargas."
+        Me.RejectPreviousItem.OptionsToolTip.ToolTipTitle = "Ejecución Recurrente"
+        Me.RejectPreviousItem.Size = New System.Drawing.Size(246, 24)
+        Me.RejectPreviousItem.Text = "Programar ejecución recurrente:"
+        Me.RejectPreviousItem.TextSize = New System.Drawing.Size(189, 13)
         '
-        'ItemAttempts
+        'RejectAfterHoursItem
         '
-        Me.ItemAttempts.AppearanceItemCaption.Options.UseTextOptions = True
-        Me.ItemAttempts.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
-        Me.ItemAttempts.Control = Me.SpinRejectAfterHours
-        Me.ItemAttempts.Location = New System.Drawing.Point(0, 269)
-        Me.ItemAttempts.Name = "LayoutControlItem3"
-        Me.ItemAttempts.OptionsToolTip.IconToolTipTitle = "Establecer periodicidad"
-        Me.ItemAttempts.OptionsToolTip.ToolTipTitle = "Periodicidad"
-        Me.ItemAttempts.Size = New System.Drawing.Size(246, 24)
-        Me.ItemAttempts.Text = "Periodicidad:"
-        Me.ItemAttempts.TextSize = New System.Drawing.Size(189, 13)
+        Me.RejectAfterHoursItem.AppearanceItemCaption.Options.UseTextOptions = True
+        Me.RejectAfterHoursItem.AppearanceItemCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
+        Me.RejectAfterHoursItem.Control = Me.SpinRejectAfterHours
+        Me.RejectAfterHoursItem.Location = New System.Drawing.Point(0, 269)
+        Me.RejectAfterHoursItem.Name = "LayoutControlItem3"
+        Me.RejectAfterHoursItem.OptionsToolTip.IconToolTipTitle = "Establecer periodicidad"
+        Me.RejectAfterHoursItem.OptionsToolTip.ToolTipTitle = "Periodicidad"
+        Me.RejectAfterHoursItem.Size = New System.Drawing.Size(246, 24)
+        Me.RejectAfterHoursItem.Text = "Periodicidad:"
+        Me.RejectAfterHoursItem.TextSize = New System.Drawing.Size(189, 13)
         '
         'ItemTimeInterval
         '
@@ -778,15 +778,15 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.ItemAfterHour.TextSize = New System.Drawing.Size(0, 0)
         Me.ItemAfterHour.TextVisible = False
         '
-        'SecondaryButtonItem
+        'RemoveHourItem
         '
-        Me.SecondaryButtonItem.Control = Me.SecondaryButton
-        Me.SecondaryButtonItem.Location = New System.Drawing.Point(0, 104)
-        Me.SecondaryButtonItem.Name = "LayoutControlItem7"
-        Me.SecondaryButtonItem.Padding = New DevExpress.XtraLayout.Utils.Padding(2, 2, 2, 10)
-        Me.SecondaryButtonItem.Size = New System.Drawing.Size(389, 34)
-        Me.SecondaryButtonItem.TextSize = New System.Drawing.Size(0, 0)
-        Me.SecondaryButtonItem.TextVisible = False
+        Me.RemoveHourItem.Control = Me.RemoveHourButton
+        Me.RemoveHourItem.Location = New System.Drawing.Point(0, 104)
+        Me.RemoveHourItem.Name = "LayoutControlItem7"
+        Me.RemoveHourItem.Padding = New DevExpress.XtraLayout.Utils.Padding(2, 2, 2, 10)
+        Me.RemoveHourItem.Size = New System.Drawing.Size(389, 34)
+        Me.RemoveHourItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.RemoveHourItem.TextVisible = False
         '
         'SettingsTabs
         '
@@ -798,7 +798,7 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.SettingsTabs.SelectedTabPage = Me.GeneralTab
         Me.SettingsTabs.Size = New System.Drawing.Size(431, 434)
         Me.SettingsTabs.TabIndex = 1
-        Me.SettingsTabs.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.GeneralTab, Me.AdvancedTab})
+        Me.SettingsTabs.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.GeneralTab, Me.ProjectsTab})
         '
         'GeneralTab
         '
@@ -807,66 +807,66 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.GeneralTab.Size = New System.Drawing.Size(429, 409)
         Me.GeneralTab.Text = "Perfil de Recepción de Cancelaciones"
         '
-        'AdvancedTab
+        'ProjectsTab
         '
-        Me.AdvancedTab.Appearance.PageClient.BackColor = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(239, Byte), Integer))
-        Me.AdvancedTab.Appearance.PageClient.Options.UseBackColor = True
-        Me.AdvancedTab.Controls.Add(Me.ContentSplitter)
-        Me.AdvancedTab.Name = "XtraTabPage2"
-        Me.AdvancedTab.Size = New System.Drawing.Size(778, 389)
-        Me.AdvancedTab.Text = "Contraseñas del certificado"
+        Me.ProjectsTab.Appearance.PageClient.BackColor = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(239, Byte), Integer))
+        Me.ProjectsTab.Appearance.PageClient.Options.UseBackColor = True
+        Me.ProjectsTab.Controls.Add(Me.ProjectsSplitter)
+        Me.ProjectsTab.Name = "XtraTabPage2"
+        Me.ProjectsTab.Size = New System.Drawing.Size(778, 389)
+        Me.ProjectsTab.Text = "Contraseñas del certificado"
         '
-        'ContentSplitter
+        'ProjectsSplitter
         '
-        Me.ContentSplitter.Appearance.BackColor = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(239, Byte), Integer))
-        Me.ContentSplitter.Appearance.Options.UseBackColor = True
-        Me.ContentSplitter.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ContentSplitter.Horizontal = False
-        Me.ContentSplitter.Location = New System.Drawing.Point(0, 0)
-        Me.ContentSplitter.Name = "SplitContainerControl1"
-        Me.ContentSplitter.Panel1.Controls.Add(Me.DetailLayout)
-        Me.ContentSplitter.Panel1.Text = "Panel1"
-        Me.ContentSplitter.Panel2.Controls.Add(Me.FooterLayout)
-        Me.ContentSplitter.Panel2.Text = "Panel2"
-        Me.ContentSplitter.Size = New System.Drawing.Size(778, 389)
-        Me.ContentSplitter.SplitterPosition = 269
-        Me.ContentSplitter.TabIndex = 0
-        Me.ContentSplitter.Text = "SplitContainerControl1"
+        Me.ProjectsSplitter.Appearance.BackColor = System.Drawing.Color.FromArgb(CType(CType(235, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(239, Byte), Integer))
+        Me.ProjectsSplitter.Appearance.Options.UseBackColor = True
+        Me.ProjectsSplitter.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ProjectsSplitter.Horizontal = False
+        Me.ProjectsSplitter.Location = New System.Drawing.Point(0, 0)
+        Me.ProjectsSplitter.Name = "SplitContainerControl1"
+        Me.ProjectsSplitter.Panel1.Controls.Add(Me.ProjectsLayout)
+        Me.ProjectsSplitter.Panel1.Text = "Panel1"
+        Me.ProjectsSplitter.Panel2.Controls.Add(Me.ProjectInputLayout)
+        Me.ProjectsSplitter.Panel2.Text = "Panel2"
+        Me.ProjectsSplitter.Size = New System.Drawing.Size(778, 389)
+        Me.ProjectsSplitter.SplitterPosition = 269
+        Me.ProjectsSplitter.TabIndex = 0
+        Me.ProjectsSplitter.Text = "SplitContainerControl1"
         '
-        'DetailLayout
+        'ProjectsLayout
         '
-        Me.DetailLayout.Controls.Add(Me.BrowseButton)
-        Me.DetailLayout.Controls.Add(Me.NameTextEdit)
-        Me.DetailLayout.Controls.Add(Me.SaveButton)
-        Me.DetailLayout.Controls.Add(Me.CancelButton)
-        Me.DetailLayout.Controls.Add(Me.LookupGrid)
-        Me.DetailLayout.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.DetailLayout.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.DetailLayout.ForeColor = System.Drawing.SystemColors.HotTrack
-        Me.DetailLayout.Location = New System.Drawing.Point(0, 0)
-        Me.DetailLayout.Name = "LayoutControl3"
-        Me.DetailLayout.OptionsView.UseDefaultDragAndDropRendering = False
-        Me.DetailLayout.Root = Me.DetailGroup
-        Me.DetailLayout.Size = New System.Drawing.Size(778, 269)
-        Me.DetailLayout.TabIndex = 0
-        Me.DetailLayout.Text = "LayoutControl3"
+        Me.ProjectsLayout.Controls.Add(Me.EmailSettingsButton)
+        Me.ProjectsLayout.Controls.Add(Me.AdminEmailEdit)
+        Me.ProjectsLayout.Controls.Add(Me.DeleteProjectButton)
+        Me.ProjectsLayout.Controls.Add(Me.NewProjectButton)
+        Me.ProjectsLayout.Controls.Add(Me.ProjectsGrid)
+        Me.ProjectsLayout.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ProjectsLayout.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ProjectsLayout.ForeColor = System.Drawing.SystemColors.HotTrack
+        Me.ProjectsLayout.Location = New System.Drawing.Point(0, 0)
+        Me.ProjectsLayout.Name = "LayoutControl3"
+        Me.ProjectsLayout.OptionsView.UseDefaultDragAndDropRendering = False
+        Me.ProjectsLayout.Root = Me.ProjectsLayoutRoot
+        Me.ProjectsLayout.Size = New System.Drawing.Size(778, 269)
+        Me.ProjectsLayout.TabIndex = 0
+        Me.ProjectsLayout.Text = "LayoutControl3"
         '
-        'BrowseButton
+        'EmailSettingsButton
         '
-        Me.BrowseButton.Location = New System.Drawing.Point(525, 12)
-        Me.BrowseButton.Name = "SimpleButton5"
-        Me.BrowseButton.Size = New System.Drawing.Size(198, 22)
-        Me.BrowseButton.StyleController = Me.DetailLayout
-        Me.BrowseButton.TabIndex = 9
-        Me.BrowseButton.Text = "Contraseñas del certificado"
+        Me.EmailSettingsButton.Location = New System.Drawing.Point(525, 12)
+        Me.EmailSettingsButton.Name = "SimpleButton5"
+        Me.EmailSettingsButton.Size = New System.Drawing.Size(198, 22)
+        Me.EmailSettingsButton.StyleController = Me.ProjectsLayout
+        Me.EmailSettingsButton.TabIndex = 9
+        Me.EmailSettingsButton.Text = "Contraseñas del certificado"
         '
-        'NameTextEdit
+        'AdminEmailEdit
         '
-        Me.NameTextEdit.Location = New System.Drawing.Point(84, 12)
-        Me.NameTextEdit.MenuManager = Me.RibbonControl
-        Me.NameTextEdit.Name = "TextEdit6"
-        Me.NameTextEdit.Size = New System.Drawing.Size(432, 20)
-        Me.NameTextEdit.StyleController = Me.DetailLayout
+        Me.AdminEmailEdit.Location = New System.Drawing.Point(84, 12)
+        Me.AdminEmailEdit.MenuManager = Me.RibbonControl
+        Me.AdminEmailEdit.Name = "TextEdit6"
+        Me.AdminEmailEdit.Size = New System.Drawing.Size(432, 20)
+        Me.AdminEmailEdit.StyleController = Me.ProjectsLayout
         ToolTipTitleItem15.Text = "Certificado"
         ToolTipItem8.LeftIndent = 6
         ToolTipItem8.Text = "Agrega un Certificado de la Firma Electrónica del SAT con el cual será certificad" &
@@ -876,58 +876,58 @@ Partial Public NotInheritable Class CancelationConfigForm
         SuperToolTip8.Items.Add(ToolTipTitleItem15)
         SuperToolTip8.Items.Add(ToolTipItem8)
         SuperToolTip8.Items.Add(ToolTipTitleItem16)
-        Me.NameTextEdit.SuperTip = SuperToolTip8
-        Me.NameTextEdit.TabIndex = 8
+        Me.AdminEmailEdit.SuperTip = SuperToolTip8
+        Me.AdminEmailEdit.TabIndex = 8
         '
-        'SaveButton
+        'DeleteProjectButton
         '
-        Me.SaveButton.Appearance.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.SaveButton.Appearance.ForeColor = System.Drawing.Color.Maroon
-        Me.SaveButton.Appearance.Options.UseFont = True
-        Me.SaveButton.Appearance.Options.UseForeColor = True
-        Me.SaveButton.ImageOptions.Image = UiResources.GetBitmapSix()
-        Me.SaveButton.ImageOptions.ImageToTextAlignment = DevExpress.XtraEditors.ImageAlignToText.TopCenter
-        Me.SaveButton.Location = New System.Drawing.Point(687, 70)
-        Me.SaveButton.Name = "SimpleButton1"
-        Me.SaveButton.Size = New System.Drawing.Size(79, 28)
-        Me.SaveButton.StyleController = Me.DetailLayout
-        Me.SaveButton.TabIndex = 7
+        Me.DeleteProjectButton.Appearance.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.DeleteProjectButton.Appearance.ForeColor = System.Drawing.Color.Maroon
+        Me.DeleteProjectButton.Appearance.Options.UseFont = True
+        Me.DeleteProjectButton.Appearance.Options.UseForeColor = True
+        Me.DeleteProjectButton.ImageOptions.Image = UiResources.GetBitmapSix()
+        Me.DeleteProjectButton.ImageOptions.ImageToTextAlignment = DevExpress.XtraEditors.ImageAlignToText.TopCenter
+        Me.DeleteProjectButton.Location = New System.Drawing.Point(687, 70)
+        Me.DeleteProjectButton.Name = "SimpleButton1"
+        Me.DeleteProjectButton.Size = New System.Drawing.Size(79, 28)
+        Me.DeleteProjectButton.StyleController = Me.ProjectsLayout
+        Me.DeleteProjectButton.TabIndex = 7
         '
-        'CancelButton
+        'NewProjectButton
         '
-        Me.CancelButton.Appearance.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CancelButton.Appearance.ForeColor = System.Drawing.Color.RoyalBlue
-        Me.CancelButton.Appearance.Options.UseFont = True
-        Me.CancelButton.Appearance.Options.UseForeColor = True
-        Me.CancelButton.ImageOptions.Image = UiResources.GetBitmapFive()
-        Me.CancelButton.ImageOptions.ImageToTextAlignment = DevExpress.XtraEditors.ImageAlignToText.TopCenter
-        Me.CancelButton.Location = New System.Drawing.Point(687, 38)
-        Me.CancelButton.Name = "SimpleButton2"
-        Me.CancelButton.Size = New System.Drawing.Size(79, 28)
-        Me.CancelButton.StyleController = Me.DetailLayout
-        Me.CancelButton.TabIndex = 6
+        Me.NewProjectButton.Appearance.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NewProjectButton.Appearance.ForeColor = System.Drawing.Color.RoyalBlue
+        Me.NewProjectButton.Appearance.Options.UseFont = True
+        Me.NewProjectButton.Appearance.Options.UseForeColor = True
+        Me.NewProjectButton.ImageOptions.Image = UiResources.GetBitmapFive()
+        Me.NewProjectButton.ImageOptions.ImageToTextAlignment = DevExpress.XtraEditors.ImageAlignToText.TopCenter
+        Me.NewProjectButton.Location = New System.Drawing.Point(687, 38)
+        Me.NewProjectButton.Name = "SimpleButton2"
+        Me.NewProjectButton.Size = New System.Drawing.Size(79, 28)
+        Me.NewProjectButton.StyleController = Me.ProjectsLayout
+        Me.NewProjectButton.TabIndex = 6
         '
-        'LookupGrid
+        'ProjectsGrid
         '
-        Me.LookupGrid.Location = New System.Drawing.Point(12, 38)
-        Me.LookupGrid.MainView = Me.LookupGridView
-        Me.LookupGrid.Name = "GridControl3"
-        Me.LookupGrid.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.LookupRepositoryEdit, Me.TextRepositoryEdit})
-        Me.LookupGrid.Size = New System.Drawing.Size(671, 219)
-        Me.LookupGrid.TabIndex = 5
-        Me.LookupGrid.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.LookupGridView})
+        Me.ProjectsGrid.Location = New System.Drawing.Point(12, 38)
+        Me.ProjectsGrid.MainView = Me.ProjectsView
+        Me.ProjectsGrid.Name = "GridControl3"
+        Me.ProjectsGrid.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.LookupRepositoryEdit, Me.TextRepositoryEdit})
+        Me.ProjectsGrid.Size = New System.Drawing.Size(671, 219)
+        Me.ProjectsGrid.TabIndex = 5
+        Me.ProjectsGrid.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.ProjectsView})
         '
-        'LookupGridView
+        'ProjectsView
         '
-        Me.LookupGridView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.LookupKeyColumn, Me.LookupValueColumn})
-        Me.LookupGridView.GridControl = Me.LookupGrid
-        Me.LookupGridView.Name = "GridView4"
-        Me.LookupGridView.NewItemRowText = "Click aquí para una nueva fila"
-        Me.LookupGridView.OptionsEditForm.EditFormColumnCount = 1
-        Me.LookupGridView.OptionsNavigation.EnterMoveNextColumn = True
-        Me.LookupGridView.OptionsView.ShowGroupPanel = False
-        Me.LookupGridView.OptionsView.ShowViewCaption = True
-        Me.LookupGridView.ViewCaption = "Certificados de la Empresa"
+        Me.ProjectsView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.LookupKeyColumn, Me.LookupValueColumn})
+        Me.ProjectsView.GridControl = Me.ProjectsGrid
+        Me.ProjectsView.Name = "GridView4"
+        Me.ProjectsView.NewItemRowText = "Click aquí para una nueva fila"
+        Me.ProjectsView.OptionsEditForm.EditFormColumnCount = 1
+        Me.ProjectsView.OptionsNavigation.EnterMoveNextColumn = True
+        Me.ProjectsView.OptionsView.ShowGroupPanel = False
+        Me.ProjectsView.OptionsView.ShowViewCaption = True
+        Me.ProjectsView.ViewCaption = "Certificados de la Empresa"
         '
         'LookupKeyColumn
         '
@@ -959,88 +959,88 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.TextRepositoryEdit.AutoHeight = False
         Me.TextRepositoryEdit.Name = "RepositoryItemTextEdit1"
         '
-        'DetailGroup
+        'ProjectsLayoutRoot
         '
-        Me.DetailGroup.EnableIndentsWithoutBorders = DevExpress.Utils.DefaultBoolean.[True]
-        Me.DetailGroup.GroupBordersVisible = False
-        Me.DetailGroup.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.LookupGridItem, Me.CancelButtonItem, Me.SaveButtonItem, Me.NameItem, Me.BrowseItem})
-        Me.DetailGroup.Name = "LayoutControlGroup4"
-        Me.DetailGroup.Size = New System.Drawing.Size(778, 269)
-        Me.DetailGroup.TextVisible = False
+        Me.ProjectsLayoutRoot.EnableIndentsWithoutBorders = DevExpress.Utils.DefaultBoolean.[True]
+        Me.ProjectsLayoutRoot.GroupBordersVisible = False
+        Me.ProjectsLayoutRoot.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.ProjectsGridItem, Me.NewProjectItem, Me.DeleteProjectItem, Me.AdminEmailItem, Me.EmailSettingsItem})
+        Me.ProjectsLayoutRoot.Name = "LayoutControlGroup4"
+        Me.ProjectsLayoutRoot.Size = New System.Drawing.Size(778, 269)
+        Me.ProjectsLayoutRoot.TextVisible = False
         '
-        'LookupGridItem
+        'ProjectsGridItem
         '
-        Me.LookupGridItem.Control = Me.LookupGrid
-        Me.LookupGridItem.Location = New System.Drawing.Point(0, 26)
-        Me.LookupGridItem.Name = "LayoutControlItem48"
-        Me.LookupGridItem.Size = New System.Drawing.Size(675, 223)
-        Me.LookupGridItem.TextSize = New System.Drawing.Size(0, 0)
-        Me.LookupGridItem.TextVisible = False
+        Me.ProjectsGridItem.Control = Me.ProjectsGrid
+        Me.ProjectsGridItem.Location = New System.Drawing.Point(0, 26)
+        Me.ProjectsGridItem.Name = "LayoutControlItem48"
+        Me.ProjectsGridItem.Size = New System.Drawing.Size(675, 223)
+        Me.ProjectsGridItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.ProjectsGridItem.TextVisible = False
         '
-        'CancelButtonItem
+        'NewProjectItem
         '
-        Me.CancelButtonItem.Control = Me.CancelButton
-        Me.CancelButtonItem.Location = New System.Drawing.Point(675, 26)
-        Me.CancelButtonItem.Name = "LayoutControlItem49"
-        Me.CancelButtonItem.Size = New System.Drawing.Size(83, 32)
-        Me.CancelButtonItem.TextSize = New System.Drawing.Size(0, 0)
-        Me.CancelButtonItem.TextVisible = False
+        Me.NewProjectItem.Control = Me.NewProjectButton
+        Me.NewProjectItem.Location = New System.Drawing.Point(675, 26)
+        Me.NewProjectItem.Name = "LayoutControlItem49"
+        Me.NewProjectItem.Size = New System.Drawing.Size(83, 32)
+        Me.NewProjectItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.NewProjectItem.TextVisible = False
         '
-        'SaveButtonItem
+        'DeleteProjectItem
         '
-        Me.SaveButtonItem.Control = Me.SaveButton
-        Me.SaveButtonItem.Location = New System.Drawing.Point(675, 58)
-        Me.SaveButtonItem.Name = "LayoutControlItem50"
-        Me.SaveButtonItem.Size = New System.Drawing.Size(83, 191)
-        Me.SaveButtonItem.TextSize = New System.Drawing.Size(0, 0)
-        Me.SaveButtonItem.TextVisible = False
+        Me.DeleteProjectItem.Control = Me.DeleteProjectButton
+        Me.DeleteProjectItem.Location = New System.Drawing.Point(675, 58)
+        Me.DeleteProjectItem.Name = "LayoutControlItem50"
+        Me.DeleteProjectItem.Size = New System.Drawing.Size(83, 191)
+        Me.DeleteProjectItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.DeleteProjectItem.TextVisible = False
         '
-        'NameItem
+        'AdminEmailItem
         '
-        Me.NameItem.AppearanceItemCaption.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
-        Me.NameItem.AppearanceItemCaption.Options.UseForeColor = True
-        Me.NameItem.Control = Me.NameTextEdit
-        Me.NameItem.Location = New System.Drawing.Point(0, 0)
-        Me.NameItem.Name = "LayoutControlItem51"
-        Me.NameItem.Size = New System.Drawing.Size(513, 26)
-        Me.NameItem.Spacing = New DevExpress.XtraLayout.Utils.Padding(0, 5, 0, 0)
-        Me.NameItem.Text = "Certificado:"
-        Me.NameItem.TextSize = New System.Drawing.Size(69, 13)
+        Me.AdminEmailItem.AppearanceItemCaption.ForeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.AdminEmailItem.AppearanceItemCaption.Options.UseForeColor = True
+        Me.AdminEmailItem.Control = Me.AdminEmailEdit
+        Me.AdminEmailItem.Location = New System.Drawing.Point(0, 0)
+        Me.AdminEmailItem.Name = "LayoutControlItem51"
+        Me.AdminEmailItem.Size = New System.Drawing.Size(513, 26)
+        Me.AdminEmailItem.Spacing = New DevExpress.XtraLayout.Utils.Padding(0, 5, 0, 0)
+        Me.AdminEmailItem.Text = "Certificado:"
+        Me.AdminEmailItem.TextSize = New System.Drawing.Size(69, 13)
         '
-        'BrowseItem
+        'EmailSettingsItem
         '
-        Me.BrowseItem.Control = Me.BrowseButton
-        Me.BrowseItem.Location = New System.Drawing.Point(513, 0)
-        Me.BrowseItem.Name = "LayoutControlItem52"
-        Me.BrowseItem.Size = New System.Drawing.Size(245, 26)
-        Me.BrowseItem.Spacing = New DevExpress.XtraLayout.Utils.Padding(0, 43, 0, 0)
-        Me.BrowseItem.TextSize = New System.Drawing.Size(0, 0)
-        Me.BrowseItem.TextVisible = False
+        Me.EmailSettingsItem.Control = Me.EmailSettingsButton
+        Me.EmailSettingsItem.Location = New System.Drawing.Point(513, 0)
+        Me.EmailSettingsItem.Name = "LayoutControlItem52"
+        Me.EmailSettingsItem.Size = New System.Drawing.Size(245, 26)
+        Me.EmailSettingsItem.Spacing = New DevExpress.XtraLayout.Utils.Padding(0, 43, 0, 0)
+        Me.EmailSettingsItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.EmailSettingsItem.TextVisible = False
         '
-        'FooterLayout
+        'ProjectInputLayout
         '
-        Me.FooterLayout.Controls.Add(Me.ResetButton)
-        Me.FooterLayout.Controls.Add(Me.ApplyButton)
-        Me.FooterLayout.Controls.Add(Me.TemplateLookUpEdit)
-        Me.FooterLayout.Controls.Add(Me.TitleTextEdit)
-        Me.FooterLayout.Controls.Add(Me.StatusLabel)
-        Me.FooterLayout.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.FooterLayout.Location = New System.Drawing.Point(0, 0)
-        Me.FooterLayout.Name = "LayoutControl1"
-        Me.FooterLayout.OptionsCustomizationForm.DesignTimeCustomizationFormPositionAndSize = New System.Nullable(Of System.Drawing.Rectangle)(New System.Drawing.Rectangle(837, 284, 650, 400))
-        Me.FooterLayout.OptionsView.UseDefaultDragAndDropRendering = False
-        Me.FooterLayout.Root = Me.FooterGroup
-        Me.FooterLayout.Size = New System.Drawing.Size(778, 110)
-        Me.FooterLayout.TabIndex = 0
-        Me.FooterLayout.Text = "LayoutControl1"
+        Me.ProjectInputLayout.Controls.Add(Me.CancelProjectButton)
+        Me.ProjectInputLayout.Controls.Add(Me.AddProjectButton)
+        Me.ProjectInputLayout.Controls.Add(Me.ProjectIdLookUp)
+        Me.ProjectInputLayout.Controls.Add(Me.RfcTextEdit)
+        Me.ProjectInputLayout.Controls.Add(Me.ProjectTitleLabel)
+        Me.ProjectInputLayout.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ProjectInputLayout.Location = New System.Drawing.Point(0, 0)
+        Me.ProjectInputLayout.Name = "LayoutControl1"
+        Me.ProjectInputLayout.OptionsCustomizationForm.DesignTimeCustomizationFormPositionAndSize = New System.Nullable(Of System.Drawing.Rectangle)(New System.Drawing.Rectangle(837, 284, 650, 400))
+        Me.ProjectInputLayout.OptionsView.UseDefaultDragAndDropRendering = False
+        Me.ProjectInputLayout.Root = Me.ProjectInputRoot
+        Me.ProjectInputLayout.Size = New System.Drawing.Size(778, 110)
+        Me.ProjectInputLayout.TabIndex = 0
+        Me.ProjectInputLayout.Text = "LayoutControl1"
         '
-        'ResetButton
+        'CancelProjectButton
         '
-        Me.ResetButton.ImageOptions.Image = UiResources.GetBitmapTen()
-        Me.ResetButton.Location = New System.Drawing.Point(433, 88)
-        Me.ResetButton.Name = "SimpleButton4"
-        Me.ResetButton.Size = New System.Drawing.Size(333, 22)
-        Me.ResetButton.StyleController = Me.FooterLayout
+        Me.CancelProjectButton.ImageOptions.Image = UiResources.GetBitmapTen()
+        Me.CancelProjectButton.Location = New System.Drawing.Point(433, 88)
+        Me.CancelProjectButton.Name = "SimpleButton4"
+        Me.CancelProjectButton.Size = New System.Drawing.Size(333, 22)
+        Me.CancelProjectButton.StyleController = Me.ProjectInputLayout
         ToolTipTitleItem17.Text = "Abrir"
         ToolTipItem9.LeftIndent = 6
         ToolTipItem9.Text = "El campo de ubicación debe contener la ruta a un archivo PFX, de lo contrario no " &
@@ -1051,17 +1051,17 @@ Partial Public NotInheritable Class CancelationConfigForm
         SuperToolTip9.Items.Add(ToolTipItem9)
         SuperToolTip9.Items.Add(ToolTipSeparatorItem2)
         SuperToolTip9.Items.Add(ToolTipTitleItem18)
-        Me.ResetButton.SuperTip = SuperToolTip9
-        Me.ResetButton.TabIndex = 8
-        Me.ResetButton.Text = "Abrir"
+        Me.CancelProjectButton.SuperTip = SuperToolTip9
+        Me.CancelProjectButton.TabIndex = 8
+        Me.CancelProjectButton.Text = "Abrir"
         '
-        'ApplyButton
+        'AddProjectButton
         '
-        Me.ApplyButton.ImageOptions.Image = UiResources.GetBitmapEight()
-        Me.ApplyButton.Location = New System.Drawing.Point(143, 88)
-        Me.ApplyButton.Name = "SimpleButton3"
-        Me.ApplyButton.Size = New System.Drawing.Size(286, 22)
-        Me.ApplyButton.StyleController = Me.FooterLayout
+        Me.AddProjectButton.ImageOptions.Image = UiResources.GetBitmapEight()
+        Me.AddProjectButton.Location = New System.Drawing.Point(143, 88)
+        Me.AddProjectButton.Name = "SimpleButton3"
+        Me.AddProjectButton.Size = New System.Drawing.Size(286, 22)
+        Me.AddProjectButton.StyleController = Me.ProjectInputLayout
         ToolTipTitleItem19.Text = "Browser"
         ToolTipItem10.LeftIndent = 6
         ToolTipItem10.Text = "Abre una ventana de navegación para buscar un archivo de llave privada de la firm" &
@@ -1072,18 +1072,18 @@ Partial Public NotInheritable Class CancelationConfigForm
         SuperToolTip10.Items.Add(ToolTipItem10)
         SuperToolTip10.Items.Add(ToolTipSeparatorItem3)
         SuperToolTip10.Items.Add(ToolTipTitleItem20)
-        Me.ApplyButton.SuperTip = SuperToolTip10
-        Me.ApplyButton.TabIndex = 7
-        Me.ApplyButton.Text = "Browser"
+        Me.AddProjectButton.SuperTip = SuperToolTip10
+        Me.AddProjectButton.TabIndex = 7
+        Me.AddProjectButton.Text = "Browser"
         '
-        'TemplateLookUpEdit
+        'ProjectIdLookUp
         '
-        Me.TemplateLookUpEdit.Location = New System.Drawing.Point(79, 64)
-        Me.TemplateLookUpEdit.MenuManager = Me.RibbonControl
-        Me.TemplateLookUpEdit.Name = "LookUpEdit1"
-        Me.TemplateLookUpEdit.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        Me.TemplateLookUpEdit.Size = New System.Drawing.Size(687, 20)
-        Me.TemplateLookUpEdit.StyleController = Me.FooterLayout
+        Me.ProjectIdLookUp.Location = New System.Drawing.Point(79, 64)
+        Me.ProjectIdLookUp.MenuManager = Me.RibbonControl
+        Me.ProjectIdLookUp.Name = "LookUpEdit1"
+        Me.ProjectIdLookUp.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.ProjectIdLookUp.Size = New System.Drawing.Size(687, 20)
+        Me.ProjectIdLookUp.StyleController = Me.ProjectInputLayout
         ToolTipTitleItem21.Text = "Archivo PFX"
         ToolTipItem11.LeftIndent = 6
         ToolTipItem11.Text = resources.GetString("ToolTipItem2.Text")
@@ -1093,16 +1093,16 @@ Partial Public NotInheritable Class CancelationConfigForm
         SuperToolTip11.Items.Add(ToolTipItem11)
         SuperToolTip11.Items.Add(ToolTipSeparatorItem4)
         SuperToolTip11.Items.Add(ToolTipTitleItem22)
-        Me.TemplateLookUpEdit.SuperTip = SuperToolTip11
-        Me.TemplateLookUpEdit.TabIndex = 6
+        Me.ProjectIdLookUp.SuperTip = SuperToolTip11
+        Me.ProjectIdLookUp.TabIndex = 6
         '
-        'TitleTextEdit
+        'RfcTextEdit
         '
-        Me.TitleTextEdit.Location = New System.Drawing.Point(79, 40)
-        Me.TitleTextEdit.MenuManager = Me.RibbonControl
-        Me.TitleTextEdit.Name = "TextEdit2"
-        Me.TitleTextEdit.Size = New System.Drawing.Size(687, 20)
-        Me.TitleTextEdit.StyleController = Me.FooterLayout
+        Me.RfcTextEdit.Location = New System.Drawing.Point(79, 40)
+        Me.RfcTextEdit.MenuManager = Me.RibbonControl
+        Me.RfcTextEdit.Name = "TextEdit2"
+        Me.RfcTextEdit.Size = New System.Drawing.Size(687, 20)
+        Me.RfcTextEdit.StyleController = Me.ProjectInputLayout
         ToolTipTitleItem23.Text = "Nombre del Certificado"
         ToolTipItem12.LeftIndent = 6
         ToolTipItem12.Text = resources.GetString("ToolTipItem1.Text")
@@ -1112,37 +1112,37 @@ Partial Public NotInheritable Class CancelationConfigForm
         SuperToolTip12.Items.Add(ToolTipItem12)
         SuperToolTip12.Items.Add(ToolTipSeparatorItem5)
         SuperToolTip12.Items.Add(ToolTipTitleItem24)
-        Me.TitleTextEdit.SuperTip = SuperToolTip12
-        Me.TitleTextEdit.TabIndex = 5
+        Me.RfcTextEdit.SuperTip = SuperToolTip12
+        Me.RfcTextEdit.TabIndex = 5
         '
-        'StatusLabel
+        'ProjectTitleLabel
         '
-        Me.StatusLabel.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.StatusLabel.Appearance.Options.UseFont = True
-        Me.StatusLabel.Location = New System.Drawing.Point(12, 12)
-        Me.StatusLabel.Name = "LabelControl1"
-        Me.StatusLabel.Size = New System.Drawing.Size(107, 14)
-        Me.StatusLabel.StyleController = Me.FooterLayout
-        Me.StatusLabel.TabIndex = 4
-        Me.StatusLabel.Text = "Firma Electrónica"
+        Me.ProjectTitleLabel.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ProjectTitleLabel.Appearance.Options.UseFont = True
+        Me.ProjectTitleLabel.Location = New System.Drawing.Point(12, 12)
+        Me.ProjectTitleLabel.Name = "LabelControl1"
+        Me.ProjectTitleLabel.Size = New System.Drawing.Size(107, 14)
+        Me.ProjectTitleLabel.StyleController = Me.ProjectInputLayout
+        Me.ProjectTitleLabel.TabIndex = 4
+        Me.ProjectTitleLabel.Text = "Firma Electrónica"
         '
-        'FooterGroup
+        'ProjectInputRoot
         '
-        Me.FooterGroup.EnableIndentsWithoutBorders = DevExpress.Utils.DefaultBoolean.[True]
-        Me.FooterGroup.GroupBordersVisible = False
-        Me.FooterGroup.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.FooterItem, Me.FooterSpacer, Me.SpareItem, Me.NotesItem, Me.TagsItem, Me.ResetButtonItem, Me.ActionSpacer, Me.ButtonSpacer})
-        Me.FooterGroup.Name = "LayoutControlGroup3"
-        Me.FooterGroup.Size = New System.Drawing.Size(778, 132)
-        Me.FooterGroup.TextVisible = False
+        Me.ProjectInputRoot.EnableIndentsWithoutBorders = DevExpress.Utils.DefaultBoolean.[True]
+        Me.ProjectInputRoot.GroupBordersVisible = False
+        Me.ProjectInputRoot.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.ProjectTitleItem, Me.FooterSpacer, Me.RfcItem, Me.ProjectIdItem, Me.AddProjectItem, Me.CancelProjectItem, Me.ActionSpacer, Me.ButtonSpacer})
+        Me.ProjectInputRoot.Name = "LayoutControlGroup3"
+        Me.ProjectInputRoot.Size = New System.Drawing.Size(778, 132)
+        Me.ProjectInputRoot.TextVisible = False
         '
-        'FooterItem
+        'ProjectTitleItem
         '
-        Me.FooterItem.Control = Me.StatusLabel
-        Me.FooterItem.Location = New System.Drawing.Point(0, 0)
-        Me.FooterItem.Name = "LayoutControlItem29"
-        Me.FooterItem.Size = New System.Drawing.Size(758, 18)
-        Me.FooterItem.TextSize = New System.Drawing.Size(0, 0)
-        Me.FooterItem.TextVisible = False
+        Me.ProjectTitleItem.Control = Me.ProjectTitleLabel
+        Me.ProjectTitleItem.Location = New System.Drawing.Point(0, 0)
+        Me.ProjectTitleItem.Name = "LayoutControlItem29"
+        Me.ProjectTitleItem.Size = New System.Drawing.Size(758, 18)
+        Me.ProjectTitleItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.ProjectTitleItem.TextVisible = False
         '
         'FooterSpacer
         '
@@ -1152,41 +1152,41 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.FooterSpacer.Size = New System.Drawing.Size(758, 10)
         Me.FooterSpacer.TextSize = New System.Drawing.Size(0, 0)
         '
-        'SpareItem
+        'RfcItem
         '
-        Me.SpareItem.Control = Me.TitleTextEdit
-        Me.SpareItem.Location = New System.Drawing.Point(0, 28)
-        Me.SpareItem.Name = "LayoutControlItem17"
-        Me.SpareItem.Size = New System.Drawing.Size(758, 24)
-        Me.SpareItem.Text = "Nombre del Certificado"
-        Me.SpareItem.TextSize = New System.Drawing.Size(64, 13)
+        Me.RfcItem.Control = Me.RfcTextEdit
+        Me.RfcItem.Location = New System.Drawing.Point(0, 28)
+        Me.RfcItem.Name = "LayoutControlItem17"
+        Me.RfcItem.Size = New System.Drawing.Size(758, 24)
+        Me.RfcItem.Text = "Nombre del Certificado"
+        Me.RfcItem.TextSize = New System.Drawing.Size(64, 13)
         '
-        'NotesItem
+        'ProjectIdItem
         '
-        Me.NotesItem.Control = Me.TemplateLookUpEdit
-        Me.NotesItem.Location = New System.Drawing.Point(0, 52)
-        Me.NotesItem.Name = "LayoutControlItem20"
-        Me.NotesItem.Size = New System.Drawing.Size(758, 24)
-        Me.NotesItem.Text = "Archivo PFX"
-        Me.NotesItem.TextSize = New System.Drawing.Size(64, 13)
+        Me.ProjectIdItem.Control = Me.ProjectIdLookUp
+        Me.ProjectIdItem.Location = New System.Drawing.Point(0, 52)
+        Me.ProjectIdItem.Name = "LayoutControlItem20"
+        Me.ProjectIdItem.Size = New System.Drawing.Size(758, 24)
+        Me.ProjectIdItem.Text = "Archivo PFX"
+        Me.ProjectIdItem.TextSize = New System.Drawing.Size(64, 13)
         '
-        'TagsItem
+        'AddProjectItem
         '
-        Me.TagsItem.Control = Me.ApplyButton
-        Me.TagsItem.Location = New System.Drawing.Point(131, 76)
-        Me.TagsItem.Name = "LayoutControlItem21"
-        Me.TagsItem.Size = New System.Drawing.Size(290, 26)
-        Me.TagsItem.TextSize = New System.Drawing.Size(0, 0)
-        Me.TagsItem.TextVisible = False
+        Me.AddProjectItem.Control = Me.AddProjectButton
+        Me.AddProjectItem.Location = New System.Drawing.Point(131, 76)
+        Me.AddProjectItem.Name = "LayoutControlItem21"
+        Me.AddProjectItem.Size = New System.Drawing.Size(290, 26)
+        Me.AddProjectItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.AddProjectItem.TextVisible = False
         '
-        'ResetButtonItem
+        'CancelProjectItem
         '
-        Me.ResetButtonItem.Control = Me.ResetButton
-        Me.ResetButtonItem.Location = New System.Drawing.Point(421, 76)
-        Me.ResetButtonItem.Name = "LayoutControlItem22"
-        Me.ResetButtonItem.Size = New System.Drawing.Size(337, 26)
-        Me.ResetButtonItem.TextSize = New System.Drawing.Size(0, 0)
-        Me.ResetButtonItem.TextVisible = False
+        Me.CancelProjectItem.Control = Me.CancelProjectButton
+        Me.CancelProjectItem.Location = New System.Drawing.Point(421, 76)
+        Me.CancelProjectItem.Name = "LayoutControlItem22"
+        Me.CancelProjectItem.Size = New System.Drawing.Size(337, 26)
+        Me.CancelProjectItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.CancelProjectItem.TextVisible = False
         '
         'ActionSpacer
         '
@@ -1258,66 +1258,66 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.MainLayout.ResumeLayout(False)
         CType(Me.SpinRejectAfterHours.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SpinRejectPrevious.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ViewComboBox.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ActiveCheckBox.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.VisibleCheckBox.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.DurationSpinEdit.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.OffsetSpinEdit.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.StartTimeEdit.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.PagesGrid, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.PagesGridView, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.EnableCheckBox.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.IntervalSpinEdit.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.LimitSpinEdit.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DataSourceCombo.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ClientCancellationCheck.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.SupplierCancellationCheck.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AfterHourSpin.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TimeAttempSpin.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.HourTimeEdit.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DailyHoursGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DailyHoursView, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AutomaticEnabledCheck.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TimeIntervalSpin.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AttemptsSpin.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.MainLayoutGroup, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.EnableItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.PrimaryButtonItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.PagesGridItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.StartTimeItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.LimitItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.OffsetItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.IntervalItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.DurationItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AutomaticEnabledItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AddHourItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DailyHoursItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.HourItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AttemptsItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TimeAttempItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TimeIntervalItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AfterHourItem, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.CaptionLabelItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.VisibleItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ActiveItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ViewComboItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.SupplierCancellationItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ClientCancellationItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DataSourceItem, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SeparatorMain, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.RecurrenceItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ItemAttempts, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.RejectPreviousItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.RejectAfterHoursItem, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ItemTimeInterval, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ItemAfterHour, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.SecondaryButtonItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.RemoveHourItem, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SettingsTabs, System.ComponentModel.ISupportInitialize).EndInit()
         Me.SettingsTabs.ResumeLayout(False)
         Me.GeneralTab.ResumeLayout(False)
-        Me.AdvancedTab.ResumeLayout(False)
-        CType(Me.ContentSplitter, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.ContentSplitter.ResumeLayout(False)
-        CType(Me.DetailLayout, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.DetailLayout.ResumeLayout(False)
-        CType(Me.NameTextEdit.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.LookupGrid, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.LookupGridView, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ProjectsTab.ResumeLayout(False)
+        CType(Me.ProjectsSplitter, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ProjectsSplitter.ResumeLayout(False)
+        CType(Me.ProjectsLayout, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ProjectsLayout.ResumeLayout(False)
+        CType(Me.AdminEmailEdit.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ProjectsGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ProjectsView, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.LookupRepositoryEdit, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.TextRepositoryEdit, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.DetailGroup, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.LookupGridItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.CancelButtonItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.SaveButtonItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.NameItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.BrowseItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.FooterLayout, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.FooterLayout.ResumeLayout(False)
-        CType(Me.TemplateLookUpEdit.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.TitleTextEdit.Properties, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.FooterGroup, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.FooterItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ProjectsLayoutRoot, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ProjectsGridItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.NewProjectItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.DeleteProjectItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AdminEmailItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.EmailSettingsItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ProjectInputLayout, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ProjectInputLayout.ResumeLayout(False)
+        CType(Me.ProjectIdLookUp.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.RfcTextEdit.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ProjectInputRoot, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ProjectTitleItem, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.FooterSpacer, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.SpareItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.NotesItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.TagsItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ResetButtonItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.RfcItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ProjectIdItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AddProjectItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.CancelProjectItem, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ActionSpacer, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ButtonSpacer, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.IconImages, System.ComponentModel.ISupportInitialize).EndInit()

@@ -12,17 +12,17 @@ Partial NotInheritable Class CancelationConfigForm
                 For Each project As LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo In lstProjects
                     dt.Rows.Add(project.Id, project.ConfigurationName)
                 Next
-                TemplateLookUpEdit.Properties.DataSource = dt
-                TemplateLookUpEdit.Properties.ValueMember = "Id"
+                ProjectIdLookUp.Properties.DataSource = dt
+                ProjectIdLookUp.Properties.ValueMember = "Id"
                 ' The editor shows and stores the project number; the configuration name appears
                 ' only in the popup.
-                TemplateLookUpEdit.Properties.DisplayMember = "Id"
-                TemplateLookUpEdit.Properties.BestFitMode = DevExpress.XtraEditors.Controls.BestFitMode.BestFitResizePopup
+                ProjectIdLookUp.Properties.DisplayMember = "Id"
+                ProjectIdLookUp.Properties.BestFitMode = DevExpress.XtraEditors.Controls.BestFitMode.BestFitResizePopup
                 ' The popup is as tall as the project count, so every project shows without
                 ' scrolling.
-                TemplateLookUpEdit.Properties.DropDownRows = lstProjects.Count
-                TemplateLookUpEdit.Properties.SearchMode = DevExpress.XtraEditors.Controls.SearchMode.AutoComplete
-                TemplateLookUpEdit.Properties.AutoSearchColumnIndex = 1
+                ProjectIdLookUp.Properties.DropDownRows = lstProjects.Count
+                ProjectIdLookUp.Properties.SearchMode = DevExpress.XtraEditors.Controls.SearchMode.AutoComplete
+                ProjectIdLookUp.Properties.AutoSearchColumnIndex = 1
             End If
         End If
     End Sub

@@ -22,14 +22,14 @@ Partial Public Class CancelationConfigForm
 #Region "Declaraciones"
 
     Friend WithEvents ComboSection As DevExpress.XtraEditors.ComboBoxEdit
-    Friend WithEvents ViewComboItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents DataSourceItem As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents LabelAttempts As System.Windows.Forms.Label
     Friend WithEvents LabelHours As System.Windows.Forms.Label
     Friend WithEvents SpinRejectAfterHours As DevExpress.XtraEditors.SpinEdit
     Friend WithEvents SpinRejectPrevious As DevExpress.XtraEditors.SpinEdit
     Friend WithEvents SeparatorMain As DevExpress.XtraLayout.SimpleSeparator
-    Friend WithEvents RecurrenceItem As DevExpress.XtraLayout.LayoutControlItem
-    Friend WithEvents ItemAttempts As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents RejectPreviousItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents RejectAfterHoursItem As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents ItemTimeInterval As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents ItemAfterHour As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents ComboRejectType As DevExpress.XtraEditors.ComboBoxEdit
@@ -52,7 +52,7 @@ Partial Public Class CancelationConfigForm
 
             ' The hour picker starts at the current time. Only its hour and minute are used when
             ' adding.
-            StartTimeEdit.EditValue = Now
+            HourTimeEdit.EditValue = Now
 
             ' This gives LoadOrSaveFromFile an instance to be called on when no config was
             ' supplied through SetConfig.
@@ -69,10 +69,10 @@ Partial Public Class CancelationConfigForm
 
             LoadProjectLookup()
 
-            ' Panel2 holds the RFC and ProjectId inputs. It stays collapsed until Refresh calls
-            ' EnableProjectInputs.
-            ContentSplitter.CollapsePanel = DevExpress.XtraEditors.SplitCollapsePanel.Panel2
-            ContentSplitter.Collapsed = True
+            ' Panel2 holds the RFC and ProjectId inputs. It stays collapsed until OnNewProjectClick
+            ' calls EnableProjectInputs.
+            ProjectsSplitter.CollapsePanel = DevExpress.XtraEditors.SplitCollapsePanel.Panel2
+            ProjectsSplitter.Collapsed = True
 
             DisableProjectInputs()
 
@@ -81,7 +81,7 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnSaveItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles ItemClickButton.ItemClick
+    Private Sub OnSaveItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles SaveButton.ItemClick
         Try
             If ValidateForm() Then
                 SaveControls()
@@ -98,13 +98,13 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnAddHourClick(sender As Object, e As EventArgs) Handles PrimaryButton.Click
+    Private Sub OnAddHourClick(sender As Object, e As EventArgs) Handles AddHourButton.Click
         Try
             For Each item As CancelacionConfigDailyHours In GetConfig().DailyHours
                 item.Hour.ToShortTimeString()
                 ' Duplicates are compared at minute resolution in the current culture's short time
                 ' format. So 08:30:10 and 08:30:50 count as the same hour.
-                If item.Hour.ToShortTimeString() = StartTimeEdit.Time.ToShortTimeString() Then
+                If item.Hour.ToShortTimeString() = HourTimeEdit.Time.ToShortTimeString() Then
                     MessageBox.Show("La hora capturada ya existe en el listado", msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Return
                 End If
@@ -113,19 +113,19 @@ Partial Public Class CancelationConfigForm
             ' The stored Hour is rebuilt from the short time text, which drops the seconds and
             ' takes today's date. For example, 08:30:45 is saved as 08:30. The cast target is the
             ' DailyHours list bound in LoadControls, so Add writes straight into the config.
-            TryCast(PagesGrid.DataSource, List(Of CancelacionConfigDailyHours)).Add(New CancelacionConfigDailyHours() With {.Hour = CDate(StartTimeEdit.Time.ToShortTimeString())})
-            PagesGrid.RefreshDataSource()
+            TryCast(DailyHoursGrid.DataSource, List(Of CancelacionConfigDailyHours)).Add(New CancelacionConfigDailyHours() With {.Hour = CDate(HourTimeEdit.Time.ToShortTimeString())})
+            DailyHoursGrid.RefreshDataSource()
         Catch ex As Exception
             MessageBox.Show(String.Format("No fué posible agregar la hora seleccionada. Error: {0}", ex.Message), msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
-    Private Sub OnRemoveHourClick(sender As Object, e As EventArgs) Handles SecondaryButton.Click
+    Private Sub OnRemoveHourClick(sender As Object, e As EventArgs) Handles RemoveHourButton.Click
         Try
-            Dim indices As Integer() = PagesGridView.GetSelectedRows()
+            Dim indices As Integer() = DailyHoursView.GetSelectedRows()
             ' Rows are deleted from the bound DailyHours list. The file changes only on Save.
             If indices IsNot Nothing AndAlso indices.Count() > 0 Then
-                PagesGridView.DeleteSelectedRows()
+                DailyHoursView.DeleteSelectedRows()
             Else
                 MessageBox.Show("No hay registros seleccionados", msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
@@ -134,7 +134,7 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnHourValidating(sender As Object, e As DevExpress.XtraEditors.Controls.BaseContainerValidateEditorEventArgs) Handles PagesGridView.ValidatingEditor
+    Private Sub OnHourValidating(sender As Object, e As DevExpress.XtraEditors.Controls.BaseContainerValidateEditorEventArgs) Handles DailyHoursView.ValidatingEditor
         Try
             If e.Value Is Nothing Then
                 e.Valid = False
@@ -158,11 +158,11 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnGridMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PagesGridView.MouseDown
+    Private Sub OnGridMouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles DailyHoursView.MouseDown
         Try
             Dim grid As GridView = TryCast(sender, GridView)
             Dim mI As GridHitInfo = grid.CalcHitInfo(e.Location)
-            If mI.InRowCell = True AndAlso mI.Column.FieldName = PageNumberColumn.FieldName Then
+            If mI.InRowCell = True AndAlso mI.Column.FieldName = HourColumn.FieldName Then
                 grid.FocusedRowHandle = mI.RowHandle
                 grid.FocusedColumn = mI.Column
                 ' Marking the event handled stops the grid's default mouse handling on hour cells.
@@ -176,7 +176,7 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnRfcValidating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TitleTextEdit.Validating
+    Private Sub OnRfcValidating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles RfcTextEdit.Validating
         Dim myRestriction As DevExpress.XtraEditors.TextEdit = TryCast(sender, DevExpress.XtraEditors.TextEdit)
         If Not String.IsNullOrEmpty(myRestriction.Text) Then
             Dim errorMessage As String = String.Empty
@@ -194,11 +194,11 @@ Partial Public Class CancelationConfigForm
         End If
     End Sub
 
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles CancelButton.Click
+    Private Sub OnNewProjectClick(sender As Object, e As EventArgs) Handles NewProjectButton.Click
         EnableProjectInputs()
     End Sub
 
-    Private Sub OnDeleteProjectClick(sender As Object, e As EventArgs) Handles SaveButton.Click
+    Private Sub OnDeleteProjectClick(sender As Object, e As EventArgs) Handles DeleteProjectButton.Click
         Try
 
             If bEnableEvents Then
@@ -210,16 +210,16 @@ Partial Public Class CancelationConfigForm
                     Return
                 End If
                 'Get the list of the rows selected
-                Dim selectedRows As Integer() = LookupGridView.GetSelectedRows()
+                Dim selectedRows As Integer() = ProjectsView.GetSelectedRows()
 
                 ' Only the first selected data row is offered for deletion; both answers leave the
                 ' loop, so any other selected rows stay untouched.
                 For Each selecctedRow As Integer In selectedRows
-                    If Not LookupGridView.IsGroupRow(selecctedRow) Then
-                        Dim myProject As CancelacionConfigProjectsConfig = TryCast(LookupGridView.GetRow(selecctedRow), CancelacionConfigProjectsConfig)
+                    If Not ProjectsView.IsGroupRow(selecctedRow) Then
+                        Dim myProject As CancelacionConfigProjectsConfig = TryCast(ProjectsView.GetRow(selecctedRow), CancelacionConfigProjectsConfig)
 
                         If MessageBox.Show(String.Format("No se eliminará el proyecto" & vbCrLf & "RFC: {0}" & vbCrLf & "ProjectId: {1}" & vbCrLf & vbCrLf & "¿Confirma que desea eliminar este cliente?", myProject.RFC, myProject.ProjectId), msgTitulo, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                            LookupGridView.DeleteRow(selecctedRow)
+                            ProjectsView.DeleteRow(selecctedRow)
                             Exit For
                         Else
                             Exit For
@@ -239,7 +239,7 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnAddProjectClick(sender As Object, e As EventArgs) Handles ApplyButton.Click
+    Private Sub OnAddProjectClick(sender As Object, e As EventArgs) Handles AddProjectButton.Click
         Try
 
             If bEnableEvents Then
@@ -248,31 +248,31 @@ Partial Public Class CancelationConfigForm
                 ' the validation Returns below.
                 Me.Cursor = Cursors.WaitCursor
 
-                If String.IsNullOrEmpty(TitleTextEdit.Text) Then
+                If String.IsNullOrEmpty(RfcTextEdit.Text) Then
                     MessageBox.Show("Debe especificar el RFC del cliente", msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Return
                 End If
 
-                If String.IsNullOrEmpty(TemplateLookUpEdit.Text) OrElse Not IsNumeric(TemplateLookUpEdit.Text) Then
+                If String.IsNullOrEmpty(ProjectIdLookUp.Text) OrElse Not IsNumeric(ProjectIdLookUp.Text) Then
                     MessageBox.Show("Debe especificar el ProjectId de PAC del cliente", msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Return
                 End If
 
                 ' CInt cannot fail here because IsNumeric was checked just above. ProjectId and
                 ' RFC must each be unique, and the RFC check is an exact, case-sensitive match.
-                If GetConfig().ProjectsConfig.Exists(Function(c) c.ProjectId = CInt(TemplateLookUpEdit.Text)) Then
-                    MessageBox.Show(String.Format("Ya está registrado el cliente con el project Id: {0}", TemplateLookUpEdit.Text), msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If GetConfig().ProjectsConfig.Exists(Function(c) c.ProjectId = CInt(ProjectIdLookUp.Text)) Then
+                    MessageBox.Show(String.Format("Ya está registrado el cliente con el project Id: {0}", ProjectIdLookUp.Text), msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Return
                 End If
 
-                If GetConfig().ProjectsConfig.Exists(Function(c) c.RFC = TitleTextEdit.Text) Then
-                    MessageBox.Show(String.Format("Ya está registrado el cliente con el RFC: {0}", TitleTextEdit.Text), msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If GetConfig().ProjectsConfig.Exists(Function(c) c.RFC = RfcTextEdit.Text) Then
+                    MessageBox.Show(String.Format("Ya está registrado el cliente con el RFC: {0}", RfcTextEdit.Text), msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Return
                 End If
 
-                ' This adds to the list bound to LookupGrid. DisableProjectInputs then clears and
-                ' collapses the entry panel and re-enables Save and Cancel.
-                GetConfig().ProjectsConfig.Add(New CancelacionConfigProjectsConfig() With {.RFC = TitleTextEdit.Text, .ProjectId = CInt(TemplateLookUpEdit.Text)})
+                ' This adds to the list bound to ProjectsGrid. DisableProjectInputs then clears and
+                ' collapses the entry panel and re-enables New and Delete.
+                GetConfig().ProjectsConfig.Add(New CancelacionConfigProjectsConfig() With {.RFC = RfcTextEdit.Text, .ProjectId = CInt(ProjectIdLookUp.Text)})
                 DisableProjectInputs()
             End If
 
@@ -284,7 +284,7 @@ Partial Public Class CancelationConfigForm
         End Try
     End Sub
 
-    Private Sub OnReloadClick(sender As Object, e As EventArgs) Handles ResetButton.Click
+    Private Sub OnCancelProjectClick(sender As Object, e As EventArgs) Handles CancelProjectButton.Click
         If bEnableEvents Then
             Try
                 ' Clearing the flag while running makes the other handlers that check
@@ -303,7 +303,7 @@ Partial Public Class CancelationConfigForm
 
 #Region "Updates de Labels con imagenes"
 
-    Private Sub OnEmailSettingsClick(sender As Object, e As EventArgs) Handles BrowseButton.Click
+    Private Sub OnEmailSettingsClick(sender As Object, e As EventArgs) Handles EmailSettingsButton.Click
         If bEnableEvents Then
             bEnableEvents = False
             Me.Cursor = Cursors.WaitCursor
@@ -356,27 +356,27 @@ Partial Public Class CancelationConfigForm
     Private Sub LoadControls()
         Try
 
-            PagesGrid.DataSource = GetConfig().DailyHours
+            DailyHoursGrid.DataSource = GetConfig().DailyHours
 
-            ' Each control maps to a config field under a different name. SaveControls must write
-            ' the same pairs back, for example OffsetSpinEdit to TimeAttemp and DurationSpinEdit
+            ' Each control maps to a config field. SaveControls must write
+            ' the same pairs back, for example TimeAttempSpin to TimeAttemp and AfterHourSpin
             ' to AfterHour.
-            OffsetSpinEdit.Value = GetConfig().GeneralConfig.TimeAttemp
-            LimitSpinEdit.Value = GetConfig().GeneralConfig.Attemps
-            IntervalSpinEdit.Value = GetConfig().GeneralConfig.TimeInterval
-            EnableCheckBox.Checked = GetConfig().GeneralConfig.AutomaticEnabled
-            DurationSpinEdit.Value = GetConfig().GeneralConfig.AfterHour
+            TimeAttempSpin.Value = GetConfig().GeneralConfig.TimeAttemp
+            AttemptsSpin.Value = GetConfig().GeneralConfig.Attemps
+            TimeIntervalSpin.Value = GetConfig().GeneralConfig.TimeInterval
+            AutomaticEnabledCheck.Checked = GetConfig().GeneralConfig.AutomaticEnabled
+            AfterHourSpin.Value = GetConfig().GeneralConfig.AfterHour
 
-            VisibleCheckBox.Checked = GetConfig().GeneralConfig.SearchForSupplierCancellation
-            ActiveCheckBox.Checked = GetConfig().GeneralConfig.SearchForClientCancellation
+            SupplierCancellationCheck.Checked = GetConfig().GeneralConfig.SearchForSupplierCancellation
+            ClientCancellationCheck.Checked = GetConfig().GeneralConfig.SearchForClientCancellation
 
-            NameTextEdit.Text = GetConfig().GeneralConfig.AdminEmail.Trim()
+            AdminEmailEdit.Text = GetConfig().GeneralConfig.AdminEmail.Trim()
 
             'lista de proyectos de timbrado
-            LookupGrid.DataSource = GetConfig().ProjectsConfig
-            LookupGrid.RefreshDataSource()
+            ProjectsGrid.DataSource = GetConfig().ProjectsConfig
+            ProjectsGrid.RefreshDataSource()
 
-            ViewComboBox.Text = GetConfig().GeneralConfig.DataSource
+            DataSourceCombo.Text = GetConfig().GeneralConfig.DataSource
 
             'se elige si existe rechazo previo
             SpinRejectPrevious.EditValue = GetConfig().GeneralConfig.RejectPrevious
@@ -394,18 +394,18 @@ Partial Public Class CancelationConfigForm
     Private Sub SaveControls()
         Try
 
-            GetConfig().GeneralConfig.TimeAttemp = Convert.ToInt32(OffsetSpinEdit.Value)
-            GetConfig().GeneralConfig.Attemps = Convert.ToInt32(LimitSpinEdit.Value)
-            GetConfig().GeneralConfig.AutomaticEnabled = CBool(EnableCheckBox.Checked)
-            GetConfig().GeneralConfig.TimeInterval = Convert.ToInt32(IntervalSpinEdit.Value)
-            GetConfig().GeneralConfig.AfterHour = Convert.ToInt32(DurationSpinEdit.Value)
+            GetConfig().GeneralConfig.TimeAttemp = Convert.ToInt32(TimeAttempSpin.Value)
+            GetConfig().GeneralConfig.Attemps = Convert.ToInt32(AttemptsSpin.Value)
+            GetConfig().GeneralConfig.AutomaticEnabled = CBool(AutomaticEnabledCheck.Checked)
+            GetConfig().GeneralConfig.TimeInterval = Convert.ToInt32(TimeIntervalSpin.Value)
+            GetConfig().GeneralConfig.AfterHour = Convert.ToInt32(AfterHourSpin.Value)
 
-            GetConfig().GeneralConfig.SearchForSupplierCancellation = VisibleCheckBox.Checked
-            GetConfig().GeneralConfig.SearchForClientCancellation = ActiveCheckBox.Checked
+            GetConfig().GeneralConfig.SearchForSupplierCancellation = SupplierCancellationCheck.Checked
+            GetConfig().GeneralConfig.SearchForClientCancellation = ClientCancellationCheck.Checked
 
-            GetConfig().GeneralConfig.AdminEmail = NameTextEdit.Text.Trim()
+            GetConfig().GeneralConfig.AdminEmail = AdminEmailEdit.Text.Trim()
 
-            GetConfig().GeneralConfig.DataSource = ViewComboBox.Text.Trim()
+            GetConfig().GeneralConfig.DataSource = DataSourceCombo.Text.Trim()
 
             'se guarda opcion si existe rechazo previo
             GetConfig().GeneralConfig.RejectPrevious = CInt(SpinRejectPrevious.EditValue)
@@ -425,14 +425,14 @@ Partial Public Class CancelationConfigForm
     ''' </summary>
     Public Function ValidateForm()
         Try
-            If String.IsNullOrWhiteSpace(NameTextEdit.Text.Trim()) Then
-                SettingsTabs.SelectedTabPage = AdvancedTab
-                NameTextEdit.Focus()
+            If String.IsNullOrWhiteSpace(AdminEmailEdit.Text.Trim()) Then
+                SettingsTabs.SelectedTabPage = ProjectsTab
+                AdminEmailEdit.Focus()
                 MessageBox.Show("El email del administrador es obligatorio", msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return False
-            ElseIf Not CLS_Email.IsValidEmailAddress(NameTextEdit.Text.Trim()) Then
-                SettingsTabs.SelectedTabPage = AdvancedTab
-                NameTextEdit.Focus()
+            ElseIf Not CLS_Email.IsValidEmailAddress(AdminEmailEdit.Text.Trim()) Then
+                SettingsTabs.SelectedTabPage = ProjectsTab
+                AdminEmailEdit.Focus()
                 MessageBox.Show("El correo no es válido", msgTitulo, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Return False
             End If
@@ -446,32 +446,32 @@ Partial Public Class CancelationConfigForm
 
     ''' <summary>
     ''' This is the inverse of EnableProjectInputs. It clears both inputs, collapses the panel and
-    ''' restores Save and Cancel.
+    ''' restores New and Delete.
     ''' </summary>
     Private Sub DisableProjectInputs()
-        TitleTextEdit.Enabled = False
-        TemplateLookUpEdit.Enabled = False
-        TitleTextEdit.Text = String.Empty
-        TemplateLookUpEdit.EditValue = Nothing
-        ContentSplitter.Collapsed = True
-        CancelButton.Enabled = True
-        SaveButton.Enabled = True
+        RfcTextEdit.Enabled = False
+        ProjectIdLookUp.Enabled = False
+        RfcTextEdit.Text = String.Empty
+        ProjectIdLookUp.EditValue = Nothing
+        ProjectsSplitter.Collapsed = True
+        NewProjectButton.Enabled = True
+        DeleteProjectButton.Enabled = True
     End Sub
 
     ''' <summary>
-    ''' Save and Cancel stay disabled while project entry is open, so the form cannot be closed or
-    ''' saved with a half-entered project.
+    ''' New and Delete stay disabled while project entry is open, so the project list cannot change
+    ''' under a half-entered project.
     ''' </summary>
     Private Sub EnableProjectInputs()
-        TitleTextEdit.Enabled = True
-        TemplateLookUpEdit.Enabled = True
-        TitleTextEdit.Text = String.Empty
-        TemplateLookUpEdit.EditValue = Nothing
+        RfcTextEdit.Enabled = True
+        ProjectIdLookUp.Enabled = True
+        RfcTextEdit.Text = String.Empty
+        ProjectIdLookUp.EditValue = Nothing
 
-        ContentSplitter.Collapsed = False
-        CancelButton.Enabled = False
-        SaveButton.Enabled = False
-        TitleTextEdit.Focus()
+        ProjectsSplitter.Collapsed = False
+        NewProjectButton.Enabled = False
+        DeleteProjectButton.Enabled = False
+        RfcTextEdit.Focus()
 
     End Sub
 

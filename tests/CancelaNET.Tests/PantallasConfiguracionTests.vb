@@ -115,14 +115,14 @@ Public Class PantallasConfiguracionTests
         Call New CLS_CancelacionConfig_Info().SaveToFile("CancelaNET_1.xpacet")
         Using frm As New CancelationConfigForm(), avisos As Timer = Responder(frm, Function(f) Cerrar(f))
             frm.Show()
-            frm.NameTextEdit.Text = admin
+            frm.AdminEmailEdit.Text = admin
             frm.SpinRejectAfterHours.EditValue = 48D
-            frm.SettingsTabs.SelectedTabPage = frm.AdvancedTab
-            frm.CancelButton.PerformClick()
-            frm.TitleTextEdit.Text = rfc
-            frm.TemplateLookUpEdit.EditValue = 1
-            frm.ApplyButton.PerformClick()
-            frm.ItemClickButton.PerformClick()
+            frm.SettingsTabs.SelectedTabPage = frm.ProjectsTab
+            frm.NewProjectButton.PerformClick()
+            frm.RfcTextEdit.Text = rfc
+            frm.ProjectIdLookUp.EditValue = 1
+            frm.AddProjectButton.PerformClick()
+            frm.SaveButton.PerformClick()
         End Using
         Dim leida As CLS_CancelacionConfig_Info = New CLS_Cancelacion_BAL().LoadXMLConfig()
         Assert.Equal(admin, leida.GeneralConfig.AdminEmail)
