@@ -67,8 +67,8 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.MainRibbonGroup = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
         Me.SaveButton = New DevExpress.XtraBars.BarButtonItem()
         Me.MainLayout = New DevExpress.XtraLayout.LayoutControl()
-        Me.LabelAttempts = New System.Windows.Forms.Label()
-        Me.LabelHours = New System.Windows.Forms.Label()
+        Me.MinutesLabel = New System.Windows.Forms.Label()
+        Me.HoursLabel = New System.Windows.Forms.Label()
         Me.SpinRejectAfterHours = New DevExpress.XtraEditors.SpinEdit()
         Me.SpinRejectPrevious = New DevExpress.XtraEditors.SpinEdit()
         Me.DataSourceCombo = New DevExpress.XtraEditors.ComboBoxEdit()
@@ -100,8 +100,8 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.SeparatorMain = New DevExpress.XtraLayout.SimpleSeparator()
         Me.RejectPreviousItem = New DevExpress.XtraLayout.LayoutControlItem()
         Me.RejectAfterHoursItem = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.ItemTimeInterval = New DevExpress.XtraLayout.LayoutControlItem()
-        Me.ItemAfterHour = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.HoursLabelItem = New DevExpress.XtraLayout.LayoutControlItem()
+        Me.MinutesLabelItem = New DevExpress.XtraLayout.LayoutControlItem()
         Me.RemoveHourItem = New DevExpress.XtraLayout.LayoutControlItem()
         Me.SettingsTabs = New DevExpress.XtraTab.XtraTabControl()
         Me.GeneralTab = New DevExpress.XtraTab.XtraTabPage()
@@ -179,8 +179,8 @@ Partial Public NotInheritable Class CancelationConfigForm
         CType(Me.SeparatorMain, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.RejectPreviousItem, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.RejectAfterHoursItem, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ItemTimeInterval, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ItemAfterHour, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.HoursLabelItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.MinutesLabelItem, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.RemoveHourItem, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.SettingsTabs, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SettingsTabs.SuspendLayout()
@@ -291,8 +291,8 @@ Partial Public NotInheritable Class CancelationConfigForm
         'MainLayout
         '
         Me.MainLayout.Controls.Add(Me.ComboRejectType)
-        Me.MainLayout.Controls.Add(Me.LabelAttempts)
-        Me.MainLayout.Controls.Add(Me.LabelHours)
+        Me.MainLayout.Controls.Add(Me.MinutesLabel)
+        Me.MainLayout.Controls.Add(Me.HoursLabel)
         Me.MainLayout.Controls.Add(Me.SpinRejectAfterHours)
         Me.MainLayout.Controls.Add(Me.SpinRejectPrevious)
         Me.MainLayout.Controls.Add(Me.DataSourceCombo)
@@ -317,23 +317,23 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.MainLayout.TabIndex = 0
         Me.MainLayout.Text = "LayoutControl2"
         '
-        'LabelAttempts
+        'MinutesLabel
         '
-        Me.LabelAttempts.Location = New System.Drawing.Point(268, 281)
-        Me.LabelAttempts.Name = "Label2"
-        Me.LabelAttempts.Size = New System.Drawing.Size(139, 20)
-        Me.LabelAttempts.TabIndex = 25
-        Me.LabelAttempts.Text = "minutos de Ejecución"
-        Me.LabelAttempts.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.MinutesLabel.Location = New System.Drawing.Point(268, 281)
+        Me.MinutesLabel.Name = "Label2"
+        Me.MinutesLabel.Size = New System.Drawing.Size(139, 20)
+        Me.MinutesLabel.TabIndex = 25
+        Me.MinutesLabel.Text = "minutos de Ejecución"
+        Me.MinutesLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'LabelHours
+        'HoursLabel
         '
-        Me.LabelHours.Location = New System.Drawing.Point(339, 257)
-        Me.LabelHours.Name = "Label1"
-        Me.LabelHours.Size = New System.Drawing.Size(68, 20)
-        Me.LabelHours.TabIndex = 24
-        Me.LabelHours.Text = "horas"
-        Me.LabelHours.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.HoursLabel.Location = New System.Drawing.Point(339, 257)
+        Me.HoursLabel.Name = "Label1"
+        Me.HoursLabel.Size = New System.Drawing.Size(68, 20)
+        Me.HoursLabel.TabIndex = 24
+        Me.HoursLabel.Text = "horas"
+        Me.HoursLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'SpinRejectAfterHours
         '
@@ -598,7 +598,7 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.MainLayoutGroup.AppearanceGroup.Options.UseBorderColor = True
         Me.MainLayoutGroup.EnableIndentsWithoutBorders = DevExpress.Utils.DefaultBoolean.[True]
         Me.MainLayoutGroup.GroupBordersVisible = False
-        Me.MainLayoutGroup.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.AutomaticEnabledItem, Me.AddHourItem, Me.DailyHoursItem, Me.HourItem, Me.AttemptsItem, Me.TimeAttempItem, Me.TimeIntervalItem, Me.AfterHourItem, Me.CaptionLabelItem, Me.SupplierCancellationItem, Me.ClientCancellationItem, Me.DataSourceItem, Me.SeparatorMain, Me.RejectPreviousItem, Me.RejectAfterHoursItem, Me.ItemTimeInterval, Me.ItemAfterHour, Me.RemoveHourItem, Me.ComboRejectTypeItem})
+        Me.MainLayoutGroup.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.AutomaticEnabledItem, Me.AddHourItem, Me.DailyHoursItem, Me.HourItem, Me.AttemptsItem, Me.TimeAttempItem, Me.TimeIntervalItem, Me.AfterHourItem, Me.CaptionLabelItem, Me.SupplierCancellationItem, Me.ClientCancellationItem, Me.DataSourceItem, Me.SeparatorMain, Me.RejectPreviousItem, Me.RejectAfterHoursItem, Me.HoursLabelItem, Me.MinutesLabelItem, Me.RemoveHourItem, Me.ComboRejectTypeItem})
         Me.MainLayoutGroup.Name = "LayoutControlGroup3"
         Me.MainLayoutGroup.Padding = New DevExpress.XtraLayout.Utils.Padding(20, 20, 10, 10)
         Me.MainLayoutGroup.Size = New System.Drawing.Size(429, 409)
@@ -760,23 +760,23 @@ Partial Public NotInheritable Class CancelationConfigForm
         Me.RejectAfterHoursItem.Text = "Periodicidad:"
         Me.RejectAfterHoursItem.TextSize = New System.Drawing.Size(189, 13)
         '
-        'ItemTimeInterval
+        'HoursLabelItem
         '
-        Me.ItemTimeInterval.Control = Me.LabelHours
-        Me.ItemTimeInterval.Location = New System.Drawing.Point(317, 245)
-        Me.ItemTimeInterval.Name = "LayoutControlItem5"
-        Me.ItemTimeInterval.Size = New System.Drawing.Size(72, 24)
-        Me.ItemTimeInterval.TextSize = New System.Drawing.Size(0, 0)
-        Me.ItemTimeInterval.TextVisible = False
+        Me.HoursLabelItem.Control = Me.HoursLabel
+        Me.HoursLabelItem.Location = New System.Drawing.Point(317, 245)
+        Me.HoursLabelItem.Name = "LayoutControlItem5"
+        Me.HoursLabelItem.Size = New System.Drawing.Size(72, 24)
+        Me.HoursLabelItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.HoursLabelItem.TextVisible = False
         '
-        'ItemAfterHour
+        'MinutesLabelItem
         '
-        Me.ItemAfterHour.Control = Me.LabelAttempts
-        Me.ItemAfterHour.Location = New System.Drawing.Point(246, 269)
-        Me.ItemAfterHour.Name = "LayoutControlItem6"
-        Me.ItemAfterHour.Size = New System.Drawing.Size(143, 24)
-        Me.ItemAfterHour.TextSize = New System.Drawing.Size(0, 0)
-        Me.ItemAfterHour.TextVisible = False
+        Me.MinutesLabelItem.Control = Me.MinutesLabel
+        Me.MinutesLabelItem.Location = New System.Drawing.Point(246, 269)
+        Me.MinutesLabelItem.Name = "LayoutControlItem6"
+        Me.MinutesLabelItem.Size = New System.Drawing.Size(143, 24)
+        Me.MinutesLabelItem.TextSize = New System.Drawing.Size(0, 0)
+        Me.MinutesLabelItem.TextVisible = False
         '
         'RemoveHourItem
         '
@@ -1285,8 +1285,8 @@ Partial Public NotInheritable Class CancelationConfigForm
         CType(Me.SeparatorMain, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.RejectPreviousItem, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.RejectAfterHoursItem, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ItemTimeInterval, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ItemAfterHour, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.HoursLabelItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.MinutesLabelItem, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.RemoveHourItem, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.SettingsTabs, System.ComponentModel.ISupportInitialize).EndInit()
         Me.SettingsTabs.ResumeLayout(False)

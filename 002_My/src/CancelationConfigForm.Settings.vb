@@ -23,15 +23,15 @@ Partial Public Class CancelationConfigForm
 
     Friend WithEvents ComboSection As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents DataSourceItem As DevExpress.XtraLayout.LayoutControlItem
-    Friend WithEvents LabelAttempts As System.Windows.Forms.Label
-    Friend WithEvents LabelHours As System.Windows.Forms.Label
+    Friend WithEvents MinutesLabel As System.Windows.Forms.Label
+    Friend WithEvents HoursLabel As System.Windows.Forms.Label
     Friend WithEvents SpinRejectAfterHours As DevExpress.XtraEditors.SpinEdit
     Friend WithEvents SpinRejectPrevious As DevExpress.XtraEditors.SpinEdit
     Friend WithEvents SeparatorMain As DevExpress.XtraLayout.SimpleSeparator
     Friend WithEvents RejectPreviousItem As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents RejectAfterHoursItem As DevExpress.XtraLayout.LayoutControlItem
-    Friend WithEvents ItemTimeInterval As DevExpress.XtraLayout.LayoutControlItem
-    Friend WithEvents ItemAfterHour As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents HoursLabelItem As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents MinutesLabelItem As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents ComboRejectType As DevExpress.XtraEditors.ComboBoxEdit
     Friend WithEvents ComboRejectTypeItem As DevExpress.XtraLayout.LayoutControlItem
 
