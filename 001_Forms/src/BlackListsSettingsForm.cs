@@ -156,9 +156,8 @@ public sealed class BlackListsSettingsForm : eBookGeneralRibbonForm
     }
 
     /// <summary>
-    /// This handler is wired to ButtonPressed while mButtonEditProject_ButtonClick is wired to
-    /// ButtonClick, so one press of the editor button can reach ShowGridViewCatalog through both
-    /// events.
+    /// Not wired: mButtonEditProject_ButtonClick already opens the catalog for the same press,
+    /// which raises both ButtonPressed and ButtonClick.
     /// </summary>
     private void mButtonEditProject_ButtonPressed(object sender, ButtonPressedEventArgs e)
     {
@@ -444,9 +443,9 @@ public sealed class BlackListsSettingsForm : eBookGeneralRibbonForm
         mButtonEditProject.Size = new System.Drawing.Size(642, 20);
         mButtonEditProject.StyleController = layoutControlProject;
         mButtonEditProject.TabIndex = 7;
-        // ButtonClick, ButtonPressed and DoubleClick all open the project catalog.
+        // ButtonClick and DoubleClick open the project catalog. A press also raises ButtonPressed,
+        // which is left unwired so one press opens the catalog once.
         mButtonEditProject.ButtonClick += new ButtonPressedEventHandler(mButtonEditProject_ButtonClick);
-        mButtonEditProject.ButtonPressed += new ButtonPressedEventHandler(mButtonEditProject_ButtonPressed);
         mButtonEditProject.DoubleClick += new EventHandler(mButtonEditProject_DoubleClick);
         // 
         // layoutControlGroupProject

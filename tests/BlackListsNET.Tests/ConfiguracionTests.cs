@@ -47,6 +47,7 @@ namespace BlackListsNET.Tests
             {
                 e.InstalarLibros();
                 e.Configurar();
+                int catalogos = 0;
                 Entorno.Mensajes(new OptionRunner("MINETRA_BLACKLISTS_NET_CONFIG").PerformOption, f =>
                 {
                     if (f is BlackListsSettingsForm)
@@ -54,17 +55,20 @@ namespace BlackListsNET.Tests
                         f.BeginInvoke(new Action(() =>
                         {
                             Entorno.Campo<Control>(f, "mButtonEditPathXML").Text = e.Xml + "2";
-                            f.GetType().GetMethod("mButtonEditProject_DoubleClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(f, new object[] { f, EventArgs.Empty });
+                            DevExpress.XtraEditors.ButtonEdit proyecto = Entorno.Campo<DevExpress.XtraEditors.ButtonEdit>(f, "mButtonEditProject");
+                            proyecto.PerformClick(proyecto.Properties.Buttons[0]);
                             Entorno.Campo<DevExpress.XtraBars.BarButtonItem>(f, "metroButtonAceptar").PerformClick();
                             f.Close();
                         }));
                         return;
                     }
-                    // La ayuda del catálogo de proyectos: elige el proyecto 2.
+                    // La ayuda del catálogo de proyectos, que un clic abre una vez: elige el proyecto 2.
+                    catalogos++;
                     DataGridView lista = f.Controls.OfType<DataGridView>().Single();
                     lista.CurrentCell = lista.Rows.Cast<DataGridViewRow>().Single(r => Convert.ToString(r.Cells[0].Value) == "2").Cells[0];
                     f.DialogResult = DialogResult.OK;
                 });
+                Assert.Equal(1, catalogos);
                 Assert.Equal(new[] { e.Csv + "|" + e.Xml + "2|2" },
                     e.Tabla("SELECT DirDescargaCSV, DirDescargaXML, IdProject FROM ConfiguracionLN").Rows.Cast<DataRow>().Select(r => r[0] + "|" + r[1] + "|" + r[2]));
             }
