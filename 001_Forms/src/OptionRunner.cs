@@ -844,9 +844,9 @@ public sealed class OptionRunner : BaseMenuOptions
             // is forwarded over the pipe.
             ass.ProgressPercent += new CLS_AssemblyStructure.ProgressPercentEventHandler(SendMessage);
 
-            SendMessage(100);
-
             ass.ExecuteAssemblyBookStructure();
+
+            SendMessage(100);
         }
         catch (System.Exception ex)
         {

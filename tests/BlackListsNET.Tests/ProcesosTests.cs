@@ -58,6 +58,9 @@ namespace BlackListsNET.Tests
             Assert.Equal("ProgressPercent:0", avance.First());
             Assert.Equal("ProgressPercent:100", avance.Last());
             Assert.DoesNotContain(avance, l => !l.StartsWith("ProgressPercent:"));
+            // El 100 llega al terminar la estructura: el avance nunca regresa.
+            int[] numeros = avance.Select(l => int.Parse(l.Substring("ProgressPercent:".Length))).ToArray();
+            Assert.Equal(numeros.OrderBy(n => n), numeros);
         }
 
         /// <summary>(6) CONFIG_LR abre su configuración del integrador; CONFIG_PBE el último documento de las notas.</summary>
