@@ -59,7 +59,9 @@ Public Class CancelacionTests
         Dim a = Solicitud(), b = Solicitud()
         Dim bal As New CLS_Cancelacion_BAL
         Dim dt As DataTable = bal.ConfiguracionTablaComprobantes()
-        Fila(dt, a, "Aceptada en pruebas")("Total") = "no es un número"
+        ' La fila con error es la única de su emisor: su grupo no avisa a nadie y el lote sigue con el siguiente.
+        Dim f As DataRow = Fila(dt, a, "Aceptada en pruebas")
+        f("Total") = "no es un número" : f("RFC Emisor") = "XEXX010101000"
         Fila(dt, b, "Aceptada en pruebas")
         bal.ReponderSolicitudesCancelacion(Llamada, dt, True)
 

@@ -960,10 +960,9 @@ Namespace BusinessLayer
                     Next
                     CallBack.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = "acumuladorIteraciones", .MssgGral = "Estamos enviando una misma notificación a los proveedores para notificar la Aceptación de todas las Cancelaciones Aceptadas", .MssgDet = "Notificación de Cancelaciones Aceptadas por el Sistema de Cancelaciones Automáticas"})
 
-                    ' This is called once per emisor group even when no request in it succeeded.
-                    ' An empty list makes it throw, and because the call sits outside the row
-                    ' handlers, the outer handler ends the whole run at that point.
-                    cancelacionbal.NotificarRespuestaMultipleAProveedorPlantilla(CancelacionInfoArray, AceptacionSolicitudes)
+                    ' A group in which no request succeeded sends nothing: an empty list would
+                    ' throw outside the row handlers and end the whole run.
+                    If CancelacionInfoArray.Count > 0 Then cancelacionbal.NotificarRespuestaMultipleAProveedorPlantilla(CancelacionInfoArray, AceptacionSolicitudes)
                     CancelacionInfoArray = New List(Of CLS_FacturasCancelacion_Info)
                 Next
                 CallBack.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = "iniciarSinchronizacionCompleted", .MssgGral = "Cancelación de Facturas Automática Finalizada"})
