@@ -102,11 +102,11 @@ Public NotInheritable Class CancellationRequestForm
             If String.IsNullOrWhiteSpace(NoteBox.Text) Then
                 Throw New Exception("El motivo es obligatorio.")
             End If
-            ' Writes the same three values into every row of the table, not only selected or
-            ' visible ones.
+            ' Writes the same values into every row of the table, not only selected or visible
+            ' ones. A blank second field keeps each row's issuer e-mail looked up during load.
             For Each rowItem As DataRow In CancellationTable.Rows
                 rowItem("SalidaSAT") = ReferenceEdit.Text
-                rowItem("Email Emisor") = ReasonEdit.Text
+                If Not String.IsNullOrWhiteSpace(ReasonEdit.Text) Then rowItem("Email Emisor") = ReasonEdit.Text
                 rowItem("Motivo De Cancelación") = NoteBox.Text
             Next
 
