@@ -94,7 +94,7 @@ Public NotInheritable Class CancelationForm
                 Next
 
                 ' Points CONFIG back at the starting project. An exception inside the loop skips
-                ' this line and leaves CONFIG on the project being read.
+                ' this line, and the Catch below points it back.
                 ConfigureProject(CurrentProjectId)
                 Return _allInvoices
             End If
@@ -115,6 +115,7 @@ Public NotInheritable Class CancelationForm
 
             Return _defaultInvoices
         Catch ex As Exception
+            ConfigureProject(CurrentProjectId)
             ' Only the message survives, prefixed "Error: ". The original exception type and stack
             ' are dropped.
             Throw New Exception(String.Format("Error: {0}", ex.Message))
@@ -433,12 +434,12 @@ Public NotInheritable Class CancelationForm
                     MessageBox.Show("No existe origen de datos configurado.", "Advertencia", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
 
-                ' Restores the starting project. If anything above throws, this line is skipped
-                ' and CONFIG stays on the row's project.
+                ' Restores the starting project. If anything above throws, the Catch restores it.
                 ConfigureProject(CurrentProjectId)
                 DataView.ClearSelection()
             End If
         Catch Ex As Exception
+            ConfigureProject(CurrentProjectId)
             MessageBox.Show(String.Format("Error {0}", Ex.Message), "CancelaNET", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Finally
             bEnableEvents = True
@@ -533,11 +534,12 @@ Public NotInheritable Class CancelationForm
                     MessageBox.Show("No existe origen de datos configurado para consultar el XML.", "Advertencia", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
 
-                ' Same restore as the report action. It is skipped if anything above throws.
+                ' Same restore as the report action, also done by the Catch if anything above throws.
                 ConfigureProject(CurrentProjectId)
                 DataView.ClearSelection()
             End If
         Catch Ex As Exception
+            ConfigureProject(CurrentProjectId)
             MessageBox.Show(String.Format("Error {0}", Ex.Message), "CancelaNET", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Finally
             bEnableEvents = True
