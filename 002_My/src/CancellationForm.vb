@@ -623,6 +623,7 @@ Public NotInheritable Class CancellationForm
                 bEnableEvents = True ' Enable events
             End If
         Catch ex As Exception
+            bEnableEvents = True ' Enable events
             MessageBox.Show(String.Format(StringTable.ze(-1043507822), ex.Message), StringTable.ze(-1043517966), MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
@@ -635,6 +636,7 @@ Public NotInheritable Class CancellationForm
                 bEnableEvents = True ' Enable events
             End If
         Catch ex As Exception
+            bEnableEvents = True ' Enable events
             MessageBox.Show(String.Format(StringTable.ze(-1043507761), ex.Message), StringTable.ze(-1043517966), MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
     End Sub
