@@ -268,7 +268,7 @@ Partial NotInheritable Class CancellationForm2
         '
         'DetailsReceiverRfcColumn
         '
-        Me.DetailsReceiverRfcColumn.Caption = "NumCuenta"
+        Me.DetailsReceiverRfcColumn.Caption = "RFCReceptor"
         Me.DetailsReceiverRfcColumn.FieldName = "RFCReceptor"
         Me.DetailsReceiverRfcColumn.Name = "NumCuenta"
         Me.DetailsReceiverRfcColumn.Visible = True
@@ -277,7 +277,7 @@ Partial NotInheritable Class CancellationForm2
         '
         'DetailsClientNumberColumn
         '
-        Me.DetailsClientNumberColumn.Caption = "Estatus"
+        Me.DetailsClientNumberColumn.Caption = "NumCliente"
         Me.DetailsClientNumberColumn.FieldName = "NumCliente"
         Me.DetailsClientNumberColumn.Name = "Estatus"
         Me.DetailsClientNumberColumn.Visible = True

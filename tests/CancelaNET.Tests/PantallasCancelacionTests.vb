@@ -89,6 +89,18 @@ Public Class PantallasCancelacionTests
         Dim aviso As XElement = Correos(correo).Single
         Assert.Contains(a.UUID, aviso.<Cuerpo>.Value)
         Assert.Contains(b.UUID, aviso.<Cuerpo>.Value)
+        ' Con el segundo campo en blanco, el aviso va a la dirección del emisor que la pantalla leyó de la solicitud.
+        Dim c = Solicitud()
+        Textos.Clear()
+        Using frm As New CancellationRequestForm With {.UuidList = New List(Of String) From {c.UUID}, .AutoSend = True}, r As Timer = Responder()
+            frm.Show()
+            Esperar(Function() frm.InvoiceGrid.DataSource IsNot Nothing AndAlso frm.bEnableEvents)
+            frm.NoteBox.Text = "Procede la cancelación"
+            frm.SearchButton.PerformClick()
+            frm.CancelItem.PerformClick()
+            Esperar(Function() Textos.Contains("Cancelación de Facturas Automática Finalizada"))
+        End Using
+        Assert.Contains(Correos(c.UUID), Function(m) m.<Para>.<Direccion>.Any(Function(d) d.Value = c.EmailEmisor))
     End Sub
 
     ''' <summary>(4) CancellationForm2 cruza la solicitud elegida con la hoja de Excel y la rechaza en segundo plano.</summary>
@@ -111,6 +123,8 @@ Public Class PantallasCancelacionTests
             Esperar(Function() Textos.Any(Function(t) t.StartsWith("Respuesta de solicitudes de cancelación: se respondieron 1 de 1")))
             Dim fila As DataRow = frm.DetailsView.GetDataRow(Renglon(frm.DetailsView, "UUID", s.UUID))
             Assert.Equal(CInt(CLS_ComprobanteInfo.eEstatusCancelacion.RechazoCancelacion), CInt(fila("EstatusCancelacion")))
+            ' Cada columna del detalle lleva por título el dato que muestra.
+            Assert.Equal({"RFCReceptor", "NumCliente"}, {"RFCReceptor", "NumCliente"}.Select(Function(c) frm.DetailsView.Columns.ColumnByFieldName(c).Caption))
         End Using
         Assert.Equal("Solicitud rechazada", New CLS_CancelacionCFDI().ConsultarEstatus(s.UUID, Proveedor, Compania, s.Total).EstatusCancelacion)
     End Sub
