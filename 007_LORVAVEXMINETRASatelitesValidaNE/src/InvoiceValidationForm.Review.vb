@@ -158,6 +158,7 @@ Partial Public Class InvoiceValidationForm
 
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -365,7 +366,7 @@ Partial Public Class InvoiceValidationForm
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -236,6 +236,11 @@ Public Class RecibidasTests
             Texto = "OC-77"
             frm.btnReferencia.PerformClick()
             frm.btnRelSap.PerformClick()
+            ' Un archivo que no es un libro de Excel: la liga con SAP avisa el error.
+            File.WriteAllText(Archivo, "no es un libro")
+            Dim Avisos As Integer = Textos.Count
+            frm.btnRelSap.PerformClick()
+            Assert.Equal(Avisos + 1, Textos.Count)
             Marcar(frm.GridControl3, Pue)
             Texto = "OC-88"
             frm.BarButtonItemReferencias.PerformClick()
