@@ -1590,16 +1590,16 @@ Public NotInheritable Class CancellationForm
                         Dim fechaEmision As Date = Date.Parse(CStr(dtCancelaciones.Rows(rowIndex)(StringTable.ze(-1043502231))))
                         fechaSolicitud = Date.Parse(CStr(dtCancelaciones.Rows(rowIndex)(StringTable.ze(-1043503999))))
 
-                        ' Year mode compares years; any other TypeRejectPrevious value compares
-                        ' months only, without the year. Example: RejectPrevious = 2 in month 5
-                        ' qualifies emission months 1 to 3. In year mode with RejectPrevious = 1,
-                        ' any earlier year qualifies.
+                        ' Year mode compares years; any other TypeRejectPrevious value counts
+                        ' months across years. Example: RejectPrevious = 2 in May qualifies March
+                        ' and earlier, last year's months included. In year mode with
+                        ' RejectPrevious = 1, any earlier year qualifies.
                         If m_Configuracion.GeneralConfig.TypeRejectPrevious = StringTable.ze(-1043527516) Then
                             periodoSolicitud = fechaEmision.Year
                             periodoActual = Date.Now.Year
                         Else
-                            periodoSolicitud = fechaEmision.Month
-                            periodoActual = Date.Now.Month
+                            periodoSolicitud = fechaEmision.Year * 12 + fechaEmision.Month
+                            periodoActual = Date.Now.Year * 12 + Date.Now.Month
                         End If
 
                         If periodoSolicitud <= periodoActual - m_Configuracion.GeneralConfig.RejectPrevious Then
@@ -1637,7 +1637,7 @@ Public NotInheritable Class CancellationForm
                             End If
 
                         ElseIf m_Configuracion.GeneralConfig.RejectAfterHours > 0 Then
-                            If fechaEmision.Month > Date.Now.Month - m_Configuracion.GeneralConfig.RejectPrevious AndAlso DateDiff(DateInterval.Hour, fechaSolicitud, Date.Now) >= m_Configuracion.GeneralConfig.RejectAfterHours AndAlso DateDiff(DateInterval.Hour, fechaSolicitud, Date.Now) <= 72 Then
+                            If periodoSolicitud > periodoActual - m_Configuracion.GeneralConfig.RejectPrevious AndAlso DateDiff(DateInterval.Hour, fechaSolicitud, Date.Now) >= m_Configuracion.GeneralConfig.RejectAfterHours AndAlso DateDiff(DateInterval.Hour, fechaSolicitud, Date.Now) <= 72 Then
                                 strRFC2 = CStr(dtCancelaciones.Rows(rowIndex)(If(GetCancelType() = CLS_FacturasCancelacion_Info.eTipoCancelacion.Recibidos, StringTable.ze(-1043502163), StringTable.ze(-1043502111))))
                                 ConnectProjectByRfc(strRFC2)
 

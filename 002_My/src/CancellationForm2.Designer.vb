@@ -197,7 +197,7 @@ Partial NotInheritable Class CancellationForm2
         'CancellationNameColumn
         '
         Me.CancellationNameColumn.Caption = "Folio"
-        Me.CancellationNameColumn.FieldName = "Nombre"
+        Me.CancellationNameColumn.FieldName = "Folio"
         Me.CancellationNameColumn.Name = "Nombre"
         Me.CancellationNameColumn.Visible = True
         Me.CancellationNameColumn.VisibleIndex = 4

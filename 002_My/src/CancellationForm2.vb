@@ -231,6 +231,8 @@ Public Class CancellationForm2
 
             End If
 
+            ' When either query brings no table, the grid shows what there is, without a detail level.
+            If dt_Cancelaciones Is Nothing OrElse dt_FacturasCancelacionDetail Is Nothing Then Return dt_Cancelaciones
             dt_Cancelaciones.TableName = gkcElement_Advancement
             dt_FacturasCancelacionDetail.TableName = gkcElement_AdvInterests
 
@@ -241,10 +243,10 @@ Public Class CancellationForm2
 
             ' The relation is added only when both key columns exist. Otherwise the grid has no
             ' detail level.
-            If dt_Cancelaciones.Columns.Contains(gkcEBookMaster_ID) AndAlso dt_FacturasCancelacionDetail.Columns.Contains(gkcFacturasCancelacion_ID) Then
+            If dt_Cancelaciones.Columns.Contains(gkcFacturasCancelacion_ID) AndAlso dt_FacturasCancelacionDetail.Columns.Contains(gkcFacturasCancelacion_ID) Then
                 ' createConstraints is False, so detail rows whose id has no pending master row do
                 ' not raise constraint errors.
-                Dim dr_RelacionComprobantes As New DataRelation(gkcRelation_AdvInterests, dt_Cancelaciones.Columns(gkcEBookMaster_ID), dt_FacturasCancelacionDetail.Columns(gkcFacturasCancelacion_ID), False)
+                Dim dr_RelacionComprobantes As New DataRelation(gkcRelation_AdvInterests, dt_Cancelaciones.Columns(gkcFacturasCancelacion_ID), dt_FacturasCancelacionDetail.Columns(gkcFacturasCancelacion_ID), False)
                 ds_CancelSource.Relations.Add(dr_RelacionComprobantes)
             End If
 

@@ -51,7 +51,11 @@ Public Class CancelacionTests
         Dim aviso As XElement = Correos(a.UUID).Single
         Assert.Contains(admin, aviso.<Para>.<Direccion>.Select(Function(d) d.Value))
         Assert.DoesNotContain(c.UUID, aviso.<Cuerpo>.Value)
-        Assert.Equal(1, Correos(b.UUID).Count)
+        Assert.DoesNotContain("[[", aviso.<Cuerpo>.Value)
+        ' El aviso del lote rechazado dice que se rechazó.
+        Dim rechazo As String = Correos(b.UUID).Single.<Cuerpo>.Value
+        Assert.Contains("rechazó la cancelación con número de UUID " & b.UUID, rechazo)
+        Assert.DoesNotContain("Aceptado", rechazo)
     End Sub
 
     <Fact>
@@ -90,7 +94,7 @@ Public Class CancelacionTests
         Assert.Equal(6, buzon.Count)
         Assert.Equal(2, buzon.Where(Function(m) m.<Para>.<Direccion>.Value = "admin@lorvavex.local").Count)
         Assert.Contains(buzon, Function(m) m.<Asunto>.Value = "Cancelación rechazada por " & Compania)
-        Assert.Contains(buzon, Function(m) m.<Asunto>.Value.StartsWith("Respuesta a sus solicitudes") AndAlso m.<Cuerpo>.Value.Contains("Motivo"))
+        Assert.Contains(buzon, Function(m) m.<Asunto>.Value.StartsWith("Respuesta a sus solicitudes") AndAlso m.<Cuerpo>.Value.Contains("Motivo") AndAlso Not m.<Cuerpo>.Value.Contains("[["))
     End Sub
 
     <Fact>

@@ -125,6 +125,7 @@ Public Class PantallasCancelacionTests
             Assert.Equal(CInt(CLS_ComprobanteInfo.eEstatusCancelacion.RechazoCancelacion), CInt(fila("EstatusCancelacion")))
             ' Cada columna del detalle lleva por título el dato que muestra.
             Assert.Equal({"RFCReceptor", "NumCliente"}, {"RFCReceptor", "NumCliente"}.Select(Function(c) frm.DetailsView.Columns.ColumnByFieldName(c).Caption))
+            Assert.Equal("Folio", frm.CancellationView.Columns.ColumnByFieldName("Folio")?.Caption)
         End Using
         Assert.Equal("Solicitud rechazada", New CLS_CancelacionCFDI().ConsultarEstatus(s.UUID, Proveedor, Compania, s.Total).EstatusCancelacion)
     End Sub

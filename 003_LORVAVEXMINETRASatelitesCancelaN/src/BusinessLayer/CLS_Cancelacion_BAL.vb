@@ -442,7 +442,7 @@ Namespace BusinessLayer
                 EmailTemplateInfo.Body = EmailTemplateInfo.Body.Replace("[[Titulo]]", titulo)
 
                 EmailTemplateInfo.Body = EmailTemplateInfo.Body.Replace("[[HoraEvento]]", Date.Now.ToLongTimeString())
-                EmailTemplateInfo.Body = EmailTemplateInfo.Body.Replace("[[ListaResultadosTabla]]", GetPlantillaCancelacion(CancelacionInfo))
+                EmailTemplateInfo.Body = EmailTemplateInfo.Body.Replace("[[ListaResultadosTabla]]", GetPlantillaCancelacion(CancelacionInfo, Not IsDecline))
                 EmailTemplateInfo.Body = EmailTemplateInfo.Body.Replace("[[MotivoRechazo]]", Comments)
 
                 CLS_Email.SendEmailMessage(EstuderConfigInfo.SmtpServer, EstuderConfigInfo.SmtpPort, EstuderConfigInfo.SmtpLogin, EstuderConfigInfo.SmtpPass,
@@ -485,7 +485,7 @@ Namespace BusinessLayer
                     Throw New Exception($"No se encuentra definido el diseño de plantilla de correo {If(Not Aceptar, EmailTemplateNames.PlantillaDeCorreoConDiseñoRechazo, EmailTemplateNames.PlantillaDeCorreoConDiseñoAceptacion)}")
                 End If
                 Dim CompaniaBAL As New CLS_CompaniaBAL
-                Dim PlantillaResultados As String = GetPlantillaCancelacion(CancelacionesInfo)
+                Dim PlantillaResultados As String = GetPlantillaCancelacion(CancelacionesInfo, Aceptar)
 
                 Dim EmailsError As New List(Of String)
                 For Each CancelacionInfo As CLS_FacturasCancelacion_Info In CancelacionesInfo
@@ -508,7 +508,7 @@ Namespace BusinessLayer
 
                 EmailTemplateInfo.Body = EmailTemplateInfo.Body.Replace("[[HoraEvento]]", Date.Now.ToLongTimeString())
                 EmailTemplateInfo.Body = EmailTemplateInfo.Body.Replace("[[ListaResultadosTabla]]", PlantillaResultados)
-                EmailTemplateInfo.Body = EmailTemplateInfo.Body.Replace("[[MotivoRechazo]]", "Se han Aceptado todas las solicitudes de cancelación del dia de hoy.")
+                EmailTemplateInfo.Body = EmailTemplateInfo.Body.Replace("[[MotivoRechazo]]", If(Aceptar, "Se han Aceptado todas las solicitudes de cancelación del dia de hoy.", "Se han Rechazado todas las solicitudes de cancelación del dia de hoy."))
 
                 ' Unlike the single-request methods, an empty recipient list is not rejected
                 ' before sending.
@@ -628,8 +628,9 @@ Namespace BusinessLayer
         ''' <summary>
         ''' Obtener una plantilla con los datos de una Cancelación para notificar al emisor del resultado
         ''' </summary>
+        ''' <param name="Aceptar">True when the request was accepted, False when it was rejected.</param>
         ''' <returns></returns>
-        Public Function GetPlantillaCancelacion(ByVal CancelacionInfo As CLS_FacturasCancelacion_Info) As String
+        Public Function GetPlantillaCancelacion(ByVal CancelacionInfo As CLS_FacturasCancelacion_Info, ByVal Aceptar As Boolean) As String
             Try
                 Dim fechaEmisionToString As String
                 If DateTime.MinValue = CancelacionInfo.FechaEmision Or String.IsNullOrWhiteSpace(CancelacionInfo.FechaEmision) Then
@@ -640,7 +641,8 @@ Namespace BusinessLayer
 
                 Dim html As New StringBuilder("<h1 style ='font-size:20px;text'><strong>Facturas Recibidas </strong></h1>")
                 html.AppendLine()
-                html.AppendLine("<p>El sistema De Cancelación, aceptó la cancelación con número de UUID [[UUID]] emitido por el Receptor [[ReceptorRFC]] (RAZON SOCIAL) [[ReceptorRazonSocial]], con Fecha de Emisión [[FechaEmision]], aplicada al Emisor Empresa Ficticia por la cantidad de [[Total]] en el dia de hoy [[DiaHoy]].</p>")
+                html.AppendLine(String.Format("<p>El sistema De Cancelación, {0} la cancelación con número de UUID {1} emitido por el Receptor {2} (RAZON SOCIAL) {3}, con Fecha de Emisión {4}, aplicada al Emisor Empresa Ficticia por la cantidad de {5} en el dia de hoy {6}.</p>",
+                                              If(Aceptar, "aceptó", "rechazó"), CancelacionInfo.UUID, CancelacionInfo.RFCReceptor, CancelacionInfo.ReceptorRazonSocial, fechaEmisionToString, CancelacionInfo.Total.ToString("$#,###.00"), Date.Now.ToShortDateString))
                 html.AppendLine("<br>")
                 html.AppendLine("<table align='center' width='80%' border='1' cellspacing='2'>")
                 html.AppendLine("<tr bgcolor='#638DC0'>")
@@ -675,13 +677,19 @@ Namespace BusinessLayer
         ''' Ogtener la Plantillade todos los Rechazos para Notificarlos a la vez a los Proveedores
         ''' </summary>
         ''' <param name="CancelacionesInfo"></param>
+        ''' <param name="Aceptar">True when the requests were accepted, False when they were rejected.</param>
         ''' <returns></returns>
-        Public Function GetPlantillaCancelacion(ByVal CancelacionesInfo As List(Of CLS_FacturasCancelacion_Info)) As String
+        Public Function GetPlantillaCancelacion(ByVal CancelacionesInfo As List(Of CLS_FacturasCancelacion_Info), ByVal Aceptar As Boolean) As String
             Try
                 Dim html As New StringBuilder("<h1 style ='font-size:20px;text'><strong>Facturas Recibidas </strong></h1>")
 
                 html.AppendLine()
-                html.AppendLine("<p>El sistema De Cancelación, aceptó la cancelación con número de UUID [[UUID]] emitido por el Receptor [[ReceptorRFC]] (RAZON SOCIAL) [[ReceptorRazonSocial]], con Fecha de Emisión [[FechaEmision]], aplicada al Emisor Empresa Ficticia por la cantidad de [[Total]] en el dia de hoy [[DiaHoy]].</p>")
+                ' The paragraph names every request of the list; the table below gives each one's data.
+                html.AppendLine(String.Format("<p>El sistema De Cancelación, {0} la cancelación con número de UUID {1} emitido por el Receptor {2} (RAZON SOCIAL) {3}, con Fecha de Emisión {4}, aplicada al Emisor Empresa Ficticia por la cantidad de {5} en el dia de hoy {6}.</p>",
+                                              If(Aceptar, "aceptó", "rechazó"), String.Join(", ", CancelacionesInfo.Select(Function(c) c.UUID)),
+                                              String.Join(", ", CancelacionesInfo.Select(Function(c) c.RFCReceptor).Distinct), String.Join(", ", CancelacionesInfo.Select(Function(c) c.ReceptorRazonSocial).Distinct),
+                                              String.Join(", ", CancelacionesInfo.Select(Function(c) c.FechaEmision.ToShortDateString)), String.Join(", ", CancelacionesInfo.Select(Function(c) c.Total.ToString("$#,###.00"))),
+                                              DateTime.Now.ToLongDateString))
                 html.AppendLine("<br>")
                 html.AppendLine("<table align='center' width='80%' border='1' cellspacing='2'>")
                 html.AppendLine("<tr bgcolor='#638DC0'>")
