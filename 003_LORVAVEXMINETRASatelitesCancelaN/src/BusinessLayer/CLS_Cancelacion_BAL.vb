@@ -1158,16 +1158,16 @@ Namespace BusinessLayer
                 Dim FechaSolicitudDoc As Date = CancelacionInfo.FechaSolicitud
                 Dim FechaEmisionYeard As Integer
                 Dim FechaActualYeard As Integer
-                ' Any value other than "AÑO" compares month numbers 1 to 12 without the year. With
-                ' RejectPrevious 1 in year mode, an invoice from last year or earlier is retained.
-                ' In month mode during month 3, invoices from months 1 and 2 are retained, but one
-                ' from month 12 of the previous year is not.
+                ' Any value other than "AÑO" counts months across years. With RejectPrevious 1 in
+                ' year mode, an invoice from last year or earlier is retained. In month mode
+                ' during March, invoices from February and earlier are retained, last December's
+                ' included.
                 If CancelacionesConfig.GeneralConfig.TypeRejectPrevious = "AÑO" Then
                     FechaEmisionYeard = FechaEmisionDoc.Year
                     FechaActualYeard = Date.Now.Year
                 Else
-                    FechaEmisionYeard = FechaEmisionDoc.Month
-                    FechaActualYeard = Date.Now.Month
+                    FechaEmisionYeard = FechaEmisionDoc.Year * 12 + FechaEmisionDoc.Month
+                    FechaActualYeard = Date.Now.Year * 12 + Date.Now.Month
                 End If
                 If FechaEmisionYeard <= FechaActualYeard - CancelacionesConfig.GeneralConfig.RejectPrevious Then ' No permitir que el sistema pase por alto la rentención anterior a lo configurado
                     CancelacionInfo.MotivoCancelacion = "El motivo de cancelación de Timbre Rechazado, la cancelación de CFDI requiere cancelación con aceptación del receptor de un CFDI previo a 2021."
